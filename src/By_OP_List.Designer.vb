@@ -1,0 +1,309 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class By_OP_List
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(By_OP_List))
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim DataGridViewCellStyle4 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.GroupBox = New System.Windows.Forms.GroupBox
+        Me.btnClose = New System.Windows.Forms.Button
+        Me.btnNew1 = New System.Windows.Forms.Button
+        Me.btnRefresh = New System.Windows.Forms.Button
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.dtSampai = New System.Windows.Forms.DateTimePicker
+        Me.dtDari = New System.Windows.Forms.DateTimePicker
+        Me.DG = New System.Windows.Forms.DataGridView
+        Me.BottomToolStripPanel = New System.Windows.Forms.ToolStripPanel
+        Me.TopToolStripPanel = New System.Windows.Forms.ToolStripPanel
+        Me.RightToolStripPanel = New System.Windows.Forms.ToolStripPanel
+        Me.LeftToolStripPanel = New System.Windows.Forms.ToolStripPanel
+        Me.ContentPanel = New System.Windows.Forms.ToolStripContentPanel
+        Me.txtTotal = New System.Windows.Forms.TextBox
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.StyleManager = New DevComponents.DotNetBar.StyleManager(Me.components)
+        Me.DGX = New DevComponents.DotNetBar.Controls.DataGridViewX
+        Me.GroupBox.SuspendLayout()
+        CType(Me.DG, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DGX, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label5.Location = New System.Drawing.Point(12, 24)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(32, 17)
+        Me.Label5.TabIndex = 144
+        Me.Label5.Text = "Dari"
+        '
+        'GroupBox
+        '
+        Me.GroupBox.Controls.Add(Me.btnClose)
+        Me.GroupBox.Controls.Add(Me.btnNew1)
+        Me.GroupBox.Controls.Add(Me.btnRefresh)
+        Me.GroupBox.Controls.Add(Me.Label1)
+        Me.GroupBox.Controls.Add(Me.Label5)
+        Me.GroupBox.Controls.Add(Me.dtSampai)
+        Me.GroupBox.Controls.Add(Me.dtDari)
+        Me.GroupBox.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GroupBox.Location = New System.Drawing.Point(12, 36)
+        Me.GroupBox.Name = "GroupBox"
+        Me.GroupBox.Size = New System.Drawing.Size(467, 65)
+        Me.GroupBox.TabIndex = 145
+        Me.GroupBox.TabStop = False
+        Me.GroupBox.Text = "Periode"
+        '
+        'btnClose
+        '
+        Me.btnClose.BackColor = System.Drawing.SystemColors.Control
+        Me.btnClose.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnClose.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnClose.Font = New System.Drawing.Font("Arial Rounded MT Bold", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnClose.ForeColor = System.Drawing.Color.White
+        Me.btnClose.Image = CType(resources.GetObject("btnClose.Image"), System.Drawing.Image)
+        Me.btnClose.Location = New System.Drawing.Point(429, 20)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(33, 25)
+        Me.btnClose.TabIndex = 151
+        Me.btnClose.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnClose.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.btnClose.UseVisualStyleBackColor = True
+        '
+        'btnNew1
+        '
+        Me.btnNew1.BackColor = System.Drawing.SystemColors.Control
+        Me.btnNew1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnNew1.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnNew1.Font = New System.Drawing.Font("Arial Rounded MT Bold", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnNew1.ForeColor = System.Drawing.Color.White
+        Me.btnNew1.Image = CType(resources.GetObject("btnNew1.Image"), System.Drawing.Image)
+        Me.btnNew1.Location = New System.Drawing.Point(390, 20)
+        Me.btnNew1.Name = "btnNew1"
+        Me.btnNew1.Size = New System.Drawing.Size(33, 25)
+        Me.btnNew1.TabIndex = 149
+        Me.btnNew1.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnNew1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.btnNew1.UseVisualStyleBackColor = True
+        '
+        'btnRefresh
+        '
+        Me.btnRefresh.BackColor = System.Drawing.SystemColors.Control
+        Me.btnRefresh.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnRefresh.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnRefresh.Font = New System.Drawing.Font("Arial Rounded MT Bold", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnRefresh.ForeColor = System.Drawing.Color.White
+        Me.btnRefresh.Image = CType(resources.GetObject("btnRefresh.Image"), System.Drawing.Image)
+        Me.btnRefresh.Location = New System.Drawing.Point(355, 20)
+        Me.btnRefresh.Name = "btnRefresh"
+        Me.btnRefresh.Size = New System.Drawing.Size(29, 25)
+        Me.btnRefresh.TabIndex = 148
+        Me.btnRefresh.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnRefresh.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.btnRefresh.UseVisualStyleBackColor = True
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label1.Location = New System.Drawing.Point(172, 24)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(51, 17)
+        Me.Label1.TabIndex = 147
+        Me.Label1.Text = "Sampai"
+        '
+        'dtSampai
+        '
+        Me.dtSampai.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.dtSampai.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtSampai.Location = New System.Drawing.Point(236, 20)
+        Me.dtSampai.Name = "dtSampai"
+        Me.dtSampai.Size = New System.Drawing.Size(113, 25)
+        Me.dtSampai.TabIndex = 146
+        '
+        'dtDari
+        '
+        Me.dtDari.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.dtDari.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtDari.Location = New System.Drawing.Point(53, 21)
+        Me.dtDari.Name = "dtDari"
+        Me.dtDari.Size = New System.Drawing.Size(113, 25)
+        Me.dtDari.TabIndex = 143
+        '
+        'DG
+        '
+        Me.DG.AllowUserToAddRows = False
+        Me.DG.AllowUserToDeleteRows = False
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DG.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
+        Me.DG.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.DG.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DG.Location = New System.Drawing.Point(0, 107)
+        Me.DG.Name = "DG"
+        Me.DG.Size = New System.Drawing.Size(491, 342)
+        Me.DG.TabIndex = 146
+        '
+        'BottomToolStripPanel
+        '
+        Me.BottomToolStripPanel.Location = New System.Drawing.Point(0, 0)
+        Me.BottomToolStripPanel.Name = "BottomToolStripPanel"
+        Me.BottomToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.BottomToolStripPanel.RowMargin = New System.Windows.Forms.Padding(3, 0, 0, 0)
+        Me.BottomToolStripPanel.Size = New System.Drawing.Size(0, 0)
+        '
+        'TopToolStripPanel
+        '
+        Me.TopToolStripPanel.Location = New System.Drawing.Point(0, 0)
+        Me.TopToolStripPanel.Name = "TopToolStripPanel"
+        Me.TopToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.TopToolStripPanel.RowMargin = New System.Windows.Forms.Padding(3, 0, 0, 0)
+        Me.TopToolStripPanel.Size = New System.Drawing.Size(0, 0)
+        '
+        'RightToolStripPanel
+        '
+        Me.RightToolStripPanel.Location = New System.Drawing.Point(0, 0)
+        Me.RightToolStripPanel.Name = "RightToolStripPanel"
+        Me.RightToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.RightToolStripPanel.RowMargin = New System.Windows.Forms.Padding(3, 0, 0, 0)
+        Me.RightToolStripPanel.Size = New System.Drawing.Size(0, 0)
+        '
+        'LeftToolStripPanel
+        '
+        Me.LeftToolStripPanel.Location = New System.Drawing.Point(0, 0)
+        Me.LeftToolStripPanel.Name = "LeftToolStripPanel"
+        Me.LeftToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.LeftToolStripPanel.RowMargin = New System.Windows.Forms.Padding(3, 0, 0, 0)
+        Me.LeftToolStripPanel.Size = New System.Drawing.Size(0, 0)
+        '
+        'ContentPanel
+        '
+        Me.ContentPanel.Size = New System.Drawing.Size(150, 150)
+        '
+        'txtTotal
+        '
+        Me.txtTotal.Font = New System.Drawing.Font("Segoe UI", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtTotal.Location = New System.Drawing.Point(293, 455)
+        Me.txtTotal.Name = "txtTotal"
+        Me.txtTotal.Size = New System.Drawing.Size(186, 27)
+        Me.txtTotal.TabIndex = 149
+        Me.txtTotal.TabStop = False
+        Me.txtTotal.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Segoe UI", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.Location = New System.Drawing.Point(244, 458)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(43, 20)
+        Me.Label9.TabIndex = 148
+        Me.Label9.Text = "Total"
+        '
+        'StyleManager
+        '
+        Me.StyleManager.ManagerStyle = DevComponents.DotNetBar.eStyle.Office2007Blue
+        Me.StyleManager.MetroColorParameters = New DevComponents.DotNetBar.Metro.ColorTables.MetroColorGeneratorParameters(System.Drawing.Color.White, System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(163, Byte), Integer), CType(CType(26, Byte), Integer)))
+        '
+        'DGX
+        '
+        Me.DGX.AllowUserToAddRows = False
+        Me.DGX.AllowUserToDeleteRows = False
+        Me.DGX.AllowUserToOrderColumns = True
+        DataGridViewCellStyle4.BackColor = System.Drawing.Color.FromArgb(CType(CType(194, Byte), Integer), CType(CType(217, Byte), Integer), CType(CType(247, Byte), Integer))
+        Me.DGX.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle4
+        Me.DGX.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+        Me.DGX.BackgroundColor = System.Drawing.Color.White
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DGX.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
+        Me.DGX.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle3.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle3.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle3.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DGX.DefaultCellStyle = DataGridViewCellStyle3
+        Me.DGX.GridColor = System.Drawing.Color.FromArgb(CType(CType(208, Byte), Integer), CType(CType(215, Byte), Integer), CType(CType(229, Byte), Integer))
+        Me.DGX.Location = New System.Drawing.Point(0, 107)
+        Me.DGX.Name = "DGX"
+        Me.DGX.Size = New System.Drawing.Size(491, 342)
+        Me.DGX.TabIndex = 150
+        '
+        'By_OP_List
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.btnClose
+        Me.ClientSize = New System.Drawing.Size(491, 485)
+        Me.Controls.Add(Me.DGX)
+        Me.Controls.Add(Me.txtTotal)
+        Me.Controls.Add(Me.Label9)
+        Me.Controls.Add(Me.DG)
+        Me.Controls.Add(Me.GroupBox)
+        Me.DoubleBuffered = True
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.Name = "By_OP_List"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Biaya Operasional"
+        Me.GroupBox.ResumeLayout(False)
+        Me.GroupBox.PerformLayout()
+        CType(Me.DG, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DGX, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents dtSampai As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DG As System.Windows.Forms.DataGridView
+    Friend WithEvents dtDari As System.Windows.Forms.DateTimePicker
+    Friend WithEvents BottomToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents TopToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents RightToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents LeftToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents ContentPanel As System.Windows.Forms.ToolStripContentPanel
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents btnNew1 As System.Windows.Forms.Button
+    Friend WithEvents txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents StyleManager As DevComponents.DotNetBar.StyleManager
+    Friend WithEvents DGX As DevComponents.DotNetBar.Controls.DataGridViewX
+End Class

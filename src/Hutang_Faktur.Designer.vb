@@ -1,0 +1,487 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Hutang_Faktur
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Hutang_Faktur))
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.btnCari2 = New System.Windows.Forms.Button
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.txtNokun = New System.Windows.Forms.TextBox
+        Me.cboAkun = New System.Windows.Forms.ComboBox
+        Me.btnCari = New System.Windows.Forms.Button
+        Me.txtNoFakBeli = New System.Windows.Forms.TextBox
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.txtJurnal_ID = New System.Windows.Forms.TextBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.txtKet = New System.Windows.Forms.TextBox
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.btnTutup = New System.Windows.Forms.Button
+        Me.btnSimpan = New System.Windows.Forms.Button
+        Me.btnBatal = New System.Windows.Forms.Button
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.dtTanggal = New System.Windows.Forms.DateTimePicker
+        Me.txtSaldo = New System.Windows.Forms.TextBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.txtNominal = New System.Windows.Forms.TextBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.txtNoFak = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.txtSaldo_A = New System.Windows.Forms.TextBox
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.txtNama_S = New System.Windows.Forms.TextBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.txtKode_S = New System.Windows.Forms.TextBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.StyleManager = New DevComponents.DotNetBar.StyleManager(Me.components)
+        Me.txtSisa_Faktur = New System.Windows.Forms.TextBox
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.GroupBox3.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox3.Controls.Add(Me.txtSisa_Faktur)
+        Me.GroupBox3.Controls.Add(Me.Label10)
+        Me.GroupBox3.Controls.Add(Me.btnCari2)
+        Me.GroupBox3.Controls.Add(Me.Label9)
+        Me.GroupBox3.Controls.Add(Me.txtNokun)
+        Me.GroupBox3.Controls.Add(Me.cboAkun)
+        Me.GroupBox3.Controls.Add(Me.btnCari)
+        Me.GroupBox3.Controls.Add(Me.txtNoFakBeli)
+        Me.GroupBox3.Controls.Add(Me.Label8)
+        Me.GroupBox3.Controls.Add(Me.txtJurnal_ID)
+        Me.GroupBox3.Controls.Add(Me.Label7)
+        Me.GroupBox3.Controls.Add(Me.txtKet)
+        Me.GroupBox3.Controls.Add(Me.Label6)
+        Me.GroupBox3.Controls.Add(Me.btnTutup)
+        Me.GroupBox3.Controls.Add(Me.btnSimpan)
+        Me.GroupBox3.Controls.Add(Me.btnBatal)
+        Me.GroupBox3.Controls.Add(Me.Label5)
+        Me.GroupBox3.Controls.Add(Me.dtTanggal)
+        Me.GroupBox3.Controls.Add(Me.txtSaldo)
+        Me.GroupBox3.Controls.Add(Me.Label3)
+        Me.GroupBox3.Controls.Add(Me.txtNominal)
+        Me.GroupBox3.Controls.Add(Me.Label2)
+        Me.GroupBox3.Controls.Add(Me.txtNoFak)
+        Me.GroupBox3.Controls.Add(Me.Label1)
+        Me.GroupBox3.Controls.Add(Me.txtSaldo_A)
+        Me.GroupBox3.Controls.Add(Me.Label14)
+        Me.GroupBox3.Controls.Add(Me.txtNama_S)
+        Me.GroupBox3.Controls.Add(Me.Label4)
+        Me.GroupBox3.Controls.Add(Me.txtKode_S)
+        Me.GroupBox3.Controls.Add(Me.Label13)
+        Me.GroupBox3.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GroupBox3.Location = New System.Drawing.Point(12, 12)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(335, 466)
+        Me.GroupBox3.TabIndex = 130
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "Supplier"
+        '
+        'btnCari2
+        '
+        Me.btnCari2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnCari2.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCari2.Image = CType(resources.GetObject("btnCari2.Image"), System.Drawing.Image)
+        Me.btnCari2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnCari2.Location = New System.Drawing.Point(215, 110)
+        Me.btnCari2.Name = "btnCari2"
+        Me.btnCari2.Size = New System.Drawing.Size(77, 26)
+        Me.btnCari2.TabIndex = 162
+        Me.btnCari2.Text = "F5 : Cari"
+        Me.btnCari2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnCari2.UseVisualStyleBackColor = True
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label9.Location = New System.Drawing.Point(7, 237)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(62, 17)
+        Me.Label9.TabIndex = 161
+        Me.Label9.Text = "Bayar Via"
+        '
+        'txtNokun
+        '
+        Me.txtNokun.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNokun.ForeColor = System.Drawing.Color.Black
+        Me.txtNokun.Location = New System.Drawing.Point(112, 234)
+        Me.txtNokun.Name = "txtNokun"
+        Me.txtNokun.Size = New System.Drawing.Size(181, 22)
+        Me.txtNokun.TabIndex = 160
+        Me.txtNokun.TabStop = False
+        Me.txtNokun.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtNokun.Visible = False
+        '
+        'cboAkun
+        '
+        Me.cboAkun.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAkun.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboAkun.FormattingEnabled = True
+        Me.cboAkun.Location = New System.Drawing.Point(103, 234)
+        Me.cboAkun.Name = "cboAkun"
+        Me.cboAkun.Size = New System.Drawing.Size(214, 25)
+        Me.cboAkun.TabIndex = 159
+        '
+        'btnCari
+        '
+        Me.btnCari.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnCari.Image = CType(resources.GetObject("btnCari.Image"), System.Drawing.Image)
+        Me.btnCari.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnCari.Location = New System.Drawing.Point(215, 202)
+        Me.btnCari.Name = "btnCari"
+        Me.btnCari.Size = New System.Drawing.Size(54, 26)
+        Me.btnCari.TabIndex = 158
+        Me.btnCari.Text = "Cari"
+        Me.btnCari.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.btnCari.UseVisualStyleBackColor = True
+        '
+        'txtNoFakBeli
+        '
+        Me.txtNoFakBeli.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtNoFakBeli.Enabled = False
+        Me.txtNoFakBeli.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtNoFakBeli.Location = New System.Drawing.Point(103, 203)
+        Me.txtNoFakBeli.Name = "txtNoFakBeli"
+        Me.txtNoFakBeli.Size = New System.Drawing.Size(106, 25)
+        Me.txtNoFakBeli.TabIndex = 157
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label8.Location = New System.Drawing.Point(5, 206)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(92, 17)
+        Me.Label8.TabIndex = 156
+        Me.Label8.Text = "No. Faktur Beli"
+        '
+        'txtJurnal_ID
+        '
+        Me.txtJurnal_ID.Enabled = False
+        Me.txtJurnal_ID.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtJurnal_ID.Location = New System.Drawing.Point(103, 50)
+        Me.txtJurnal_ID.Name = "txtJurnal_ID"
+        Me.txtJurnal_ID.Size = New System.Drawing.Size(107, 25)
+        Me.txtJurnal_ID.TabIndex = 154
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label7.Location = New System.Drawing.Point(5, 53)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(67, 17)
+        Me.Label7.TabIndex = 153
+        Me.Label7.Text = "No. Jurnal"
+        '
+        'txtKet
+        '
+        Me.txtKet.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtKet.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtKet.Location = New System.Drawing.Point(103, 358)
+        Me.txtKet.Multiline = True
+        Me.txtKet.Name = "txtKet"
+        Me.txtKet.Size = New System.Drawing.Size(214, 45)
+        Me.txtKet.TabIndex = 148
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label6.Location = New System.Drawing.Point(5, 361)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(75, 17)
+        Me.Label6.TabIndex = 147
+        Me.Label6.Text = "Keterangan"
+        '
+        'btnTutup
+        '
+        Me.btnTutup.BackColor = System.Drawing.SystemColors.Control
+        Me.btnTutup.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
+        Me.btnTutup.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnTutup.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnTutup.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnTutup.ForeColor = System.Drawing.Color.Black
+        Me.btnTutup.Image = CType(resources.GetObject("btnTutup.Image"), System.Drawing.Image)
+        Me.btnTutup.Location = New System.Drawing.Point(257, 420)
+        Me.btnTutup.Name = "btnTutup"
+        Me.btnTutup.Size = New System.Drawing.Size(60, 38)
+        Me.btnTutup.TabIndex = 146
+        Me.btnTutup.Text = "&Tutup"
+        Me.btnTutup.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnTutup.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.btnTutup.UseVisualStyleBackColor = True
+        '
+        'btnSimpan
+        '
+        Me.btnSimpan.BackColor = System.Drawing.SystemColors.Control
+        Me.btnSimpan.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnSimpan.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnSimpan.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSimpan.ForeColor = System.Drawing.Color.Black
+        Me.btnSimpan.Image = CType(resources.GetObject("btnSimpan.Image"), System.Drawing.Image)
+        Me.btnSimpan.Location = New System.Drawing.Point(125, 420)
+        Me.btnSimpan.Name = "btnSimpan"
+        Me.btnSimpan.Size = New System.Drawing.Size(60, 38)
+        Me.btnSimpan.TabIndex = 144
+        Me.btnSimpan.Text = "Simpan"
+        Me.btnSimpan.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnSimpan.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.btnSimpan.UseVisualStyleBackColor = True
+        '
+        'btnBatal
+        '
+        Me.btnBatal.BackColor = System.Drawing.SystemColors.Control
+        Me.btnBatal.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
+        Me.btnBatal.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnBatal.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBatal.ForeColor = System.Drawing.Color.Black
+        Me.btnBatal.Image = CType(resources.GetObject("btnBatal.Image"), System.Drawing.Image)
+        Me.btnBatal.Location = New System.Drawing.Point(191, 420)
+        Me.btnBatal.Name = "btnBatal"
+        Me.btnBatal.Size = New System.Drawing.Size(60, 38)
+        Me.btnBatal.TabIndex = 143
+        Me.btnBatal.Text = "&Batal"
+        Me.btnBatal.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnBatal.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.btnBatal.UseVisualStyleBackColor = True
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label5.Location = New System.Drawing.Point(5, 86)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(55, 17)
+        Me.Label5.TabIndex = 142
+        Me.Label5.Text = "Tanggal"
+        '
+        'dtTanggal
+        '
+        Me.dtTanggal.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.dtTanggal.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtTanggal.Location = New System.Drawing.Point(103, 81)
+        Me.dtTanggal.Name = "dtTanggal"
+        Me.dtTanggal.Size = New System.Drawing.Size(113, 25)
+        Me.dtTanggal.TabIndex = 141
+        '
+        'txtSaldo
+        '
+        Me.txtSaldo.Enabled = False
+        Me.txtSaldo.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtSaldo.Location = New System.Drawing.Point(103, 327)
+        Me.txtSaldo.Name = "txtSaldo"
+        Me.txtSaldo.Size = New System.Drawing.Size(214, 25)
+        Me.txtSaldo.TabIndex = 140
+        Me.txtSaldo.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label3.Location = New System.Drawing.Point(5, 327)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(74, 17)
+        Me.Label3.TabIndex = 139
+        Me.Label3.Text = "Saldo Akhir"
+        '
+        'txtNominal
+        '
+        Me.txtNominal.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtNominal.Location = New System.Drawing.Point(103, 265)
+        Me.txtNominal.Name = "txtNominal"
+        Me.txtNominal.Size = New System.Drawing.Size(214, 25)
+        Me.txtNominal.TabIndex = 138
+        Me.txtNominal.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label2.Location = New System.Drawing.Point(5, 268)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(57, 17)
+        Me.Label2.TabIndex = 137
+        Me.Label2.Text = "Nominal"
+        '
+        'txtNoFak
+        '
+        Me.txtNoFak.Enabled = False
+        Me.txtNoFak.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtNoFak.Location = New System.Drawing.Point(103, 19)
+        Me.txtNoFak.Name = "txtNoFak"
+        Me.txtNoFak.Size = New System.Drawing.Size(107, 25)
+        Me.txtNoFak.TabIndex = 136
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label1.Location = New System.Drawing.Point(5, 22)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(87, 17)
+        Me.Label1.TabIndex = 135
+        Me.Label1.Text = "No. Transaksi"
+        '
+        'txtSaldo_A
+        '
+        Me.txtSaldo_A.Enabled = False
+        Me.txtSaldo_A.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtSaldo_A.Location = New System.Drawing.Point(103, 172)
+        Me.txtSaldo_A.Name = "txtSaldo_A"
+        Me.txtSaldo_A.Size = New System.Drawing.Size(214, 25)
+        Me.txtSaldo_A.TabIndex = 134
+        Me.txtSaldo_A.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label14.Location = New System.Drawing.Point(5, 175)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(72, 17)
+        Me.Label14.TabIndex = 133
+        Me.Label14.Text = "Saldo Awal"
+        '
+        'txtNama_S
+        '
+        Me.txtNama_S.Enabled = False
+        Me.txtNama_S.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtNama_S.Location = New System.Drawing.Point(103, 141)
+        Me.txtNama_S.Name = "txtNama_S"
+        Me.txtNama_S.Size = New System.Drawing.Size(214, 25)
+        Me.txtNama_S.TabIndex = 132
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label4.Location = New System.Drawing.Point(5, 144)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(43, 17)
+        Me.Label4.TabIndex = 131
+        Me.Label4.Text = "Nama"
+        '
+        'txtKode_S
+        '
+        Me.txtKode_S.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtKode_S.Location = New System.Drawing.Point(103, 111)
+        Me.txtKode_S.Name = "txtKode_S"
+        Me.txtKode_S.Size = New System.Drawing.Size(107, 25)
+        Me.txtKode_S.TabIndex = 130
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label13.Location = New System.Drawing.Point(5, 114)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(76, 17)
+        Me.Label13.TabIndex = 129
+        Me.Label13.Text = "Kode Supp."
+        '
+        'StyleManager
+        '
+        Me.StyleManager.ManagerStyle = DevComponents.DotNetBar.eStyle.Office2007Blue
+        Me.StyleManager.MetroColorParameters = New DevComponents.DotNetBar.Metro.ColorTables.MetroColorGeneratorParameters(System.Drawing.Color.White, System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(163, Byte), Integer), CType(CType(26, Byte), Integer)))
+        '
+        'txtSisa_Faktur
+        '
+        Me.txtSisa_Faktur.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtSisa_Faktur.Enabled = False
+        Me.txtSisa_Faktur.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.txtSisa_Faktur.Location = New System.Drawing.Point(103, 296)
+        Me.txtSisa_Faktur.Name = "txtSisa_Faktur"
+        Me.txtSisa_Faktur.Size = New System.Drawing.Size(214, 25)
+        Me.txtSisa_Faktur.TabIndex = 169
+        Me.txtSisa_Faktur.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.Font = New System.Drawing.Font("Segoe UI", 9.75!)
+        Me.Label10.Location = New System.Drawing.Point(5, 296)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(70, 17)
+        Me.Label10.TabIndex = 168
+        Me.Label10.Text = "Sisa Faktur"
+        '
+        'Hutang_Faktur
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.btnTutup
+        Me.ClientSize = New System.Drawing.Size(360, 482)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.GroupBox3)
+        Me.DoubleBuffered = True
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.Name = "Hutang_Faktur"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Pembayaran Hutang Berdasarkan Faktur"
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox3.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtSaldo_A As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtNama_S As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtKode_S As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtNoFak As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents dtTanggal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents txtSaldo As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btnTutup As System.Windows.Forms.Button
+    Friend WithEvents btnSimpan As System.Windows.Forms.Button
+    Friend WithEvents btnBatal As System.Windows.Forms.Button
+    Friend WithEvents txtKet As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtNominal As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtJurnal_ID As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents btnCari As System.Windows.Forms.Button
+    Friend WithEvents txtNoFakBeli As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtNokun As System.Windows.Forms.TextBox
+    Friend WithEvents cboAkun As System.Windows.Forms.ComboBox
+    Friend WithEvents StyleManager As DevComponents.DotNetBar.StyleManager
+    Friend WithEvents btnCari2 As System.Windows.Forms.Button
+    Friend WithEvents txtSisa_Faktur As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+End Class

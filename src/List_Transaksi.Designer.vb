@@ -1,0 +1,307 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class List_Transaksi
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(List_Transaksi))
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Me.GroupBox = New System.Windows.Forms.GroupBox
+        Me.btnClose = New System.Windows.Forms.Button
+        Me.btnNew = New System.Windows.Forms.Button
+        Me.btnRefresh = New System.Windows.Forms.Button
+        Me.dtSampai = New System.Windows.Forms.DateTimePicker
+        Me.dtDari = New System.Windows.Forms.DateTimePicker
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.DG = New System.Windows.Forms.DataGridView
+        Me.StyleManager = New DevComponents.DotNetBar.StyleManager(Me.components)
+        Me.DGX = New DevComponents.DotNetBar.Controls.DataGridViewX
+        Me.Menu = New System.Windows.Forms.MenuStrip
+        Me.AddToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.grpSortcut = New System.Windows.Forms.GroupBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.GroupBox.SuspendLayout()
+        CType(Me.DG, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DGX, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Menu.SuspendLayout()
+        Me.grpSortcut.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'GroupBox
+        '
+        Me.GroupBox.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox.Controls.Add(Me.btnClose)
+        Me.GroupBox.Controls.Add(Me.btnNew)
+        Me.GroupBox.Controls.Add(Me.btnRefresh)
+        Me.GroupBox.Controls.Add(Me.dtSampai)
+        Me.GroupBox.Controls.Add(Me.dtDari)
+        Me.GroupBox.Controls.Add(Me.Label1)
+        Me.GroupBox.Controls.Add(Me.Label5)
+        Me.GroupBox.Location = New System.Drawing.Point(3, 1)
+        Me.GroupBox.Name = "GroupBox"
+        Me.GroupBox.Size = New System.Drawing.Size(418, 56)
+        Me.GroupBox.TabIndex = 146
+        Me.GroupBox.TabStop = False
+        Me.GroupBox.Text = "Periode"
+        '
+        'btnClose
+        '
+        Me.btnClose.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnClose.Image = CType(resources.GetObject("btnClose.Image"), System.Drawing.Image)
+        Me.btnClose.Location = New System.Drawing.Point(380, 19)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(33, 25)
+        Me.btnClose.TabIndex = 154
+        Me.btnClose.UseVisualStyleBackColor = True
+        '
+        'btnNew
+        '
+        Me.btnNew.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnNew.Image = CType(resources.GetObject("btnNew.Image"), System.Drawing.Image)
+        Me.btnNew.Location = New System.Drawing.Point(341, 19)
+        Me.btnNew.Name = "btnNew"
+        Me.btnNew.Size = New System.Drawing.Size(33, 25)
+        Me.btnNew.TabIndex = 153
+        Me.btnNew.UseVisualStyleBackColor = True
+        '
+        'btnRefresh
+        '
+        Me.btnRefresh.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnRefresh.Image = CType(resources.GetObject("btnRefresh.Image"), System.Drawing.Image)
+        Me.btnRefresh.Location = New System.Drawing.Point(302, 19)
+        Me.btnRefresh.Name = "btnRefresh"
+        Me.btnRefresh.Size = New System.Drawing.Size(33, 25)
+        Me.btnRefresh.TabIndex = 152
+        Me.btnRefresh.UseVisualStyleBackColor = True
+        '
+        'dtSampai
+        '
+        Me.dtSampai.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dtSampai.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtSampai.Location = New System.Drawing.Point(183, 19)
+        Me.dtSampai.Name = "dtSampai"
+        Me.dtSampai.Size = New System.Drawing.Size(113, 25)
+        Me.dtSampai.TabIndex = 151
+        '
+        'dtDari
+        '
+        Me.dtDari.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dtDari.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dtDari.Location = New System.Drawing.Point(45, 19)
+        Me.dtDari.Name = "dtDari"
+        Me.dtDari.Size = New System.Drawing.Size(103, 25)
+        Me.dtDari.TabIndex = 150
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(154, 22)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(23, 17)
+        Me.Label1.TabIndex = 147
+        Me.Label1.Text = "To"
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.Location = New System.Drawing.Point(4, 22)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(38, 17)
+        Me.Label5.TabIndex = 144
+        Me.Label5.Text = "From"
+        '
+        'DG
+        '
+        Me.DG.AllowUserToAddRows = False
+        Me.DG.AllowUserToDeleteRows = False
+        Me.DG.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DG.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.DG.BackgroundColor = System.Drawing.Color.White
+        Me.DG.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DG.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
+        Me.DG.Location = New System.Drawing.Point(0, 63)
+        Me.DG.Name = "DG"
+        Me.DG.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DG.Size = New System.Drawing.Size(421, 286)
+        Me.DG.TabIndex = 147
+        '
+        'StyleManager
+        '
+        Me.StyleManager.ManagerStyle = DevComponents.DotNetBar.eStyle.Office2007Blue
+        Me.StyleManager.MetroColorParameters = New DevComponents.DotNetBar.Metro.ColorTables.MetroColorGeneratorParameters(System.Drawing.Color.White, System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(163, Byte), Integer), CType(CType(26, Byte), Integer)))
+        '
+        'DGX
+        '
+        Me.DGX.AllowUserToAddRows = False
+        Me.DGX.AllowUserToDeleteRows = False
+        Me.DGX.AllowUserToOrderColumns = True
+        DataGridViewCellStyle1.BackColor = System.Drawing.Color.FromArgb(CType(CType(194, Byte), Integer), CType(CType(217, Byte), Integer), CType(CType(247, Byte), Integer))
+        Me.DGX.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
+        Me.DGX.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DGX.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.DGX.BackgroundColor = System.Drawing.Color.White
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.DGX.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
+        Me.DGX.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle3.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle3.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle3.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DGX.DefaultCellStyle = DataGridViewCellStyle3
+        Me.DGX.GridColor = System.Drawing.Color.FromArgb(CType(CType(208, Byte), Integer), CType(CType(215, Byte), Integer), CType(CType(229, Byte), Integer))
+        Me.DGX.Location = New System.Drawing.Point(0, 63)
+        Me.DGX.Name = "DGX"
+        Me.DGX.Size = New System.Drawing.Size(421, 383)
+        Me.DGX.TabIndex = 152
+        '
+        'Menu
+        '
+        Me.Menu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddToolStripMenuItem})
+        Me.Menu.Location = New System.Drawing.Point(0, 0)
+        Me.Menu.Name = "Menu"
+        Me.Menu.Size = New System.Drawing.Size(422, 24)
+        Me.Menu.TabIndex = 154
+        Me.Menu.Text = "MenuStrip1"
+        Me.Menu.Visible = False
+        '
+        'AddToolStripMenuItem
+        '
+        Me.AddToolStripMenuItem.Name = "AddToolStripMenuItem"
+        Me.AddToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.Insert
+        Me.AddToolStripMenuItem.Size = New System.Drawing.Size(41, 20)
+        Me.AddToolStripMenuItem.Text = "Add"
+        '
+        'grpSortcut
+        '
+        Me.grpSortcut.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.grpSortcut.Controls.Add(Me.Label7)
+        Me.grpSortcut.Controls.Add(Me.Label9)
+        Me.grpSortcut.Controls.Add(Me.Label10)
+        Me.grpSortcut.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grpSortcut.Location = New System.Drawing.Point(0, 452)
+        Me.grpSortcut.Name = "grpSortcut"
+        Me.grpSortcut.Size = New System.Drawing.Size(287, 65)
+        Me.grpSortcut.TabIndex = 231
+        Me.grpSortcut.TabStop = False
+        Me.grpSortcut.Text = "Sortcuts :"
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.BackColor = System.Drawing.Color.Transparent
+        Me.Label7.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label7.Location = New System.Drawing.Point(153, 18)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(128, 13)
+        Me.Label7.TabIndex = 17
+        Me.Label7.Text = "Double Click : Edit Data"
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.BackColor = System.Drawing.Color.Transparent
+        Me.Label9.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.Location = New System.Drawing.Point(7, 36)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(83, 13)
+        Me.Label9.TabIndex = 15
+        Me.Label9.Text = "Escape : Keluar"
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.BackColor = System.Drawing.Color.Transparent
+        Me.Label10.Font = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label10.Location = New System.Drawing.Point(7, 18)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(118, 13)
+        Me.Label10.TabIndex = 14
+        Me.Label10.Text = "Insert   : Tambah Data"
+        '
+        'List_Transaksi
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.btnClose
+        Me.ClientSize = New System.Drawing.Size(422, 518)
+        Me.Controls.Add(Me.grpSortcut)
+        Me.Controls.Add(Me.Menu)
+        Me.Controls.Add(Me.DGX)
+        Me.Controls.Add(Me.DG)
+        Me.Controls.Add(Me.GroupBox)
+        Me.DoubleBuffered = True
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "List_Transaksi"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.GroupBox.ResumeLayout(False)
+        Me.GroupBox.PerformLayout()
+        CType(Me.DG, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DGX, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Menu.ResumeLayout(False)
+        Me.Menu.PerformLayout()
+        Me.grpSortcut.ResumeLayout(False)
+        Me.grpSortcut.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents dtSampai As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtDari As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents DG As System.Windows.Forms.DataGridView
+    Friend WithEvents btnRefresh As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents btnNew As System.Windows.Forms.Button
+    Friend WithEvents StyleManager As DevComponents.DotNetBar.StyleManager
+    Friend WithEvents DGX As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents Menu As System.Windows.Forms.MenuStrip
+    Friend WithEvents AddToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents grpSortcut As System.Windows.Forms.GroupBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,51 @@
+Partial Class MDI_Parent
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents Hlp As System.Windows.Forms.HelpProvider
+    Friend WithEvents mnuUser As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPerusahaan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnggotaMaster As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LaporanMnu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PenjualanToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PenjualanHeaderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PenjualanDetailToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PenjualanBerdasarkanBarangToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PenjualanPerUserToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PenjualanPerItemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PenjualanBerdasarkanJenisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TopSalesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PembelianToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HeaderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DetailToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PiutangToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HutangToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ReturPenjualanToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReturPembelianToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PenyesuaianToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LRAkibatPerubahanHPPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListCustomersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CustomerDetailToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListSupplierToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SupplierDetailToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents StockToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LaporanAkuntansiMnu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents JurnalUmumToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BukuBesarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LaporanKeuanganToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TransaksiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TransaksiMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPOS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPembelian As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuReturJual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReturPembelian As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,50 @@
+Partial Class MDI_Parent
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents ButtonItem35 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLStock As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLStockKritis As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonPanel5 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents TabLaporanAkuntansi As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents BarLaporanAkuntansi As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnLAJUM As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLAKas As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLABB As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLAKeuangan As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonPanel6 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents BarTools As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents TabTools As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents btnPencarian As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnAccountList As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnAutoJurnal As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnSaldoAwal As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnTutupBuku As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnBatalTutupBuku As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnSetting As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnServerSetting As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnMaintenance As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnAktivasi As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnExit As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLStockKonsinyasi As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents barTransaksiKoperasi As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnSimpananAnggota As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnAnggotaKoperasi As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLKas As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnHelp As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonPanel7 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents BarLaporanKasir As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents btnLKKasHarian As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLKPenjualan As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents TabLaporanKasir As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents PenjualanSumariesMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ButtonItem36 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents HistoryPembatalanTransaksiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ButtonItem37 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents barkasir As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItem38 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents SP As System.IO.Ports.SerialPort
+    Friend WithEvents btnPecahStock As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnExits As System.Windows.Forms.Button
+    Friend WithEvents btnTransfer As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLokasi As DevComponents.DotNetBar.ButtonItem
+End Class
