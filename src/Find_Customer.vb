@@ -255,7 +255,7 @@ Public Class Find_Customer
         End If
     End Sub
 
-    Private Sub txtCariKode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCariKode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCariKode.KeyDown
         If e.KeyCode = Keys.Enter Then
             Call Application.DoEvents()
             Call SELECT_Customer()
@@ -276,7 +276,7 @@ Public Class Find_Customer
         End If
     End Sub
 
-    Private Sub txtCariKode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCariKode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCariKode.TextChanged
         strCari = txtCariKode.Text
         strSQLCustomer = "Select * From Customer Where Kode Like '%' + @Cari + '%' And Kode<>'000' Order By Kode"
 

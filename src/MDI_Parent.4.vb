@@ -116,6 +116,7 @@ Partial Public Class MDI_Parent
         End If
         tabTransaksi.Select()
         CEK_VER()
+        If My.Settings.AutoUpdate = True Then BackgroundWorker.RunWorkerAsync()
         If My.Settings.PD = True Then
             Try
                 Dim Seri1 As Integer

@@ -1,4 +1,3 @@
-Imports System.Windows.Forms.DataGridViewCellStyle
 Imports DevComponents.DotNetBar.Controls
 Imports DevComponents.DotNetBar
 

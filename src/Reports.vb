@@ -296,7 +296,7 @@ Public Class Reports
         End With
         Public_Var.CrTables = Public_Var.cryRpt.Database.Tables
         For Each Public_Var.CrTable In Public_Var.CrTables
-            With Public_Var
+            With New Public_Var
                 .crtableLogoninfo.ConnectionInfo = Public_Var.crConnectionInfo
                 .crtableLogoninfo = .CrTable.LogOnInfo
                 .CrTable.ApplyLogOnInfo(.crtableLogoninfo)
