@@ -1,0 +1,165 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' What every test stands on: the SQL Server stand-in on a free loopback port with an empty data
+''' folder, the program's settings pointed at it, and one UI thread on which the program's forms
+''' are created, driven and closed. Message boxes are answered and recorded, so that none blocks.
+''' </summary>
+Public Module Host
+    Public ReadOnly Property Settings As Apotek.My.MySettings
+        Get
+            Return Apotek.My.MySettings.Default
+        End Get
+    End Property
+    Public ReadOnly Property Forms As Apotek.My.MyProject.MyForms
+        Get
+            Return Apotek.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>The texts of the message boxes shown, in order.</summary>
+    Public Messages As New List(Of String)
+    ''' <summary>Answers for the next message boxes; OK when empty.</summary>
+    Public Answers As New Queue(Of DialogResult)
+    Public Port As Integer
+    Private Server As Process
+    Private DbCount As Integer
+    Private UiContext As Control
+    Private UiReady As New ManualResetEvent(False)
+
+    Public ReadOnly Property Root As String
+        Get
+            Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+            While d IsNot Nothing AndAlso Not File.Exists(Path.Combine(d.FullName, "src", "Apotek.vbproj"))
+                d = d.Parent
+            End While
+            Return d.FullName
+        End Get
+    End Property
+
+    Private Sub StartServer()
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start() : Port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
+        Dim data = Path.Combine(Path.GetTempPath(), "apotek-tests-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(data)
+        Dim dll = Directory.GetFiles(Path.Combine(Root, "stubs", "SqlServer", "bin"), "SqlServer.dll", SearchOption.AllDirectories).First
+        Dim psi As New ProcessStartInfo("dotnet", String.Format("""{0}"" --port {1} --data ""{2}"" --schema ""{3}""", dll, Port, data, Path.Combine(Root, "src", "Database", "Apotek.sql")))
+        psi.UseShellExecute = False
+        Server = Process.Start(psi)
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not Server.HasExited Then Server.Kill()
+        For i = 1 To 300
+            Try
+                Using c As New TcpClient("127.0.0.1", Port)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Thread.Sleep(100)
+            End Try
+        Next
+        Settings.Server = "127.0.0.1"
+        Settings.Port = Port.ToString
+        Settings.TCP = True
+        Settings.FTP = False
+        Settings.Authentication = "SQL Server Authentication"
+    End Sub
+
+    Private Sub StartUi()
+        Dim t As New Thread(Sub()
+                                UiContext = New Control
+                                UiContext.CreateControl()
+                                Dim h = UiContext.Handle
+                                Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
+                                AddHandler tm.Tick, AddressOf AnswerMessageBoxes
+                                tm.Start()
+                                UiReady.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        UiReady.WaitOne()
+    End Sub
+
+    Private Sub AnswerMessageBoxes(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
+                Messages.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Starts the stand-in and the UI thread on first use and gives the program a fresh database.
+    ''' The licence check runs first, as at the program's start.
+    ''' </summary>
+    Public Sub Fresh()
+        If Server Is Nothing Then
+            StartServer()
+            StartUi()
+        End If
+        DbCount += 1
+        Settings.DBName = "T" & Process.GetCurrentProcess.Id & "_" & DbCount
+        UI(Sub()
+               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                   f.Close()
+               Next
+               Forms.SplashScreen.CEK_Aktivasi()
+           End Sub)
+        Messages.Clear()
+        Answers.Clear()
+    End Sub
+
+    ''' <summary>Runs the action on the UI thread and hands back its exception.</summary>
+    Public Sub UI(action As Action)
+        Dim err As Exception = Nothing
+        UiContext.Invoke(Sub()
+                             Try
+                                 action()
+                             Catch ex As Exception
+                                 err = ex
+                             End Try
+                         End Sub)
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+    End Sub
+
+    ''' <summary>Lets the UI thread handle its pending events for a while.</summary>
+    Public Sub Pump(Optional ms As Integer = 200)
+        Dim until = Date.Now.AddMilliseconds(ms)
+        While Date.Now < until
+            UI(Sub() Application.DoEvents())
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>Reads one value from the test database on a connection of its own.</summary>
+    Public Function Scalar(sql As String, ParamArray args() As Object) As Object
+        Using c As New SqlConnection(String.Format("Data Source=127.0.0.1,{0};Network library=DBMSSOCN;Initial Catalog={1};User ID=sa;Password=x;Pooling=False", Port, Settings.DBName))
+            c.Open()
+            Using cmd As New SqlCommand(sql, c)
+                For i = 0 To args.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, args(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>Runs a statement on the test database (setting up data a test starts from).</summary>
+    Public Sub Exec(sql As String, ParamArray args() As Object)
+        Using c As New SqlConnection(String.Format("Data Source=127.0.0.1,{0};Network library=DBMSSOCN;Initial Catalog={1};User ID=sa;Password=x;Pooling=False", Port, Settings.DBName))
+            c.Open()
+            Using cmd As New SqlCommand(sql, c)
+                For i = 0 To args.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, args(i))
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+End Module

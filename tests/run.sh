@@ -1,0 +1,22 @@
+#!/usr/bin/env bash
+# Builds the program, its stand-ins and the tests, then runs the tests under Mono and Xvfb.
+# Prints a closing line "N passed, N failed" and exits non-zero when a test fails.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+export MONO_IOMAP=all LANG=en_US.UTF-8 DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
+dotnet build stubs/SqlServer/SqlServer.vbproj -c Release -o stubs/SqlServer/bin -nologo -v q
+dotnet build tests/Apotek.Tests/Apotek.Tests.vbproj -nologo -v q
+out=tests/Apotek.Tests/bin/Debug
+runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
+mkdir -p tests/results
+# A private home keeps the program's saved settings of one run from the next.
+export HOME=$(mktemp -d)
+status=0
+xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/Apotek.Tests.dll" -noappdomain -parallel none \
+  -xml tests/results/results.xml "$@" || status=$?
+python3 - <<'PY'
+import xml.etree.ElementTree as ET
+a = ET.parse('tests/results/results.xml').getroot().find('assembly')
+print('%s passed, %s failed' % (a.get('passed'), int(a.get('failed')) + int(a.get('errors', 0))))
+PY
+exit $status
