@@ -26,9 +26,9 @@ Public Class DB_Attach
         Else
             If chkOnline.Checked = True Then
                 If My.Settings.Authentication = "SQL Server Authentication" Then
-                    strCon = "Data Source=" & "" & cmbServer.Text & "" & "," & "" & txtPort.Text & "" & ";Network library=DBMSSOCN;" & "" & "Initial Catalog=" & "" & My.Settings.DBName & "" & ";User ID=" & "" & txtUserID.Text & "" & ";Password=" & "" & txtPassword.Text & "" & ";"
+                    strCon = "Data Source=tcp:" & "" & cmbServer.Text & "" & "," & "" & txtPort.Text & "" & ";" & "" & "Initial Catalog=" & "" & My.Settings.DBName & "" & ";User ID=" & "" & txtUserID.Text & "" & ";Password=" & "" & txtPassword.Text & "" & ";"
                 Else
-                    strCon = "Data Source=" & "" & cmbServer.Text & "" & "," & "" & txtPort.Text & "" & ";Network library=DBMSSOCN;" & "" & "Initial Catalog=" & "" & My.Settings.DBName & "" & ";Integrated Security=True;"
+                    strCon = "Data Source=tcp:" & "" & cmbServer.Text & "" & "," & "" & txtPort.Text & "" & ";" & "" & "Initial Catalog=" & "" & My.Settings.DBName & "" & ";Integrated Security=True;"
                 End If
             Else
                 If cmbAuthentication.Text = "SQL Server Authentication" Then

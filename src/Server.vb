@@ -20,7 +20,7 @@ Public Class Server
     Public Function CEK_Server() As Boolean
         Dim strCon As String
         If chkOnline.Checked = True Then
-            strCon = "Data Source=" & cmbServer.Text & "," & txtPort.Text & ";Network library=DBMSSOCN;Initial Catalog=" & txtDBName.Text
+            strCon = "Data Source=tcp:" & cmbServer.Text & "," & txtPort.Text & ";Initial Catalog=" & txtDBName.Text
         Else
             strCon = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & txtDBName.Text
         End If

@@ -52,7 +52,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute()> _
-        <Global.System.Configuration.DefaultSettingValueAttribute("GUDANG")> _
+        <Global.System.Configuration.DefaultSettingValueAttribute("Gudang")> _
         Public Property Location() As String
             Get
                 Return CType(Me("Location"), String)
@@ -107,7 +107,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute()> _
-        <Global.System.Configuration.DefaultSettingValueAttribute("99")> _
+        <Global.System.Configuration.DefaultSettingValueAttribute("1000")> _
         Public Property Jasa() As String
             Get
                 Return CType(Me("Jasa"), String)
@@ -470,7 +470,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute()> _
-        <Global.System.Configuration.DefaultSettingValueAttribute("1-1100")> _
+        <Global.System.Configuration.DefaultSettingValueAttribute("1101")> _
         Public Property Kas() As String
             Get
                 Return CType(Me("Kas"), String)
@@ -547,7 +547,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute()> _
-        <Global.System.Configuration.DefaultSettingValueAttribute("Data Source=127.0.0.1,1;Network library=DBMSSOCN;Initial Catalog=Online;User ID=sa;Password=Apotek;Connect Timeout=5;")> _
+        <Global.System.Configuration.DefaultSettingValueAttribute("Data Source=tcp:127.0.0.1,1;Initial Catalog=Online;User ID=sa;Password=Apotek;Connect Timeout=5;")> _
         Public Property Web_Conn() As String
             Get
                 Return CType(Me("Web_Conn"), String)

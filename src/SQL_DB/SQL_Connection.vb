@@ -24,10 +24,11 @@ Public Class SQL_Connection
                     ' Only this exact text selects a SQL login. Any other value, including an
                     ' empty one, uses Windows login.
                     If My.Settings.Authentication = "SQL Server Authentication" Then
-                        ' DBMSSOCN forces TCP/IP, and the port follows the server after a comma.
-                        Conn_String = "Data Source=" & My.Settings.Server & "," & My.Settings.Port & ";Network library=DBMSSOCN;Initial Catalog=" & My.Settings.DBName & ";User ID=" & My.Settings.UserID & ";Password=" & My.Settings.Password & ";"
+                        ' The tcp: prefix forces TCP/IP (the DBMSSOCN network library keyword is not
+                        ' accepted by Mono's client), and the port follows the server after a comma.
+                        Conn_String = "Data Source=tcp:" & My.Settings.Server & "," & My.Settings.Port & ";Initial Catalog=" & My.Settings.DBName & ";User ID=" & My.Settings.UserID & ";Password=" & My.Settings.Password & ";"
                     Else
-                        Conn_String = "Data Source=" & My.Settings.Server & "," & My.Settings.Port & ";Network library=DBMSSOCN;Initial Catalog=" & My.Settings.DBName & ";Integrated Security=True;"
+                        Conn_String = "Data Source=tcp:" & My.Settings.Server & "," & My.Settings.Port & ";Initial Catalog=" & My.Settings.DBName & ";Integrated Security=True;"
                     End If
                 Else
                     If My.Settings.Authentication = "SQL Server Authentication" Then

@@ -10,7 +10,7 @@ Imports System.Threading
 ''' folder, the program's settings pointed at it, and one UI thread on which the program's forms
 ''' are created, driven and closed. Message boxes are answered and recorded, so that none blocks.
 ''' </summary>
-Public Module Host
+Friend Module Host
     Public ReadOnly Property Settings As Apotek.My.MySettings
         Get
             Return Apotek.My.MySettings.Default
@@ -34,7 +34,7 @@ Public Module Host
 
     Public ReadOnly Property Root As String
         Get
-            Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+            Dim d = New DirectoryInfo(Path.GetDirectoryName(GetType(Host).Assembly.Location))
             While d IsNot Nothing AndAlso Not File.Exists(Path.Combine(d.FullName, "src", "Apotek.vbproj"))
                 d = d.Parent
             End While
@@ -106,14 +106,54 @@ Public Module Host
         DbCount += 1
         Settings.DBName = "T" & Process.GetCurrentProcess.Id & "_" & DbCount
         UI(Sub()
+               ' Closing MDI_Parent ends the program (End), so the main window is disposed instead.
                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                   f.Close()
+                   If f.Name = "MDI_Parent" Then f.Dispose() Else f.Close()
                Next
                Forms.SplashScreen.CEK_Aktivasi()
            End Sub)
         Messages.Clear()
         Answers.Clear()
     End Sub
+
+    ''' <summary>Starts the program as a user does: the splash, then Login with these credentials.</summary>
+    Public Sub LogIn(Optional user As String = "Admin", Optional password As String = "admin")
+        UI(Sub() Forms.SplashScreen.Show())
+        For i = 1 To 100
+            Pump(100)
+            Dim shown As Boolean
+            UI(Sub() shown = Forms.Login.Visible)
+            If shown Then Exit For
+        Next
+        UI(Sub()
+               Forms.Login.txtUser.Text = user
+               Forms.Login.txtPassword.Text = password
+               Forms.Login.btnLogin.PerformClick()
+           End Sub)
+        Pump()
+    End Sub
+
+    ''' <summary>Clicks a ribbon tab, then the ribbon button with that text, as a user does.</summary>
+    Public Sub ClickRibbon(tab As String, button As String)
+        UI(Sub()
+               Dim all = Controls(Forms.MDI_Parent.ribbonControl).OfType(Of Button).ToList
+               all.First(Function(b) b.Text = tab).PerformClick()
+               Application.DoEvents()
+               all.First(Function(b) b.Text = button AndAlso b.Visible).PerformClick()
+           End Sub)
+        Pump()
+    End Sub
+
+    Public Function Controls(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Controls(c)))
+    End Function
+
+    ''' <summary>The open form of that name (the program's default instances are shown by name).</summary>
+    Public Function OpenForm(name As String) As Form
+        Dim found As Form = Nothing
+        UI(Sub() found = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = name AndAlso f.Visible))
+        Return found
+    End Function
 
     ''' <summary>Runs the action on the UI thread and hands back its exception.</summary>
     Public Sub UI(action As Action)
@@ -139,7 +179,7 @@ Public Module Host
 
     ''' <summary>Reads one value from the test database on a connection of its own.</summary>
     Public Function Scalar(sql As String, ParamArray args() As Object) As Object
-        Using c As New SqlConnection(String.Format("Data Source=127.0.0.1,{0};Network library=DBMSSOCN;Initial Catalog={1};User ID=sa;Password=x;Pooling=False", Port, Settings.DBName))
+        Using c As New SqlConnection(String.Format("Data Source=tcp:127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x;Pooling=False", Port, Settings.DBName))
             c.Open()
             Using cmd As New SqlCommand(sql, c)
                 For i = 0 To args.Length - 1
@@ -152,7 +192,7 @@ Public Module Host
 
     ''' <summary>Runs a statement on the test database (setting up data a test starts from).</summary>
     Public Sub Exec(sql As String, ParamArray args() As Object)
-        Using c As New SqlConnection(String.Format("Data Source=127.0.0.1,{0};Network library=DBMSSOCN;Initial Catalog={1};User ID=sa;Password=x;Pooling=False", Port, Settings.DBName))
+        Using c As New SqlConnection(String.Format("Data Source=tcp:127.0.0.1,{0};Initial Catalog={1};User ID=sa;Password=x;Pooling=False", Port, Settings.DBName))
             c.Open()
             Using cmd As New SqlCommand(sql, c)
                 For i = 0 To args.Length - 1

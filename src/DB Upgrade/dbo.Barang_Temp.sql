@@ -1,0 +1,20 @@
+CREATE TABLE Barang_Temp (
+    Kode nvarchar(50),
+    Nama nvarchar(255),
+    Jenis int,
+    Satuan nvarchar(50),
+    Satuan_G nvarchar(50),
+    HPP money,
+    Harga_G money,
+    Harga money,
+    Stock_A decimal(18,2),
+    Disc decimal(18,2),
+    Status bit,
+    Stock_Minimum decimal(18,2),
+    Consignor nvarchar(50),
+    Stocked bit,
+    BKP bit,
+    Gambar nvarchar(255),
+    Indikasi nvarchar(255),
+    Harga_GS money
+)
