@@ -244,7 +244,7 @@ Public Class Anggota_Simpanan_List
         Tahun = Format(Date.Today, "yyyy")
         ' This builds month/day/year text for day 1 of the current month. How the picker reads it
         ' depends on the current culture's date order.
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = Date.Today
         btnRefresh.PerformClick()
     End Sub

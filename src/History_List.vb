@@ -225,7 +225,7 @@ Public Class History_List
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
         ' The range starts on day 1 of the current month. The string is built month first.
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = Date.Today
         ' Must follow SELECT_Kasir, since the refresh reads cboKasir.Text to pick the query.
         btnRefresh.PerformClick()

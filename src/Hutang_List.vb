@@ -320,7 +320,7 @@ Public Class Hutang_List
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
         ' The period starts on the first day of the current month, built as month/01/year text.
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = System.DateTime.Today
 
 

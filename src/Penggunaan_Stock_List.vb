@@ -327,7 +327,7 @@ Public Class Penggunaan_Stock_List
         Tahun = Format(Date.Today, "yyyy")
         ' Builds the first day of the current month in month/day/year order, so it relies on the
         ' picker reading the month first.
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = Date.Today
 
         ' Loads the default range as soon as the form opens.

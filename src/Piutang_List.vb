@@ -317,7 +317,7 @@ Public Class Piutang_List
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
         ' The default range runs from the first of the current month through today.
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = Date.Today
         btnRefresh.PerformClick()
     End Sub

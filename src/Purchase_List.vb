@@ -360,7 +360,7 @@ Public Class Purchase_List
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
         ' Starts the range at day 01 of the current month, built as text with the month first.
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = Date.Today
         ' Loads the grid as soon as the form opens.
         btnRefresh.PerformClick()

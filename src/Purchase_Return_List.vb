@@ -310,7 +310,7 @@ Public Class Purchase_Return_List
         Tahun = Format(Date.Today, "yyyy")
         ' Sets the start date to the first day of the current month. The text is parsed in the
         ' current culture's date order.
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = Date.Today
 
         ' Loads the list as soon as the form opens.

@@ -282,7 +282,7 @@ Public Class Sales_Return_List
         ' loaded straight away.
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = Date.Today
         btnRefresh.PerformClick()
     End Sub

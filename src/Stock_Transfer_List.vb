@@ -138,7 +138,7 @@ Public Class Stock_Transfer_List
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
         ' Builds month/01/year text, so the period starts on the 1st of the current month.
-        dtDari.Text = "" & Bulan & "/01/ " & Tahun & ""
+        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
         dtSampai.Text = Date.Today
 
         ' Loads the list once the period pickers are set, so the form opens already filled.
