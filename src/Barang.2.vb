@@ -38,7 +38,7 @@ Partial Public Class Barang
     ''' their margins.
     ''' </summary>
     Dim Source2 As String
-    Private Sub txtHarga_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHarga_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHarga.KeyPress
         ' Only digits, the dot and backspace (code 8) get through. A comma cannot be typed, so
         ' group separators come only from Format. Pasted text is not filtered.
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
@@ -46,31 +46,31 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtHarga_G_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHarga_G_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHarga_G.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
     End Sub
 
-    Private Sub txtDisc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDisc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDisc.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
     End Sub
 
-    Private Sub txtStock_A_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtStock_A_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtStock_A.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
     End Sub
 
-    Private Sub txtMinimum_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtMinimum_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMinimum.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
     End Sub
 
-    Private Sub btnAllBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAllBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAllBarcode.Click
         With Barcode
             .MdiParent = MDI_Parent
             .BarcodeStatus = "All"
@@ -79,7 +79,7 @@ Partial Public Class Barang
         End With
     End Sub
 
-    Private Sub btnCari_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCari_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCari.Click
         With Find_Barang
             .Status = "Barang"
             .Show()
@@ -87,7 +87,7 @@ Partial Public Class Barang
         End With
     End Sub
 
-    Private Sub btnRemoveDuplicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRemoveDuplicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveDuplicate.Click
         Msg = MsgBox("Proses Ini Akan Membutuhkan Sedikit Waktu. Anda Yakin Akan Menjalankan Perintah Ini?", MsgBoxStyle.YesNo)
         ' 6 is MsgBoxResult.Yes.
         If Msg = 6 Then
@@ -147,16 +147,16 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub cboLocation_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboLocation_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboLocation.SelectedIndexChanged
         CEK_Stock_Awal()
         txtStock_A.Select()
     End Sub
     
-    Private Sub btnUpdateStock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUpdateStock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateStock.Click
         UPDATE_Stock_Awal()
     End Sub
 
-    Private Sub btnBaru_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBaru_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBaru.Click
         FIRST_LOAD()
         txtKodeBrg.Enabled = True
         CLEAR_TEXT()
@@ -168,7 +168,7 @@ Partial Public Class Barang
         btnCari.PerformClick()
     End Sub
 
-    Private Sub btnDeleted_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDeleted_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleted.Click
         With Barang_Deleted
             .MdiParent = MDI_Parent
             .Show()
@@ -176,7 +176,7 @@ Partial Public Class Barang
         End With
     End Sub
 
-    Private Sub chkStocked_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkStocked_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkStocked.CheckedChanged
         ' With no category chosen, there is nothing to compare against the services category.
         If txtKodeJenis.Text = "" Then Exit Sub
         ' Items of the category set in My.Settings.Jasa are services and cannot carry stock.
@@ -186,19 +186,19 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtStock_A_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtStock_A_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtStock_A.KeyDown
         If e.KeyCode = Keys.Enter Then
             btnSimpan.Select()
         End If
     End Sub
 
-    Private Sub txtStock_A_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtStock_A_KeyPress1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtStock_A.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
     End Sub
 
-    Private Sub AmbilGambarBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AmbilGambarBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AmbilGambarBtn.Click
         OFDAmbil_Gambar.Filter = "Image File (*.jpg;*.jpeg;*.bmp;*.png)|*.jpg;*.jpeg;*.bmp;*.png"
         OFDAmbil_Gambar.RestoreDirectory = True
         OFDAmbil_Gambar.ShowDialog()
@@ -213,14 +213,14 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub HapusGambarBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HapusGambarBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HapusGambarBtn.Click
         ' Shows the default picture instead of clearing the box. The label keeps a path either
         ' way.
         LblLokasiGambar.Text = "" & Application.StartupPath & "\Gambar\Gambar.png"
         PicGambar.ImageLocation = LblLokasiGambar.Text
     End Sub
 
-    Private Sub btnJenis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnJenis_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnJenis.Click
         With Jenis
             .Status = "Input Jenis"
             .MdiParent = MDI_Parent
@@ -241,7 +241,7 @@ Partial Public Class Barang
     ''' txtHPPIncl fires its TextChanged, which would recompute txtHPP in turn. With PPN_Val at 1.1,
     ''' 10,000 becomes 11,000. The "###,##0" format rounds to whole units and adds group separators.
     ''' </summary>
-    Private Sub txtHPP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtHPP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHPP.TextChanged
         If Source = "HPP Incl" Then Exit Sub
         If txtHPP.Text = "" Then
             txtHPPIncl.Text = Format(0, "###,##0")
@@ -256,7 +256,7 @@ Partial Public Class Barang
     ''' 10,000. PPN_Val must be nonzero. Dividing by zero gives Infinity, and CDec cannot convert
     ''' that.
     ''' </summary>
-    Private Sub txtHPPIncl_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtHPPIncl_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHPPIncl.TextChanged
         If Source = "HPP" Then Exit Sub
         If txtHPPIncl.Text = "" Then
             txtHPP.Text = Format(0, "###,##0")
@@ -265,21 +265,21 @@ Partial Public Class Barang
             txtHPP.Text = Format(CDec(Temp), "###,##0")
         End If
     End Sub
-    Private Sub txtHPP_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHPP_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHPP.GotFocus
         Source = "HPP"
     End Sub
 
-    Private Sub txtHPPIncl_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHPPIncl_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHPPIncl.GotFocus
         Source = "HPP Incl"
     End Sub
 
-    Private Sub txtIndikasi_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtIndikasi_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtIndikasi.KeyDown
         If e.KeyCode = Keys.Enter And txtIndikasi.Text <> "" Then
             txtKodeJenis.Select()
         End If
     End Sub
 
-    Private Sub ExportToExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportToExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToExcelToolStripMenuItem.Click
         ExportFileDialog.FileName = "Exported.xls"
         If ExportFileDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             If My.Computer.FileSystem.FileExists("" & ExportFileDialog.FileName & "") Then
@@ -306,7 +306,7 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub ExportToCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportToCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToCSVToolStripMenuItem.Click
         Dim cmd As New SqlCommand
         With cmd
             .Connection = SQL_Conn.Open
@@ -362,19 +362,19 @@ Partial Public Class Barang
         sw.Close()
     End Sub
 
-    Private Sub btnImport_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btnImport_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnImport.MouseClick
         ' Shows the import menu where the mouse was clicked, positioned relative to btnExport.
         ContextMenuImport.Show(btnExport, e.Location)
     End Sub
 
-    Private Sub ImportFromExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ImportFromExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportFromExcelToolStripMenuItem.Click
         With Dialog_Import
             .Methode = "Excel"
             .ShowDialog()
         End With
     End Sub
 
-    Private Sub ImportFromCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ImportFromCSVToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportFromCSVToolStripMenuItem.Click
         With Dialog_Import
             .Methode = "CSV"
             .ShowDialog()
@@ -385,7 +385,7 @@ Partial Public Class Barang
     ''' Runs the CSV export and then the Excel export. Each dialog can be cancelled without skipping
     ''' the other.
     ''' </summary>
-    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
         Dim cmd As New SqlCommand
         With cmd
             .Connection = SQL_Conn.Open
@@ -427,7 +427,7 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtHarga_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHarga_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga.GotFocus
         Source2 = "Harga"
     End Sub
 
@@ -435,7 +435,7 @@ Partial Public Class Barang
     ''' Margin over cost in percent: ((Harga - HPP) / HPP) * 100. HPP 10,000 and Harga 12,500 give
     ''' "25.00". A cost of zero or less sets the margin to 0 rather than dividing by it.
     ''' </summary>
-    Private Sub txtHarga_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtHarga_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
         If Source2 = "Harga" Or Source2 = "Cek" Then
             If CDbl(txtHPP.Text) <= 0 Then
                 txtMarginH.Text = 0
@@ -449,11 +449,11 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtMarginH_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtMarginH_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMarginH.GotFocus
         Source2 = "MarginH"
     End Sub
 
-    Private Sub txtMarginH_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtMarginH_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMarginH.KeyDown
         If e.KeyCode = Keys.Enter And txtMarginH.Text <> "" Then
             txtMarginHG.Select()
         ElseIf e.KeyCode = Keys.Left Then
@@ -461,7 +461,7 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtMarginH_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtMarginH_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMarginH.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
@@ -472,7 +472,7 @@ Partial Public Class Barang
     ''' only while the margin box has focus. txtHarga_TextChanged then sees Source2 = "MarginH" and
     ''' does not write the margin back.
     ''' </summary>
-    Private Sub txtMarginH_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtMarginH_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMarginH.TextChanged
         If Source2 <> "MarginH" Then Exit Sub
         If CDbl(txtHPP.Text) <= 0 Then
             Exit Sub
@@ -487,14 +487,14 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtHarga_G_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHarga_G_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga_G.GotFocus
         Source2 = "Harga_G"
     End Sub
 
     ''' <summary>
     ''' Same margin rule as txtHarga_TextChanged, for the Harga_G price and txtMarginHG.
     ''' </summary>
-    Private Sub txtHarga_G_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtHarga_G_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHarga_G.TextChanged
         If Source2 = "Harga_G" Or Source2 = "Cek" Then
             If CDbl(txtHPP.Text) <= 0 Then
                 txtMarginHG.Text = 0
@@ -508,11 +508,11 @@ Partial Public Class Barang
         End If
     End Sub
     
-    Private Sub txtMarginHG_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtMarginHG_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMarginHG.GotFocus
         Source2 = "MarginHG"
     End Sub
     
-    Private Sub txtMarginHG_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtMarginHG_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMarginHG.KeyDown
         If e.KeyCode = Keys.Enter And txtMarginHG.Text <> "" Then
             txtMarginHGS.Select()
         ElseIf e.KeyCode = Keys.Left Then
@@ -520,7 +520,7 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtMarginHG_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtMarginHG_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMarginHG.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
@@ -529,7 +529,7 @@ Partial Public Class Barang
     ''' <summary>
     ''' Same price-from-margin rule as txtMarginH_TextChanged, for txtHarga_G.
     ''' </summary>
-    Private Sub txtMarginHG_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtMarginHG_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMarginHG.TextChanged
         If Source2 <> "MarginHG" Then Exit Sub
         If CDbl(txtHPP.Text) <= 0 Then
             Exit Sub
@@ -544,7 +544,7 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtHarga_GS_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHarga_GS_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga_GS.GotFocus
         Source2 = "Harga_GS"
     End Sub
 End Class

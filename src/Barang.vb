@@ -47,13 +47,13 @@ Partial Public Class Barang
             SQL_Conn.Close()
         End Try
     End Sub
-    Private Sub txtNama_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtNama_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNama.KeyDown
         ' Enter only moves on once a name is filled in.
         If e.KeyCode = Keys.Enter And txtNama.Text <> "" Then
             txtIndikasi.Select()
         End If
     End Sub
-    Private Sub txtKodeJenis_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtKodeJenis_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtKodeJenis.KeyDown
         If e.KeyCode = Keys.Enter Then
             Call CEK_Jenis()
         End If
@@ -80,7 +80,7 @@ Partial Public Class Barang
             End With
         End If
     End Sub
-    Private Sub txtSatuan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSatuan_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSatuan.KeyDown
         If e.KeyCode = Keys.Enter And txtSatuan.Text <> "" Then
             ' An empty wholesale unit becomes 0, which the price step treats as "no wholesale
             ' unit".
@@ -90,7 +90,7 @@ Partial Public Class Barang
             txtSatuan_G.Select()
         End If
     End Sub
-    Private Sub txtSatuan_G_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSatuan_G_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSatuan_G.KeyDown
         If e.KeyCode = Keys.Enter And txtSatuan_G.Text <> "" Then
             ' When the cost field is disabled, entry skips straight to the price.
             If txtHPP.Enabled = True Then
@@ -100,7 +100,7 @@ Partial Public Class Barang
             End If
         End If
     End Sub
-    Private Sub txtHPP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtHPP_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHPP.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtHPP.Text = "" Then
                 txtHPP.Text = 0
@@ -121,7 +121,7 @@ Partial Public Class Barang
             txtHarga.Select()
         End If
     End Sub
-    Private Sub txtHPPIncl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtHPPIncl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHPPIncl.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtHPPIncl.Text = "" Then
                 txtHPPIncl.Text = 0
@@ -142,7 +142,7 @@ Partial Public Class Barang
             txtHarga.Select()
         End If
     End Sub
-    Private Sub txtHarga_G_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtHarga_G_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHarga_G.KeyDown
         If e.KeyCode = Keys.Enter And txtHarga_G.Text <> "" Then
             ' An empty or zero special wholesale price defaults to the wholesale price.
             If txtHarga_GS.Text = "" Or txtHarga_GS.Text = "0" Then
@@ -154,7 +154,7 @@ Partial Public Class Barang
             txtMarginHG.Select()
         End If
     End Sub
-    Private Sub txtHarga_GS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtHarga_GS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHarga_GS.KeyDown
         If e.KeyCode = Keys.Enter And txtHarga_GS.Text <> "" Then
             txtHarga_GS.Text = Format(CDec(txtHarga_GS.Text), "###,##0")
 
@@ -167,7 +167,7 @@ Partial Public Class Barang
             txtMarginHGS.Select()
         End If
     End Sub
-    Private Sub txtHarga_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtHarga_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHarga.KeyDown
         If e.KeyCode = Keys.Enter And txtHarga.Text <> "" Then
             txtHarga.Text = Format(CDec(txtHarga.Text), "###,##0")
             ' A wholesale unit of 0 means there is no wholesale pack, so the wholesale price
@@ -190,7 +190,7 @@ Partial Public Class Barang
             txtMarginH.Select()
         End If
     End Sub
-    Private Sub txtDisc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDisc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDisc.KeyDown
         If e.KeyCode = Keys.Enter And txtDisc.Text <> "" Then
             If txtMinimum.Text = "" Then
                 txtMinimum.Text = 0
@@ -198,7 +198,7 @@ Partial Public Class Barang
             txtMinimum.Select()
         End If
     End Sub
-    Private Sub txtKodeBaru_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtKodeBaru_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtKodeBaru.KeyDown
         If e.KeyCode = Keys.Enter Then
             Dim cmdCEK As SqlCommand
             ' The uniqueness lookup runs only when the new code differs from the current one;
@@ -225,7 +225,7 @@ Partial Public Class Barang
             End If
         End If
     End Sub
-    Private Sub txtMinimum_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtMinimum_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMinimum.KeyDown
         If e.KeyCode = Keys.Enter And txtMinimum.Text <> "" Then
             If txtMinimum.Text = "" Then
                 txtMinimum.Text = 0
@@ -233,7 +233,7 @@ Partial Public Class Barang
             txtConsignor.Select()
         End If
     End Sub
-    Private Sub txtConsignor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtConsignor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtConsignor.KeyDown
         If e.KeyCode = Keys.Enter And txtConsignor.Text <> "" Then
             Call CEK_Consignor()
         ElseIf e.KeyCode = Keys.Enter And txtConsignor.Text = "" Then
@@ -255,7 +255,7 @@ Partial Public Class Barang
             End With
         End If
     End Sub
-    Private Sub Input_Barang_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Input_Barang_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The form is shrunk to fit inside the MDI parent, leaving room for the ribbon, the status
         ' strip and a 30-pixel margin.
         If Me.Size.Height > (MDI_Parent.Height - MDI_Parent.ribbonControl.Height - MDI_Parent.StatusStrip.Height - 30) Then
@@ -360,7 +360,7 @@ Partial Public Class Barang
         ' On single-location setups the location combo is locked to the configured location.
         If My.Settings.MultiLocation = False Then cboLocation.Enabled = False
     End Sub
-    Private Sub txtKodeBrg_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtKodeBrg_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtKodeBrg.KeyDown
         If e.KeyCode = Keys.Enter Then
             If txtKodeBrg.Text = "" Then Exit Sub
             Call CEK_Barang()
@@ -371,11 +371,11 @@ Partial Public Class Barang
     ''' <summary>
     ''' Cancel clears every field and then restores the first-load state.
     ''' </summary>
-    Private Sub btnBatal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBatal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBatal.Click
         Call CLEAR_TEXT()
         Call FIRST_LOAD()
     End Sub
-    Private Sub btnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSimpan.Click
         Call CEK_Textbox()
         ' CEK_Textbox sets Status_Textbox; nothing is written unless it is "OK".
         If Status_Textbox = "OK" Then
@@ -426,7 +426,7 @@ Partial Public Class Barang
             MsgBox("Tidak Bisa Menyimpan. Data yang anda masukkan tidak lengkap. Mohon Periksa kembali.", MsgBoxStyle.Critical)
         End If
     End Sub
-    Private Sub btnChange_Code_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnChange_Code_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChange_Code.Click
         ' Kode_Awal is captured before a new code is typed, so the update can still find the row
         ' under its old key.
         Kode_Awal = txtKodeBrg.Text
@@ -434,10 +434,10 @@ Partial Public Class Barang
         txtKodeBaru.Visible = True
         txtKodeBaru.Select()
     End Sub
-    Private Sub btnTutup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTutup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTutup.Click
         Me.Close()
     End Sub
-    Private Sub btnHapus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnHapus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHapus.Click
         ' Each check sets one Relation value. A non-zero value from any of the six blocks the
         ' delete, so only items with no sales, purchases, returns, stock adjustments or HPP
         ' changes are removed.
@@ -461,7 +461,7 @@ Partial Public Class Barang
             MsgBox("Data Tidak Dapat Dihapus. Barang dengan Kode " & txtKodeBrg.Text & " " & txtNama.Text & ". Masih terkait Dengan Transaksi Lain. Untuk menonaktifkan Barang ini, Mohon Hilangkan Tanda Centang pada Status Aktif", MsgBoxStyle.Critical)
         End If
     End Sub
-    Private Sub btnHPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnHPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHPP.Click
         With LR_By_HPP
             .MdiParent = MDI_Parent
             .Status_LR_HPP = "Input Barang"
@@ -471,7 +471,7 @@ Partial Public Class Barang
             .CEK_Stock()
         End With
     End Sub
-    Private Sub btnBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBarcode.Click
         ' An empty selection falls back to 5, the same default set on load.
         If cboBarcode.Text = "" Then cboBarcode.Text = 5
         ' A code longer than 8 characters only triggers a warning; the barcode screen still opens.
@@ -486,19 +486,19 @@ Partial Public Class Barang
             .Focus()
         End With
     End Sub
-    Private Sub txtKodeJenis_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtKodeJenis_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtKodeJenis.KeyPress
         ' Only digits, the decimal point and backspace (code 8) pass through; every other key is
         ' swallowed.
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
     End Sub
-    Private Sub txtSatuan_G_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtSatuan_G_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSatuan_G.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If
     End Sub
-    Private Sub txtHPP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHPP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHPP.KeyPress
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then
             e.KeyChar = ""
         End If

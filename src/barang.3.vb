@@ -5,7 +5,7 @@ Partial Public Class Barang
     Friend WithEvents txtDisc As System.Windows.Forms.TextBox
     Friend WithEvents txtHarga_GS As System.Windows.Forms.TextBox
 
-    Private Sub txtHarga_GS_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtHarga_GS_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHarga_GS.TextChanged
         If Source2 = "Harga_GS" Or Source2 = "Cek" Then
             ' A cost of zero or less would divide by zero below.
             If txtHPP.Text <= 0 Then
@@ -25,11 +25,11 @@ Partial Public Class Barang
 
     End Sub
 
-    Private Sub txtMarginHGS_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtMarginHGS_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMarginHGS.GotFocus
         Source2 = "MarginHGS"
     End Sub
 
-    Private Sub txtMarginHGS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtMarginHGS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMarginHGS.KeyDown
         If e.KeyCode = 13 And txtMarginHGS.Text <> "" Then
             If txtDisc.Text = "" Then txtDisc.Text = 0
             txtDisc.Select()
@@ -38,12 +38,12 @@ Partial Public Class Barang
         End If
     End Sub
 
-    Private Sub txtMarginHGS_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtMarginHGS_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMarginHGS.KeyPress
         ' Only digits, the dot and Backspace (code 8) are accepted.
         If InStr("0123456789.", e.KeyChar) = 0 And Asc(e.KeyChar) <> 8 Then e.KeyChar = ""
     End Sub
 
-    Private Sub txtMarginHGS_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtMarginHGS_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMarginHGS.TextChanged
         ' Only the field that last had focus drives recalculation, so the margin and price
         ' handlers do not keep rewriting each other.
         If Source2 <> "MarginHGS" Then Exit Sub

@@ -250,7 +250,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute()> _
-        <Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        <Global.System.Configuration.DefaultSettingValueAttribute("1.2")> _
         Public Property Ratio_HJ() As Double
             Get
                 Return CType(Me("Ratio_HJ"), Double)
@@ -305,7 +305,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute()> _
-        <Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        <Global.System.Configuration.DefaultSettingValueAttribute("1.1")> _
         Public Property Ratio_HG() As Double
             Get
                 Return CType(Me("Ratio_HG"), Double)
