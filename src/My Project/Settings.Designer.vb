@@ -675,6 +675,17 @@ Namespace My
                 Me("Expired") = value
             End Set
         End Property
+
+        ''' <summary>
+        ''' Mono's settings provider writes a setting that was never read as empty; reading each
+        ''' one first keeps its value.
+        ''' </summary>
+        Public Overrides Sub Save()
+            For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
+                Dim value As Object = Me(p.Name)
+            Next
+            MyBase.Save()
+        End Sub
     End Class
 End Namespace
 

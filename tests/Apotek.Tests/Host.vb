@@ -155,6 +155,18 @@ Friend Module Host
         Return found
     End Function
 
+    ''' <summary>Presses a key in a control, as a user's key press reaches its KeyDown handlers.</summary>
+    Public Sub Press(c As Control, key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(key)})
+    End Sub
+
+    ''' <summary>Types one character into a control; returns the character its KeyPress handlers let through.</summary>
+    Public Function Type(c As Control, ch As Char) As Char
+        Dim e As New KeyPressEventArgs(ch)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
+        Return If(e.Handled, ChrW(0), e.KeyChar)
+    End Function
+
     ''' <summary>Runs the action on the UI thread and hands back its exception.</summary>
     Public Sub UI(action As Action)
         Dim err As Exception = Nothing
