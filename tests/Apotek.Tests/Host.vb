@@ -34,6 +34,7 @@ Friend Module Host
 
     Public ReadOnly Property Root As String
         Get
+            If Environment.GetEnvironmentVariable("APOTEK_ROOT") IsNot Nothing Then Return Environment.GetEnvironmentVariable("APOTEK_ROOT")
             Dim d = New DirectoryInfo(Path.GetDirectoryName(GetType(Host).Assembly.Location))
             While d IsNot Nothing AndAlso Not File.Exists(Path.Combine(d.FullName, "src", "Apotek.vbproj"))
                 d = d.Parent
@@ -47,7 +48,7 @@ Friend Module Host
         l.Start() : Port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
         Dim data = Path.Combine(Path.GetTempPath(), "apotek-tests-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(data)
-        Dim dll = Directory.GetFiles(Path.Combine(Root, "stubs", "SqlServer", "bin"), "SqlServer.dll", SearchOption.AllDirectories).First
+        Dim dll = If(Environment.GetEnvironmentVariable("APOTEK_SQLSERVER"), Path.Combine(Root, "stubs", "SqlServer", "bin", "SqlServer.dll"))
         Dim psi As New ProcessStartInfo("dotnet", String.Format("""{0}"" --port {1} --data ""{2}"" --schema ""{3}""", dll, Port, data, Path.Combine(Root, "src", "Database", "Apotek.sql")))
         psi.UseShellExecute = False
         Server = Process.Start(psi)
