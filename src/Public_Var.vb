@@ -187,51 +187,51 @@ Public NotInheritable Class Public_Var
     Public Shared dscboBarang As New DataSet
     Public Shared objDataSet As New DataSet
     Public Shared Ds As New DataSet
-    Public Shared dtAktiva As DataTable
-    Public Shared dtAkun As DataTable
-    Public Shared dtAkunCategory As DataTable
-    Public Shared dtAnggota As DataTable
-    Public Shared dtAnggota_Simpanan As DataTable
-    Public Shared dtAturStock As DataTable
-    Public Shared dtBarang As DataTable
-    Public Shared dtBarang_CSP As DataTable
-    Public Shared dtBeliDetail As DataTable
-    Public Shared dtBeliDetailTemp As DataTable
-    Public Shared dtBeliHead As DataTable
-    Public Shared dtBy_Op As DataTable
-    Public Shared dtCSP As DataTable
-    Public Shared dtCustomer As DataTable
-    Public Shared dtDokter As DataTable
-    Public Shared dtFBarang As DataTable
-    Public Shared dtHutang As DataTable
-    Public Shared dtJenis As DataTable
-    Public Shared dtJualDetail As DataTable
-    Public Shared dtJualDetailOrder As DataTable
-    Public Shared dtJualDetailTemp As DataTable
-    Public Shared dtJualHead As DataTable
-    Public Shared dtJualHeadOrder As DataTable
-    Public Shared dtJurnal As DataTable
-    Public Shared dtJurnal_Head As DataTable
-    Public Shared dtLR_By_HPP As DataTable
-    Public Shared dtLokasi As DataTable
-    Public Shared dtPStockDetail As DataTable
-    Public Shared dtPStockDetailTemp As DataTable
-    Public Shared dtPStockHead As DataTable
-    Public Shared dtPecahStock As DataTable
-    Public Shared dtPendingHead As DataTable
-    Public Shared dtPiutang As DataTable
-    Public Shared dtReturBeli As DataTable
-    Public Shared dtReturBeliHead As DataTable
-    Public Shared dtReturJualHead As DataTable
-    Public Shared dtSalesman As DataTable
-    Public Shared dtStock As DataTable
-    Public Shared dtStock_Kritis As DataTable
-    Public Shared dtStock_Transfer As DataTable
-    Public Shared dtStock_Transfer_Head As DataTable
-    Public Shared dtSupplier As DataTable
-    Public Shared dtUser As DataTable
-    Public Shared dtcboBarang As DataTable
-    Public Shared objDataTable As DataTable
+    Public Shared dtAktiva As New DataTable
+    Public Shared dtAkun As New DataTable
+    Public Shared dtAkunCategory As New DataTable
+    Public Shared dtAnggota As New DataTable
+    Public Shared dtAnggota_Simpanan As New DataTable
+    Public Shared dtAturStock As New DataTable
+    Public Shared dtBarang As New DataTable
+    Public Shared dtBarang_CSP As New DataTable
+    Public Shared dtBeliDetail As New DataTable
+    Public Shared dtBeliDetailTemp As New DataTable
+    Public Shared dtBeliHead As New DataTable
+    Public Shared dtBy_Op As New DataTable
+    Public Shared dtCSP As New DataTable
+    Public Shared dtCustomer As New DataTable
+    Public Shared dtDokter As New DataTable
+    Public Shared dtFBarang As New DataTable
+    Public Shared dtHutang As New DataTable
+    Public Shared dtJenis As New DataTable
+    Public Shared dtJualDetail As New DataTable
+    Public Shared dtJualDetailOrder As New DataTable
+    Public Shared dtJualDetailTemp As New DataTable
+    Public Shared dtJualHead As New DataTable
+    Public Shared dtJualHeadOrder As New DataTable
+    Public Shared dtJurnal As New DataTable
+    Public Shared dtJurnal_Head As New DataTable
+    Public Shared dtLR_By_HPP As New DataTable
+    Public Shared dtLokasi As New DataTable
+    Public Shared dtPStockDetail As New DataTable
+    Public Shared dtPStockDetailTemp As New DataTable
+    Public Shared dtPStockHead As New DataTable
+    Public Shared dtPecahStock As New DataTable
+    Public Shared dtPendingHead As New DataTable
+    Public Shared dtPiutang As New DataTable
+    Public Shared dtReturBeli As New DataTable
+    Public Shared dtReturBeliHead As New DataTable
+    Public Shared dtReturJualHead As New DataTable
+    Public Shared dtSalesman As New DataTable
+    Public Shared dtStock As New DataTable
+    Public Shared dtStock_Kritis As New DataTable
+    Public Shared dtStock_Transfer As New DataTable
+    Public Shared dtStock_Transfer_Head As New DataTable
+    Public Shared dtSupplier As New DataTable
+    Public Shared dtUser As New DataTable
+    Public Shared dtcboBarang As New DataTable
+    Public Shared objDataTable As New DataTable
     Public Shared strSQLAktiva As String
     Public Shared strSQLAkun As String
     Public Shared strSQLAkunGroup As String
