@@ -111,7 +111,7 @@ Public Class Sales_List
             ' this column.
             .txtJurnal_ID.Text = DGX.Item(9, DGX.CurrentRow.Index).Value
             .cboSalesType.Text = DGX.Item(14, DGX.CurrentRow.Index).Value
-            .cboSalesType.Text = DGX.Item(15, DGX.CurrentRow.Index).Value
+            .txtKodeDokter.Text = DGX.Item(15, DGX.CurrentRow.Index).Value
         End With
     End Sub
 
