@@ -119,7 +119,12 @@ Friend Module Host
 
     ''' <summary>Starts the program as a user does: the splash, then Login with these credentials.</summary>
     Public Sub LogIn(Optional user As String = "Admin", Optional password As String = "admin")
-        UI(Sub() Forms.SplashScreen.Show())
+        UI(Sub()
+               ' As DB_Attach restarts it: the splash runs again from zero and then shows Login.
+               Forms.SplashScreen.Show()
+               Forms.SplashScreen.PB.Value = 0
+               Forms.SplashScreen.SplashTimer.Start()
+           End Sub)
         For i = 1 To 100
             Pump(100)
             Dim shown As Boolean
