@@ -196,6 +196,14 @@ CREATE TABLE Aktiva_Daftar (
 GO
 
 -- Anggota_Simpanan_List grid: 3-5 amounts, 6 = Jurnal_ID.
+CREATE TABLE Anggota (
+    NoAnggota nvarchar(50),
+    CID nvarchar(50),
+    Nama nvarchar(100),
+    Alamat nvarchar(255)
+)
+GO
+
 CREATE TABLE Anggota_Simpanan (
     NoTrx nvarchar(50),
     TglTrx datetime,
@@ -1849,14 +1857,13 @@ GO
 -- Co-op members (the customers) with their savings totals (Anggota_List grid: 0 NoAnggota,
 -- 1 CID, 2 Nama, 4-6 SP, SW, SS).
 CREATE VIEW Anggota_Daftar_Q AS
-SELECT c.Kode AS NoAnggota, c.Kode AS CID, c.Nama, c.Alamat,
+SELECT a.NoAnggota, a.CID, a.Nama, a.Alamat,
        COALESCE(s.SP, 0) AS SP, COALESCE(s.SW, 0) AS SW, COALESCE(s.SS, 0) AS SS
-FROM Customer c
+FROM Anggota a
 LEFT JOIN (
     SELECT Customer, SUM(SP) AS SP, SUM(SW) AS SW, SUM(SS) AS SS
     FROM Anggota_Simpanan GROUP BY Customer
-) s ON s.Customer = c.Kode
-WHERE c.Kode <> '000'
+) s ON s.Customer = a.NoAnggota
 GO
 
 -- ============================================================================================
