@@ -195,7 +195,7 @@ CREATE TABLE Aktiva_Daftar (
 )
 GO
 
--- Anggota_Simpanan_List grid: 3-5 amounts, 6 = Jurnal_ID.
+-- Co-op members (Anggota, Anggota_List through Anggota_Daftar_Q).
 CREATE TABLE Anggota (
     NoAnggota nvarchar(50),
     CID nvarchar(50),
@@ -204,6 +204,7 @@ CREATE TABLE Anggota (
 )
 GO
 
+-- Anggota_Simpanan_List grid: 3-5 amounts, 6 = Jurnal_ID.
 CREATE TABLE Anggota_Simpanan (
     NoTrx nvarchar(50),
     TglTrx datetime,
