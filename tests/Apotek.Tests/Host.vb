@@ -29,6 +29,7 @@ Friend Module Host
     Public Port As Integer
     Private Server As Process
     Private DbCount As Integer
+    Private Defaults As New Dictionary(Of String, Object)
     Private UiContext As Control
     Private UiReady As New ManualResetEvent(False)
 
@@ -62,11 +63,6 @@ Friend Module Host
                 Thread.Sleep(100)
             End Try
         Next
-        Settings.Server = "127.0.0.1"
-        Settings.Port = Port.ToString
-        Settings.TCP = True
-        Settings.FTP = False
-        Settings.Authentication = "SQL Server Authentication"
     End Sub
 
     Private Sub StartUi()
@@ -101,9 +97,18 @@ Friend Module Host
     ''' </summary>
     Public Sub Fresh()
         If Server Is Nothing Then
+            For Each p As System.Configuration.SettingsProperty In Settings.Properties
+                Defaults(p.Name) = Settings(p.Name)
+            Next
             StartServer()
             StartUi()
         End If
+        ' Each test starts from the program's default settings, pointed at the stand-in.
+        For Each d In Defaults
+            Settings(d.Key) = d.Value
+        Next
+        Settings.Server = "127.0.0.1"
+        Settings.Port = Port.ToString
         DbCount += 1
         Settings.DBName = "T" & Process.GetCurrentProcess.Id & "_" & DbCount
         UI(Sub()
