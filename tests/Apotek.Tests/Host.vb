@@ -191,6 +191,12 @@ Friend Module Host
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
+    ''' <summary>Starts the action on the UI thread without waiting for it (for a form shown with ShowDialog).</summary>
+    Public Sub UIBegin(action As Action)
+        UiContext.BeginInvoke(action)
+        Pump(600)
+    End Sub
+
     ''' <summary>Lets the UI thread handle its pending events for a while.</summary>
     Public Sub Pump(Optional ms As Integer = 200)
         Dim until = Date.Now.AddMilliseconds(ms)

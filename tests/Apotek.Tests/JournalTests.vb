@@ -1,0 +1,119 @@
+Imports Apotek
+
+''' <summary>Journal entries (ribbon Transaksi Akuntansi) and the chart of accounts.</summary>
+Public Class JournalTests
+    Public Sub New()
+        Host.Fresh()
+        Host.LogIn()
+    End Sub
+
+    Private Sub AddLine(f As Transaksi_Jurnal_Common, side As String, account As String, amount As String)
+        f.cmbPosisi.Text = side
+        f.txtNokun.Text = account
+        f.CEK_Akun()
+        f.txtJumlah.Text = amount
+        f.btnTambah.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub CashReceiptIsSavedListedAndEdited()
+        ClickRibbon("Transaksi Akuntansi", "Kas/Bank Masuk")
+        UI(Sub() Forms.List_Transaksi.btnNew.PerformClick())
+        Dim no As String = Nothing
+        UI(Sub()
+               With Forms.Transaksi_Kas_Masuk
+                   no = .txtNo.Text
+                   Assert.Equal("1101", .txtNokun.Text)
+                   .txtJumlah.Text = "150000"
+                   .btnTambah.PerformClick()
+                   AddLine(Forms.Transaksi_Kas_Masuk, "Kredit", "4102", "150000")
+                   .btnSimpan.PerformClick()
+               End With
+               Assert.Equal(1, Forms.List_Transaksi.DGX.Rows.Count)
+           End Sub)
+        Assert.Equal("BKM", Scalar("SELECT Jenis_Trx FROM Jurnal_Head WHERE No_Trx=@p0", no))
+        Assert.Equal(150000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx=@p0 AND KodeAkun='1101'", no)))
+        UIBegin(Sub()
+                    Dim g = Forms.List_Transaksi.DGX
+                    g.CurrentCell = g.Rows(0).Cells(0)
+                    GetType(List_Transaksi).GetMethod("DGX_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Forms.List_Transaksi, {g, New DataGridViewCellEventArgs(0, 0)})
+                End Sub)
+        UI(Sub()
+               With Forms.Transaksi_Kas_Masuk
+                   Assert.Equal(2, .DGX.Rows.Count)
+                   AddLine(Forms.Transaksi_Kas_Masuk, "Debet", "1101", "5000")
+                   AddLine(Forms.Transaksi_Kas_Masuk, "Kredit", "4101", "5000")
+                   .btnSimpan.PerformClick()
+               End With
+           End Sub)
+        Assert.Equal(155000D, CDec(Scalar("SELECT SUM(Debet) FROM Jurnal_Detail WHERE No_Trx=@p0", no)))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Head")))
+    End Sub
+
+    <Fact>
+    Public Sub EachJournalTypeIsSavedAndAnUnbalancedOneRefused()
+        ClickRibbon("Transaksi Akuntansi", "Kas/Bank Masuk")
+        For Each entry In {({"BKK", "5103", "1101"}), ({"MUT", "1102", "1101"}), ({"NON", "1301", "2101"}), ({"JUM", "1101", "3101"})}
+            Dim e = entry
+            UI(Sub()
+                   Public_Var.List_Type = e(0)
+                   Forms.List_Transaksi.btnNew.PerformClick()
+                   Dim f = Application.OpenForms.OfType(Of Transaksi_Jurnal_Common).First(Function(x) x.Visible)
+                   AddLine(f, "Debet", e(1), "75000")
+                   AddLine(f, "Kredit", e(2), "75000")
+                   f.btnSimpan.PerformClick()
+                   f.Close()
+               End Sub)
+            Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Head WHERE Jenis_Trx=@p0 AND Nominal=75000", e(0))))
+        Next
+        UI(Sub()
+               Public_Var.List_Type = "JUM"
+               Forms.List_Transaksi.btnNew.PerformClick()
+               AddLine(Forms.Transaksi_Jurnal, "Debet", "1101", "1000")
+               AddLine(Forms.Transaksi_Jurnal, "Kredit", "3101", "900")
+               Forms.Transaksi_Jurnal.btnSimpan.PerformClick()
+           End Sub)
+        Assert.StartsWith("Jurnal Tidak Seimbang", Messages.Last)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Head WHERE Jenis_Trx='JUM'")))
+    End Sub
+
+    <Fact>
+    Public Sub NewAccountAppearsInTheTreeAndItsDeleteIsRefusedWhileJournalsUseIt()
+        ClickRibbon("Tools", "Account List")
+        UI(Sub()
+               ' Selecting a node loads its children, as a user's clicks down the tree do.
+               Dim tv = Forms.Account.TreeView
+               tv.SelectedNode = tv.Nodes(0).Nodes("1")
+               tv.SelectedNode = tv.Nodes(0).Nodes("1").Nodes("11")
+               tv.SelectedNode = tv.Nodes(0).Nodes("1").Nodes("11").Nodes("111101")
+           End Sub)
+        UIBegin(Sub() Forms.Account.btnNew.PerformClick())
+        Dim code As String = Nothing
+        UI(Sub()
+               With Forms.Account_Daftar
+                   code = .txtKodeAkun.Text
+                   .txtNamaAkun.Text = "Kas Kecil"
+                   .btnSave.PerformClick()
+               End With
+               Assert.True(Forms.Account.TreeView.Nodes(0).Nodes("1").Nodes("11").Nodes("111101").Nodes.ContainsKey(code))
+           End Sub)
+        Assert.Equal("Kas Kecil", Scalar("SELECT NamaAkun FROM Akun_Daftar WHERE KodeAkun=@p0", code))
+        Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit) VALUES ('X',@p0,1,@p1,1,0)", Date.Today, code)
+        UI(Sub()
+               Dim tv = Forms.Account.TreeView
+               tv.SelectedNode = tv.Nodes(0).Nodes("1").Nodes("11").Nodes("111101").Nodes(code)
+           End Sub)
+        ' Account enables the dialog's Delete when a dialog closes, so the second edit offers it.
+        UIBegin(Sub() Forms.Account.btnEdit.PerformClick())
+        UI(Sub() Forms.Account_Daftar.btnCancel.PerformClick())
+        UI(Sub()
+               Dim tv = Forms.Account.TreeView
+               tv.SelectedNode = tv.Nodes(0).Nodes("1").Nodes("11").Nodes("111101").Nodes(code)
+           End Sub)
+        UIBegin(Sub() Forms.Account.btnEdit.PerformClick())
+        UI(Sub() Forms.Account_Daftar.btnDelete.PerformClick())
+        Assert.Contains(Messages, Function(m) m.Contains("Tidak Bisa Dihapus"))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Akun_Daftar WHERE KodeAkun=@p0", code)))
+        UI(Sub() Forms.Account_Daftar.Close())
+    End Sub
+End Class
