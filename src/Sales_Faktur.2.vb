@@ -194,6 +194,8 @@ Partial Public Class Sales_Faktur
 
             .SelectedValue = MDI_Parent.Kas
         End With
+        ' Mono raises no SelectedIndexChanged for the binding above, which fills txtNokun on .NET.
+        txtNokun.Text = cboAkun.SelectedValue & ""
     End Sub
 
     Public Sub SELECT_Salesman()

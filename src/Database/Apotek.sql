@@ -221,6 +221,8 @@ GO
 -- ============================================================================================
 
 -- Read by position 0-18 (MDI_Parent.3 Read_Setting, Conected_Account); Hutang_PPN by name.
+-- Conected_Account saves by DELETE and an INSERT without Hutang_PPN (it has no box for it), so
+-- the column defaults to the seeded account.
 CREATE TABLE Settings (
     Kas nvarchar(50),
     Persediaan nvarchar(50),
@@ -241,7 +243,7 @@ CREATE TABLE Settings (
     SS nvarchar(50),
     Penjualan_Jasa nvarchar(50),
     Penggunaan_Stock nvarchar(50),
-    Hutang_PPN nvarchar(50)
+    Hutang_PPN nvarchar(50) DEFAULT '2102'
 )
 GO
 
@@ -423,6 +425,7 @@ CREATE TABLE JualDetail (
 GO
 
 -- Cart lines; grids read 0 NoFak, 1 Idx, 4 KodeBrg, 5 NamaBrg, 7 Harga, 8 Discount, 9 Qty.
+-- Sales_Faktur and Sales_Order FORMAT_DGX hide a 17th column (index 16): ID.
 CREATE TABLE JualDetailTemp (
     NoFak nvarchar(50),
     Idx int,
@@ -439,7 +442,8 @@ CREATE TABLE JualDetailTemp (
     SubTotal money,
     SubDiscount money,
     UserID nvarchar(50),
-    Lokasi nvarchar(50)
+    Lokasi nvarchar(50),
+    ID int
 )
 GO
 

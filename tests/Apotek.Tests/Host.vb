@@ -112,9 +112,13 @@ Friend Module Host
         DbCount += 1
         Settings.DBName = "T" & Process.GetCurrentProcess.Id & "_" & DbCount
         UI(Sub()
-               ' Closing MDI_Parent ends the program (End), so the main window is disposed instead.
+               ' Closing MDI_Parent ends the program (End), so the other windows are closed first
+               ' and the main window is disposed.
                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                   If f.Name = "MDI_Parent" Then f.Dispose() Else f.Close()
+                   If f.Name <> "MDI_Parent" Then f.Close()
+               Next
+               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                   f.Dispose()
                Next
                Forms.SplashScreen.CEK_Aktivasi()
            End Sub)
