@@ -7,7 +7,10 @@ export MONO_IOMAP=all LANG=en_US.UTF-8 DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLO
 dotnet build stubs/SqlServer/SqlServer.vbproj -c Release -o stubs/SqlServer/bin -nologo -v q
 dotnet build tests/Apotek.Tests/Apotek.Tests.vbproj -nologo -v q
 out=tests/Apotek.Tests/bin/Debug
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
+# The runner runs from the test output folder, so that the program's Application.StartupPath is
+# the folder that holds its data files (DB Upgrade, Exported, ...).
+cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/* "$out"/
+runner="$out/xunit.console.exe"
 mkdir -p tests/results
 # A private home keeps the program's saved settings of one run from the next.
 export HOME=$(mktemp -d)
