@@ -220,6 +220,8 @@ Public Class Hutang
             ' with its code.
             .SelectedValue = MDI_Parent.Kas
         End With
+        ' Mono raises no SelectedIndexChanged for the binding above, which fills txtNokun on .NET.
+        txtNokun.Text = cboAkun.SelectedValue & ""
     End Sub
     ''' <summary>
     ''' Journal number = dtTanggal as yyMMdd + a counter starting at 1001. For example, the first

@@ -260,6 +260,8 @@ Public Class Hutang_Faktur
             ' txtNokun before any save.
             .SelectedValue = MDI_Parent.Kas
         End With
+        ' Mono raises no SelectedIndexChanged for the binding above, which fills txtNokun on .NET.
+        txtNokun.Text = cboAkun.SelectedValue & ""
 
     End Sub
     Sub CEK_Beli()

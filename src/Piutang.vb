@@ -245,6 +245,8 @@ Public Class Piutang
             ' txtNokun. The cash journal line takes its account code from txtNokun.
             .SelectedValue = MDI_Parent.Kas
         End With
+        ' Mono raises no SelectedIndexChanged for the binding above, which fills txtNokun on .NET.
+        txtNokun.Text = cboAkun.SelectedValue & ""
     End Sub
 
     Sub GET_NUM_JURNAL()

@@ -247,6 +247,8 @@ Public Class Piutang_Faktur
             .ValueMember = "KodeAkun"
             .SelectedValue = MDI_Parent.Kas
         End With
+        ' Mono raises no SelectedIndexChanged for the binding above, which fills txtNokun on .NET.
+        txtNokun.Text = cboAkun.SelectedValue & ""
     End Sub
 
     Public Sub CEK_Jual()
