@@ -37,9 +37,9 @@ Public Class Reports
         ' range lives on the filter form that opened them.
         Public_Var.crParameterDiscreteValue.Value = dtDari.Value.Date
         Select Case Public_Var.ReportType
-            Case "Periodic Sales Per User"
+            Case "Periodic Sales Per User", "Periodic Sales Per User Sumaries", "Periodic Sales Per User Header"
                 Public_Var.crParameterDiscreteValue.Value = Sales_User.dtDari.Value.Date
-            Case "Periodic Sales Per Kasir"
+            Case "Periodic Sales Per Kasir", "Periodic Sales Per Kasir Header", "Periodic Sales Per Kasir Detail"
                 ' The cashier report always covers today only, matching its selection formula.
                 Public_Var.crParameterDiscreteValue.Value = Date.Today.Date
             Case "Periodic Sales Per Item"
@@ -50,6 +50,8 @@ Public Class Reports
                 Public_Var.crParameterDiscreteValue.Value = Sales_Top.dtDari.Value.Date
             Case "Periodic Purchase Per Supplier"
                 Public_Var.crParameterDiscreteValue.Value = Purchase_Supplier.dtDari.Value.Date
+            Case "Periodic Purchase Per Item"
+                Public_Var.crParameterDiscreteValue.Value = Purchase_Itemized.dtDari.Value.Date
             Case "Periodic Sales Per Customer"
                 Public_Var.crParameterDiscreteValue.Value = Sales_Customer.dtDari.Value.Date
             Case "Sales Return Per Item"
@@ -69,9 +71,9 @@ Public Class Reports
         Public_Var.crParameterDiscreteValue = New ParameterDiscreteValue
         Public_Var.crParameterDiscreteValue.Value = dtSampai.Value.Date
         Select Case Public_Var.ReportType
-            Case "Periodic Sales Per User"
+            Case "Periodic Sales Per User", "Periodic Sales Per User Sumaries", "Periodic Sales Per User Header"
                 Public_Var.crParameterDiscreteValue.Value = Sales_User.dtSampai.Value.Date
-            Case "Periodic Sales Per Kasir"
+            Case "Periodic Sales Per Kasir", "Periodic Sales Per Kasir Header", "Periodic Sales Per Kasir Detail"
                 Public_Var.crParameterDiscreteValue.Value = Date.Today.Date
             Case "Periodic Sales Per Item"
                 Public_Var.crParameterDiscreteValue.Value = Sales_Itemized.dtSampai.Value.Date
@@ -81,6 +83,8 @@ Public Class Reports
                 Public_Var.crParameterDiscreteValue.Value = Sales_Top.dtSampai.Value.Date
             Case "Periodic Purchase Per Supplier"
                 Public_Var.crParameterDiscreteValue.Value = Purchase_Supplier.dtSampai.Value.Date
+            Case "Periodic Purchase Per Item"
+                Public_Var.crParameterDiscreteValue.Value = Purchase_Itemized.dtSampai.Value.Date
             Case "Periodic Sales Per Customer"
                 Public_Var.crParameterDiscreteValue.Value = Sales_Customer.dtSampai.Value.Date
             Case "Sales Return Per Item"

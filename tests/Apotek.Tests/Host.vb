@@ -30,6 +30,7 @@ Friend Module Host
     Private Server As Process
     Private DbCount As Integer
     Private Defaults As New Dictionary(Of String, Object)
+    Private DialogSeen As New Dictionary(Of Form, Date)
     Private UiContext As Control
     Private UiReady As New ManualResetEvent(False)
 
@@ -87,6 +88,14 @@ Friend Module Host
             If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
                 Messages.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            ElseIf f.GetType.Namespace = "System.Windows.Forms" AndAlso f.Visible AndAlso f.Modal Then
+                ' Any other dialog of the framework (file or folder dialogs) a test did not answer
+                ' is cancelled after a while, so that no run waits for it.
+                If Not DialogSeen.ContainsKey(f) Then DialogSeen(f) = Date.Now
+                If Date.Now - DialogSeen(f) > TimeSpan.FromSeconds(5) Then
+                    Messages.Add("Cancelled: " & f.Text)
+                    f.DialogResult = DialogResult.Cancel
+                End If
             End If
         Next
     End Sub
