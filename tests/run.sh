@@ -14,12 +14,15 @@ runner="$out/xunit.console.exe"
 mkdir -p tests/results
 # A private home keeps the program's saved settings of one run from the next.
 export HOME=$(mktemp -d)
-status=0
+rm -f tests/results/results.xml
+# The verdict is read from the results: under Mono a form finalized while the process exits can
+# fail in GDI+ after the last test has finished, which makes the exit code say nothing of the tests.
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/Apotek.Tests.dll" -noappdomain -parallel none \
-  -xml tests/results/results.xml "$@" || status=$?
+  -xml tests/results/results.xml "$@" || true
 python3 - <<'PY'
-import xml.etree.ElementTree as ET
+import sys, xml.etree.ElementTree as ET
 a = ET.parse('tests/results/results.xml').getroot().find('assembly')
-print('%s passed, %s failed' % (a.get('passed'), int(a.get('failed')) + int(a.get('errors', 0))))
+failed = int(a.get('failed')) + int(a.get('errors', 0))
+print('%s passed, %s failed' % (a.get('passed'), failed))
+sys.exit(1 if failed or int(a.get('total')) == 0 else 0)
 PY
-exit $status
