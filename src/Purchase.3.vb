@@ -242,9 +242,9 @@ Partial Public Class Purchase
             .Parameters.AddWithValue("@KodeAkun", MDI_Parent.Pendapatan_Disc)
             .Parameters.AddWithValue("@NamaAkun", "Pendapatan Discount Pembelian")
             .Parameters.AddWithValue("@Debet", 0)
-            ' Purchase discounts are credited as income, using the summed discount in
-            ' txtTotalDisc.
-            .Parameters.AddWithValue("@Kredit", Convert.ToDecimal(Me.txtTotalDisc.Text))
+            ' Purchase discounts are credited as income: the line discounts in txtTotalDisc and
+            ' the final discount in txtDiscAkhir.
+            .Parameters.AddWithValue("@Kredit", Convert.ToDecimal(Me.txtTotalDisc.Text) + Convert.ToDecimal(Me.txtDiscAkhir.Text))
             .Parameters.AddWithValue("@Keterangan", "Pembelian No." & txtNoFak.Text & "")
             .CommandText = "Insert Into Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,NamaAkun,Debet,Kredit,Keterangan)" & _
                 "VALUES (@No_Trx,@Tanggal,@Idx, @KodeAkun, @NamaAkun,@Debet, @Kredit, @Keterangan)"

@@ -35,7 +35,7 @@ Partial Public Class Purchase
                 INS_JURNAL_DETAIL_Kas()
                 INS_JURNAL_DETAIL_Hutang()
             End If
-            If txtTotalDisc.Text > 0 Then INS_JURNAL_DETAIL_Discount()
+            If CDbl(txtTotalDisc.Text) + CDbl(txtDiscAkhir.Text) > 0 Then INS_JURNAL_DETAIL_Discount()
             If txtPPN.Text > 0 Then INS_JURNAL_DETAIL_PPN()
         End If
         ' After saving, the working lines are cleared and the form drops back to New mode, so the

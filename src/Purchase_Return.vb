@@ -747,8 +747,8 @@ Public Class Purchase_Return
     End Sub
 
     ''' <summary>
-    ''' This is the debit line (Idx 1). It carries the same amount as the credit line (Idx 2), which
-    ''' keeps the entry balanced.
+    ''' This is the credit line (Idx 1): the returned goods leave stock. It carries the same amount
+    ''' as the debit line (Idx 2), which keeps the entry balanced.
     ''' </summary>
     Sub INS_JURNAL_DETAIL_Persediaan()
         Dim cmd As New SqlClient.SqlCommand
@@ -760,8 +760,8 @@ Public Class Purchase_Return
             .Parameters.AddWithValue("@Idx", 1)
             .Parameters.AddWithValue("@KodeAkun", MDI_Parent.Persediaan)
             .Parameters.AddWithValue("@NamaAkun", "Persediaan Barang")
-            .Parameters.AddWithValue("@Debet", Convert.ToDecimal(txtNominal.Text))
-            .Parameters.AddWithValue("@Kredit", 0)
+            .Parameters.AddWithValue("@Kredit", Convert.ToDecimal(txtNominal.Text))
+            .Parameters.AddWithValue("@Debet", 0)
             .Parameters.AddWithValue("@Keterangan", "Retur Beli No." & txtJurnal_ID.Text & "")
             .CommandText = "Insert Into Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,NamaAkun,Debet,Kredit,Keterangan)" & _
                            "VALUES (@No_Trx,@Tanggal,@Idx, @KodeAkun, @NamaAkun,@Debet, @Kredit, @Keterangan)"
@@ -776,7 +776,7 @@ Public Class Purchase_Return
     End Sub
 
     ''' <summary>
-    ''' This is the credit line (Idx 2) for a cash refund. It shares Idx 2 with the payable line,
+    ''' This is the debit line (Idx 2) for a cash refund. It shares Idx 2 with the payable line,
     ''' and only one of the two is written per save.
     ''' </summary>
     Sub INS_JURNAL_DETAIL_Kas()
@@ -789,8 +789,8 @@ Public Class Purchase_Return
             .Parameters.AddWithValue("@Idx", 2)
             .Parameters.AddWithValue("@KodeAkun", MDI_Parent.Kas)
             .Parameters.AddWithValue("@NamaAkun", "Kas")
-            .Parameters.AddWithValue("@Debet", 0)
-            .Parameters.AddWithValue("@Kredit", Convert.ToDecimal(txtNominal.Text))
+            .Parameters.AddWithValue("@Kredit", 0)
+            .Parameters.AddWithValue("@Debet", Convert.ToDecimal(txtNominal.Text))
             .Parameters.AddWithValue("@Keterangan", "Retur Beli No." & txtJurnal_ID.Text & "")
             .CommandText = "Insert Into Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,NamaAkun,Debet,Kredit,Keterangan)" & _
                            "VALUES (@No_Trx,@Tanggal,@Idx, @KodeAkun, @NamaAkun,@Debet, @Kredit, @Keterangan)"
@@ -804,7 +804,7 @@ Public Class Purchase_Return
         End With
     End Sub
     ''' <summary>
-    ''' This is the credit line (Idx 2) when the return is deducted from the invoice instead of
+    ''' This is the debit line (Idx 2) when the return is deducted from the invoice instead of
     ''' refunded in cash.
     ''' </summary>
     Sub INS_JURNAL_DETAIL_Hutang()
@@ -817,8 +817,8 @@ Public Class Purchase_Return
             .Parameters.AddWithValue("@Idx", 2)
             .Parameters.AddWithValue("@KodeAkun", MDI_Parent.Hutang)
             .Parameters.AddWithValue("@NamaAkun", "Hutang Dagang")
-            .Parameters.AddWithValue("@Debet", 0)
-            .Parameters.AddWithValue("@Kredit", Convert.ToDecimal(txtNominal.Text))
+            .Parameters.AddWithValue("@Kredit", 0)
+            .Parameters.AddWithValue("@Debet", Convert.ToDecimal(txtNominal.Text))
             .Parameters.AddWithValue("@Keterangan", "Retur Beli No." & txtJurnal_ID.Text & "")
             .CommandText = "Insert Into Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,NamaAkun,Debet,Kredit,Keterangan)" & _
                            "VALUES (@No_Trx,@Tanggal,@Idx, @KodeAkun, @NamaAkun,@Debet, @Kredit, @Keterangan)"

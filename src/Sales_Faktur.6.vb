@@ -447,9 +447,6 @@ Partial Public Class Sales_Faktur
     Private Sub Sales_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Cleared when the form closes, so the status does not stay set after the form is gone.
         Sales_Form_Status2 = 0
-        ' Unbound, so that the next fill of the shared account list does not run this closed
-        ' form's cboAkun_SelectedIndexChanged on the shared connection in the middle of that fill.
-        cboAkun.DataSource = Nothing
     End Sub
 
 

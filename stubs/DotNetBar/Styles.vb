@@ -94,6 +94,39 @@ Namespace DevComponents.DotNetBar
                 ControlBox = value
             End Set
         End Property
+
+        Private _loading As Boolean
+
+        ''' <summary>Mono raises Load again when a form sets its MdiParent while it loads (a new
+        ''' handle); Windows raises it once, so the nested Load is skipped.</summary>
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+            If _loading Then Return
+            _loading = True
+            Try
+                MyBase.OnLoad(e)
+            Finally
+                _loading = False
+            End Try
+        End Sub
+
+        ''' <summary>A form that is gone lets its list boxes go of the data they show. Under Mono
+        ''' they otherwise stay bound to the program's shared data sets, and their handlers run
+        ''' (on the shared connection) whenever another form refills those sets.</summary>
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then Unbind(Me)
+            MyBase.Dispose(disposing)
+        End Sub
+
+        Private Shared Sub Unbind(ByVal parent As Control)
+            For Each c As Control In parent.Controls
+                If TypeOf c Is ListControl AndAlso CType(c, ListControl).DataSource IsNot Nothing Then
+                    ' The handlers are dropped first, so that letting go raises nothing in the form.
+                    CType(GetType(System.ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c, Nothing), System.ComponentModel.EventHandlerList).Dispose()
+                    CType(c, ListControl).DataSource = Nothing
+                End If
+                Unbind(c)
+            Next
+        End Sub
     End Class
 
     ''' <summary>Holds the colour scheme for the whole program. Stored only: the forms keep their

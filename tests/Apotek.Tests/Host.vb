@@ -207,7 +207,12 @@ Friend Module Host
     ''' <summary>Starts the action on the UI thread without waiting for it (for a form shown with ShowDialog).</summary>
     Public Sub UIBegin(action As Action)
         UiContext.BeginInvoke(action)
-        Pump(600)
+        For i = 1 To 50
+            Pump(100)
+            Dim shown As Boolean
+            UI(Sub() shown = Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible))
+            If shown Then Exit For
+        Next
     End Sub
 
     ''' <summary>Lets the UI thread handle its pending events for a while.</summary>
