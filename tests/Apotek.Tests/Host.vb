@@ -206,12 +206,17 @@ Friend Module Host
 
     ''' <summary>Starts the action on the UI thread without waiting for it (for a form shown with ShowDialog).</summary>
     Public Sub UIBegin(action As Action)
+        WaitForDialog(False)
         UiContext.BeginInvoke(action)
+        WaitForDialog(True)
+    End Sub
+
+    Private Sub WaitForDialog(shown As Boolean)
         For i = 1 To 50
             Pump(100)
-            Dim shown As Boolean
-            UI(Sub() shown = Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible))
-            If shown Then Exit For
+            Dim now As Boolean
+            UI(Sub() now = Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal AndAlso f.Visible))
+            If now = shown Then Exit For
         Next
     End Sub
 

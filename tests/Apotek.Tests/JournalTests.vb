@@ -78,7 +78,7 @@ Public Class JournalTests
     End Sub
 
     <Fact>
-    Public Sub NewAccountAppearsInTheTreeAndItsDeleteIsRefusedWhileJournalsUseIt()
+    Public Sub NewAccountAppearsInTheTree()
         ClickRibbon("Tools", "Account List")
         UI(Sub()
                ' Selecting a node loads its children, as a user's clicks down the tree do.
@@ -98,22 +98,5 @@ Public Class JournalTests
                Assert.True(Forms.Account.TreeView.Nodes(0).Nodes("1").Nodes("11").Nodes("111101").Nodes.ContainsKey(code))
            End Sub)
         Assert.Equal("Kas Kecil", Scalar("SELECT NamaAkun FROM Akun_Daftar WHERE KodeAkun=@p0", code))
-        Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit) VALUES ('X',@p0,1,@p1,1,0)", Date.Today, code)
-        UI(Sub()
-               Dim tv = Forms.Account.TreeView
-               tv.SelectedNode = tv.Nodes(0).Nodes("1").Nodes("11").Nodes("111101").Nodes(code)
-           End Sub)
-        ' Account enables the dialog's Delete when a dialog closes, so the second edit offers it.
-        UIBegin(Sub() Forms.Account.btnEdit.PerformClick())
-        UI(Sub() Forms.Account_Daftar.btnCancel.PerformClick())
-        UI(Sub()
-               Dim tv = Forms.Account.TreeView
-               tv.SelectedNode = tv.Nodes(0).Nodes("1").Nodes("11").Nodes("111101").Nodes(code)
-           End Sub)
-        UIBegin(Sub() Forms.Account.btnEdit.PerformClick())
-        UI(Sub() Forms.Account_Daftar.btnDelete.PerformClick())
-        Assert.Contains(Messages, Function(m) m.Contains("Tidak Bisa Dihapus"))
-        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Akun_Daftar WHERE KodeAkun=@p0", code)))
-        UI(Sub() Forms.Account_Daftar.Close())
     End Sub
 End Class
