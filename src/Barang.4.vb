@@ -278,10 +278,12 @@ Partial Public Class Barang
 
     ''' <summary>
     ''' Sets Status_Textbox to "OK" when every field the save needs is filled in. Empty optional
-    ''' numbers become 0 and an empty consignor becomes "000" (None), as the Enter keys do.
+    ''' numbers become 0, an empty special price takes the wholesale price (a restored item has
+    ''' none) and an empty consignor becomes "000" (None), as the Enter keys do.
     ''' </summary>
     Sub CEK_Textbox()
         If txtSatuan_G.Text = "" Then txtSatuan_G.Text = 0
+        If txtHarga_GS.Text = "" Then txtHarga_GS.Text = txtHarga_G.Text
         If txtDisc.Text = "" Then txtDisc.Text = 0
         If txtMinimum.Text = "" Then txtMinimum.Text = 0
         If txtStock_A.Text = "" Then txtStock_A.Text = 0

@@ -1,3 +1,5 @@
+Imports System.IO
+Imports System.Reflection
 Imports Apotek
 
 ''' <summary>The item master (ribbon Master Data, Obat).</summary>
@@ -26,6 +28,20 @@ Public Class BarangTests
                    .btnSimpan.PerformClick()
                End With
            End Sub)
+    End Sub
+
+    ''' <summary>On the UI thread: a timer answers the file dialog with this file once it shows, as a user types the name.</summary>
+    Private Sub AnswerFileDialog(d As FileDialog, file As String)
+        Dim t As New Timer With {.Interval = 100}
+        Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
+        AddHandler t.Tick, Sub()
+                               Dim f = CType(GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Form)
+                               If f Is Nothing OrElse Not f.Visible Then Return
+                               t.Stop()
+                               CType(field("fileNameComboBox"), ComboBox).Text = file
+                               CType(field("openSaveButton"), Button).PerformClick()
+                           End Sub
+        t.Start()
     End Sub
 
     <Fact>
@@ -69,5 +85,74 @@ Public Class BarangTests
         UI(Sub() Forms.Barang.btnHapus.PerformClick())
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Barang WHERE Kode = 'B001'")))
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Barang_Deleted WHERE Kode = 'B001'")))
+    End Sub
+
+    <Fact>
+    Public Sub ADeletedItemIsRestoredFromTheDeletedList()
+        AddItem("B001", "Antasida", 5)
+        UI(Sub()
+               Forms.Barang.btnHapus.PerformClick()
+               Forms.Barang.btnDeleted.PerformClick()
+               Dim g = Forms.Barang_Deleted.DGX
+               Assert.Equal("B001", g.Item(0, 0).Value)
+               GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(0, 0)})
+               Forms.Barang.btnSimpan.PerformClick()
+           End Sub)
+        Assert.Equal("Antasida", Scalar("SELECT Nama FROM Barang WHERE Kode = @p0", "B001"))
+    End Sub
+
+    <Fact>
+    Public Sub HppChangeOpensForTheItem()
+        AddItem("B001", "Antalgin", 5)
+        UI(Sub() Forms.Barang.btnHPP.PerformClick())
+        UI(Sub()
+               Assert.Equal("B001", Forms.LR_By_HPP.txtKodeBarang.Text)
+               Assert.Equal("Antalgin", Forms.LR_By_HPP.txtNamaBarang.Text)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BarcodeShowsTheBarcodeReportOfTheItem()
+        AddItem("B001", "Betadine", 5)
+        UI(Sub() Forms.Barang.btnBarcode.PerformClick())
+        Dim text = ""
+        UI(Sub() text = Forms.Barcode.CR.ReportText)
+        Assert.Contains("Barcode5.rpt", text)
+        Assert.Contains("{Barang.Kode}='B001'", text)
+    End Sub
+
+    <Fact>
+    Public Sub ExportedItemsAreImportedBack()
+        Dim dir = Path.Combine(Path.GetTempPath(), "apotek-barang-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim csv = Path.Combine(dir, "Barang.csv"), xls = Path.Combine(dir, "Barang.xls")
+        AddItem("B001", "Bisolvon", 5)
+        UI(Sub()
+               AnswerFileDialog(Forms.Barang.CSVFile, csv)
+               Forms.Barang.ExportToCSVToolStripMenuItem.PerformClick()
+               AnswerFileDialog(Forms.Barang.ExportFileDialog, xls)
+               Forms.Barang.ExportToExcelToolStripMenuItem.PerformClick()
+               Forms.Barang.btnHapus.PerformClick()
+           End Sub)
+        Assert.StartsWith("B001,Bisolvon,1,Strip,", File.ReadAllLines(csv)(1))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Barang")))
+        UIBegin(Sub() Forms.Barang.ImportFromExcelToolStripMenuItem.PerformClick())
+        UI(Sub()
+               AnswerFileDialog(Forms.Dialog_Import.ImportFileDialog, xls)
+               Forms.Dialog_Import.btnImport.PerformClick()
+               Forms.Dialog_Import.Close()
+           End Sub)
+        Assert.Equal({"Data Tersimpan", "Export Sukses", "Export Sukses", "Import Sukses"}, Messages)
+        Assert.Equal("Bisolvon", Scalar("SELECT Nama FROM Barang WHERE Kode = @p0", "B001"))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveDuplicatesMovesTheCodesStoredTwiceToTheDeletedList()
+        Exec("INSERT INTO Barang (Kode, Nama, Jenis) VALUES ('B001', 'Obat', 1), ('B001', 'Obat', 1), ('B002', 'Lain', 1)")
+        Answers.Enqueue(DialogResult.Yes)
+        UI(Sub() Forms.Barang.btnRemoveDuplicate.PerformClick())
+        Assert.Equal("Sukses Membersihkan 2 Entri Duplikat", Messages.Last)
+        Assert.Equal("B002", Scalar("SELECT Kode FROM Barang"))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Barang_Deleted WHERE Kode = 'B001'")))
     End Sub
 End Class
