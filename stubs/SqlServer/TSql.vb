@@ -1,6 +1,7 @@
 ' Stand-in for Microsoft SQL Server (see Program.vb): runs the program's T-SQL on SQLite, rewriting
 ' only what SQLite lacks (string +, SELECT INTO, UPDATE FROM JOIN, IF OBJECT_ID/COL_LENGTH, ALTER
-' TABLE forms, dbo., N'', dates in us_english forms, BACKUP/RESTORE, OPENROWSET over Excel).
+' TABLE forms, dbo., N'', dates in us_english forms, BACKUP/RESTORE, OPENROWSET over Excel, BULK
+' INSERT from a text file).
 Imports System.Globalization
 Imports System.IO
 Imports System.Text
@@ -284,12 +285,12 @@ Friend Class Engine
                 If first = "INSERT" OrElse first = "CREATE" Then Return HasTopLevel(cur, "SELECT") OrElse HasTopLevel(cur, "VALUES")
                 Return True
             Case "INSERT", "UPDATE", "DELETE"
-                Return Not (prev IsNot Nothing AndAlso prev.Kw("ON"))
+                Return Not (prev IsNot Nothing AndAlso (prev.Kw("ON") OrElse prev.Kw("BULK")))
             Case "SET"
                 Return Not (first = "UPDATE" OrElse first = "ALTER")
             Case "ALTER", "DROP"
                 Return Not (first = "ALTER" AndAlso nxt IsNot Nothing AndAlso (nxt.Kw("COLUMN") OrElse nxt.Kw("CONSTRAINT")))
-            Case "CREATE", "USE", "BACKUP", "RESTORE", "IF", "BEGIN", "TRUNCATE", "DECLARE", "EXEC", "EXECUTE", "PRINT"
+            Case "CREATE", "USE", "BACKUP", "RESTORE", "IF", "BEGIN", "TRUNCATE", "DECLARE", "EXEC", "EXECUTE", "PRINT", "BULK"
                 Return True
         End Select
         Return False
@@ -370,6 +371,9 @@ Friend Class Engine
             Case "RESTORE"
                 Restore(toks)
                 outs.Add(New Outcome)
+                Return
+            Case "BULK"
+                outs.Add(BulkInsert(toks))
                 Return
             Case "ALTER"
                 If toks.Count > 1 AndAlso toks(1).Kw("DATABASE") Then
@@ -997,6 +1001,36 @@ Friend Class Engine
             If dst IsNot Conn Then dst.Dispose()
         End Try
     End Sub
+
+    ' BULK INSERT t FROM 'file' WITH (FIRSTROW = n, FIELDTERMINATOR = ',', ROWTERMINATOR = '\n', ...):
+    ' the file's lines from FIRSTROW on, split at the field terminator, inserted into t as they are.
+    Private Function BulkInsert(toks As List(Of Tok)) As Outcome
+        Dim table = toks(2).Text
+        Dim file = StringAfter(toks, "FROM")
+        Dim firstRow = 1, field = vbTab
+        For i = 0 To toks.Count - 3
+            If toks(i).Kw("FIRSTROW") Then firstRow = CInt(toks(i + 2).Text)
+            If toks(i).Kw("FIELDTERMINATOR") Then field = toks(i + 2).Text
+        Next
+        If Not IO.File.Exists(file) Then Throw New SqlError("Cannot bulk load. The file """ & file & """ does not exist.")
+        Dim count = 0
+        Using tr = Conn.BeginTransaction()
+            Using cmd = Conn.CreateCommand()
+                cmd.Transaction = tr
+                For Each line In IO.File.ReadAllLines(file).Skip(firstRow - 1).Where(Function(l) l.Trim() <> "")
+                    Dim values = line.TrimEnd(ChrW(13)).Split({field}, StringSplitOptions.None)
+                    cmd.CommandText = "INSERT INTO [" & table & "] VALUES (" & String.Join(", ", values.Select(Function(v, k) "@v" & k)) & ")"
+                    cmd.Parameters.Clear()
+                    For k = 0 To values.Length - 1
+                        cmd.Parameters.AddWithValue("@v" & k, If(values(k) = "", CObj(DBNull.Value), values(k)))
+                    Next
+                    count += cmd.ExecuteNonQuery()
+                Next
+            End Using
+            tr.Commit()
+        End Using
+        Return New Outcome With {.Count = count, .CurCmd = &HC3}
+    End Function
 
     ' ---------------------------------------------------------------- OPENROWSET (Excel)
 

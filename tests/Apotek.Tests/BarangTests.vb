@@ -144,6 +144,15 @@ Public Class BarangTests
            End Sub)
         Assert.Equal({"Data Tersimpan", "Export Sukses", "Export Sukses", "Import Sukses"}, Messages)
         Assert.Equal("Bisolvon", Scalar("SELECT Nama FROM Barang WHERE Kode = @p0", "B001"))
+        Exec("DELETE FROM Barang")
+        UIBegin(Sub() Forms.Barang.ImportFromCSVToolStripMenuItem.PerformClick())
+        UI(Sub()
+               AnswerFileDialog(Forms.Dialog_Import.CSVImport, csv)
+               Forms.Dialog_Import.btnImport.PerformClick()
+               Forms.Dialog_Import.Close()
+           End Sub)
+        Assert.Equal("Import Sukses", Messages.Last)
+        Assert.Equal("Bisolvon", Scalar("SELECT Nama FROM Barang WHERE Kode = @p0", "B001"))
     End Sub
 
     <Fact>
