@@ -6,27 +6,9 @@ Public Class StartTests
         Host.Fresh()
     End Sub
 
-    Private Sub LogIn(user As String, password As String)
-        UI(Sub()
-               Forms.SplashScreen.Show()
-           End Sub)
-        For i = 1 To 100
-            Pump(100)
-            Dim shown As Boolean
-            UI(Sub() shown = Forms.Login.Visible)
-            If shown Then Exit For
-        Next
-        UI(Sub()
-               Forms.Login.txtUser.Text = user
-               Forms.Login.txtPassword.Text = password
-               Forms.Login.btnLogin.PerformClick()
-           End Sub)
-        Pump()
-    End Sub
-
     <Fact>
     Public Sub AdministratorLogsInToTheRibbonWithTheCompanyInTheFooter()
-        LogIn("Admin", "admin")
+        Host.LogIn()
         UI(Sub()
                Assert.True(Forms.MDI_Parent.Visible)
                Assert.Equal(CStr(Scalar("SELECT NamaPerusahaan FROM System")), Forms.MDI_Parent.FooterLicence.Text)
@@ -37,7 +19,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub WrongPasswordIsRefused()
-        LogIn("Admin", "wrong")
+        Host.LogIn("Admin", "wrong")
         Assert.Contains("Password salah!", Messages)
         UI(Sub() Assert.False(Forms.MDI_Parent.Visible))
     End Sub
@@ -66,5 +48,22 @@ Public Class StartTests
                Settings.Expired = Date.Today.AddDays(30)
                Forms.SplashScreen.CEK_Aktivasi()
            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ServerSettingsAreTestedAndSaved()
+        Host.LogIn()
+        ClickRibbon("Tools", "Server Setting")
+        UI(Sub()
+               With Forms.Server
+                   .btnTest.PerformClick()
+                   .txtPort.Text = "1"
+                   .btnTest.PerformClick()
+                   .btnSave.PerformClick()
+               End With
+           End Sub)
+        Assert.Equal("Koneksi Sukses", Messages(0))
+        Assert.StartsWith("Koneksi Gagal", Messages(1))
+        Assert.Equal("1", Settings.Port)
     End Sub
 End Class
