@@ -129,6 +129,11 @@ Friend Module Host
                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
                    f.Dispose()
                Next
+               ' Dialogs closed earlier are hidden, not gone: every default instance starts anew.
+               For Each fi In Forms.GetType.GetFields(BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance)
+                   Dim f = TryCast(fi.GetValue(Forms), Form)
+                   If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
+               Next
                Forms.SplashScreen.CEK_Aktivasi()
            End Sub)
         Messages.Clear()
