@@ -126,13 +126,13 @@ Friend Module Host
                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
                    If f.Name <> "MDI_Parent" Then f.Close()
                Next
-               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                   f.Dispose()
-               Next
-               ' Dialogs closed earlier are hidden, not gone: every default instance starts anew.
+               ' Look-ups that hid themselves after a pick are not among the open forms under Mono.
                For Each fi In Forms.GetType.GetFields(BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance)
                    Dim f = TryCast(fi.GetValue(Forms), Form)
-                   If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
+                   If f IsNot Nothing AndAlso Not f.IsDisposed AndAlso Not f.Visible AndAlso f.MdiParent IsNot Nothing Then f.Dispose()
+               Next
+               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                   f.Dispose()
                Next
                Forms.SplashScreen.CEK_Aktivasi()
            End Sub)
