@@ -1775,8 +1775,9 @@ GO
 
 -- Balance-sheet report views (Report.vb refills Jurnal_PI with the unposted lines inside the
 -- period and Jurnal_PA with those after it): Saldo is the balance at the end of the period,
--- Saldo_Awal the balance at its start, in the normal direction.
-CREATE VIEW rpt_Neraca_Aktiva AS
+-- Saldo_Awal the balance at its start, in the normal direction; assets (category 1) and
+-- liabilities/equity (category 2) are the two halves of Neraca_Saldo.
+CREATE VIEW Neraca_Saldo AS
 SELECT a.CID, a.GID, a.HID, a.KodeAkun, a.NamaAkun, a.Normal_Post,
        COALESCE(a.Saldo_Awal, 0)
        + (CASE WHEN a.Normal_Post = 'Kredit' THEN -1 ELSE 1 END)
@@ -1797,31 +1798,15 @@ LEFT JOIN (
     SELECT KodeAkun, SUM(COALESCE(Debet, 0) - COALESCE(Kredit, 0)) AS Net
     FROM Jurnal_PA GROUP BY KodeAkun
 ) jpa ON jpa.KodeAkun = a.KodeAkun
-WHERE a.CID = 1 AND a.LR = 0
+WHERE a.LR = 0
+GO
+
+CREATE VIEW rpt_Neraca_Aktiva AS
+SELECT * FROM Neraca_Saldo WHERE CID = 1
 GO
 
 CREATE VIEW rpt_Neraca_Pasiva AS
-SELECT a.CID, a.GID, a.HID, a.KodeAkun, a.NamaAkun, a.Normal_Post,
-       COALESCE(a.Saldo_Awal, 0)
-       + (CASE WHEN a.Normal_Post = 'Kredit' THEN -1 ELSE 1 END)
-         * (COALESCE(t.Net, 0) - COALESCE(jpa.Net, 0) - COALESCE(jpi.Net, 0)) AS Saldo_Awal,
-       COALESCE(a.Saldo_Awal, 0)
-       + (CASE WHEN a.Normal_Post = 'Kredit' THEN -1 ELSE 1 END)
-         * (COALESCE(t.Net, 0) - COALESCE(jpa.Net, 0)) AS Saldo
-FROM Akun_Daftar a
-LEFT JOIN (
-    SELECT KodeAkun, SUM(COALESCE(Debet, 0) - COALESCE(Kredit, 0)) AS Net
-    FROM Jurnal_Detail WHERE Posted = 0 GROUP BY KodeAkun
-) t ON t.KodeAkun = a.KodeAkun
-LEFT JOIN (
-    SELECT KodeAkun, SUM(COALESCE(Debet, 0) - COALESCE(Kredit, 0)) AS Net
-    FROM Jurnal_PI GROUP BY KodeAkun
-) jpi ON jpi.KodeAkun = a.KodeAkun
-LEFT JOIN (
-    SELECT KodeAkun, SUM(COALESCE(Debet, 0) - COALESCE(Kredit, 0)) AS Net
-    FROM Jurnal_PA GROUP BY KodeAkun
-) jpa ON jpa.KodeAkun = a.KodeAkun
-WHERE a.CID = 2 AND a.LR = 0
+SELECT * FROM Neraca_Saldo WHERE CID = 2
 GO
 
 -- Profit and loss accounts, credit positive, so that SUM(Saldo) is the result to the period end.
