@@ -109,6 +109,23 @@ Namespace DevComponents.DotNetBar
             End Try
         End Sub
 
+        Private _handle As IntPtr
+
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            _handle = Handle
+            MyBase.OnHandleCreated(e)
+        End Sub
+
+        ''' <summary>Under X11 Mono raises Load while it creates the window; a form that sets its
+        ''' MdiParent there gets a new window, and then the outer creation hands the form the old,
+        ''' destroyed one. The form takes its live window back, so that Close destroys it and it
+        ''' gets no messages once disposed.</summary>
+        Protected Overrides Sub CreateHandle()
+            MyBase.CreateHandle()
+            Dim window = CType(GetType(Control).GetField("window", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Me), NativeWindow)
+            If window.Handle <> _handle Then window.AssignHandle(_handle)
+        End Sub
+
         ''' <summary>A form that is gone lets its list boxes go of the data they show. Under Mono
         ''' they otherwise stay bound to the program's shared data sets, and their handlers run
         ''' (on the shared connection) whenever another form refills those sets.</summary>

@@ -279,4 +279,28 @@ Public Class PurchaseStockTests
             Assert.Contains(m, Messages)
         Next
     End Sub
+
+    <Fact>
+    Public Sub PurchaseClosedWithTutupTakesItsWindowAlong()
+        ClickRibbon("Transaksi", "Pembelian")
+        Dim first As Form = Nothing, h As IntPtr
+        UI(Sub() Forms.Purchase_List.btnNew.PerformClick())
+        Answers.Enqueue(DialogResult.OK)
+        UI(Sub()
+               first = Forms.Purchase
+               ' A form that became an MDI child while it loaded still holds its window.
+               Assert.True(first.IsHandleCreated)
+               h = first.Handle
+               Forms.Purchase.btnClose.PerformClick()
+           End Sub)
+        Pump()
+        UI(Sub()
+               Assert.True(first.IsDisposed)
+               Assert.Null(NativeWindow.FromHandle(h))
+               Forms.Purchase_List.btnNew.PerformClick()
+               Assert.NotSame(first, Forms.Purchase)
+               Assert.Same(Forms.MDI_Parent, Forms.Purchase.MdiParent)
+               Assert.True(Forms.Purchase.IsHandleCreated)
+           End Sub)
+    End Sub
 End Class
