@@ -677,12 +677,12 @@ Namespace My
         End Property
 
         ''' <summary>
-        ''' Mono's settings provider writes a setting that was never read as empty; reading each
-        ''' one first keeps its value.
+        ''' Mono's settings provider writes a setting that was never set as empty; setting each
+        ''' one to its own value first keeps it.
         ''' </summary>
         Public Overrides Sub Save()
             For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
-                Dim value As Object = Me(p.Name)
+                Me(p.Name) = Me(p.Name)
             Next
             MyBase.Save()
         End Sub
