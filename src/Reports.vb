@@ -887,7 +887,7 @@ Public Class Reports
                 'Connection DB  
                 Fungsi.DBLogon()
             Case "Periodic Sales Per Kasir Header"
-                SUM_Card_User()
+                SUM_Card_Kasir()
                 ' Mengosongkan Variable  
                 Public_Var.cryRpt.Close()
 
@@ -905,7 +905,7 @@ Public Class Reports
                 'Connection DB  
                 Fungsi.DBLogon()
             Case "Periodic Sales Per Kasir Detail"
-                SUM_Card_User()
+                SUM_Card_Kasir()
                 ' Mengosongkan Variable  
                 Public_Var.cryRpt.Close()
 

@@ -267,11 +267,12 @@ Public Class ReportTests
         Has(Typed("ButtonItem22"), "rptSales_Consigment_All.rpt", Range("{Jual_Detail_Consigment.TglFak}"))
         Has(Typed("ButtonItem23", "000"), "Consigment", "'000'")
         Has(Typed("btnLStockKonsinyasi", "000"), "rpt_Stock_Consigment.rpt", "{Stock.Consignor}='000'", "Consignor_Code = 000")
-        ' The cashier reports are of today and of the cashier logged in.
+        ' The cashier reports are of today and of the cashier logged in, with the day's card total.
+        Exec("INSERT INTO CardDetail VALUES ('J3','Debit','BCA','4111',30000,@p0,'01')", Date.Today)
         Dim today = "{Jual_Detail.TglFak} IN #" & Date.Today & "# TO #" & Date.Today & "# And {Jual_Detail.UserID}='01'"
-        Has(Typed("btnLKPenjualan"), "rptSales_Kasir", today)
-        Has(Typed("btnLKasirHeader"), "rptSales_User_Header.rpt", today, "Dari = " & Date.Today)
-        Has(Typed("btnLKasirHeaderDetail"), "rptSales_User.rpt", today, "UserName = Admin")
+        Has(Typed("btnLKPenjualan"), "rptSales_Kasir", today, "Card = 30000")
+        Has(Typed("btnLKasirHeader"), "rptSales_User_Header.rpt", today, "Dari = " & Date.Today, "Card = 30000")
+        Has(Typed("btnLKasirHeaderDetail"), "rptSales_User.rpt", today, "UserName = Admin", "Card = 30000")
     End Sub
 
     <Fact>
