@@ -186,6 +186,8 @@ Public Class R_Daily_Sales
         End With
         chkAllLocation.Checked = False
         GET_System()
+        DELETE()
+        COPY()
 
         ' With multi-location off, the checkbox stays unchecked, so reports always filter by the
         ' saved location.

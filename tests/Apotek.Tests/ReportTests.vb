@@ -113,7 +113,12 @@ Public Class ReportTests
 
     <Fact>
     Public Sub DailySalesOfOneDay()
+        ' Showing the form copies today's sales and stock into its work tables.
+        Exec("INSERT INTO JualDetail VALUES ('J3',1,@p0,1,'B001',1000,1500,0,3,3000,4500,0,'01','Gudang')", Date.Today)
         Pick("btnDailySales")
+        Assert.Equal("J3", Scalar("SELECT NoFak FROM JualDetail_Daily"))
+        Assert.Equal(3D, CDec(Scalar("SELECT Jual FROM Stock_Daily_Table WHERE Kode = 'B001' AND Tanggal = @p0", Date.Today)))
+        Assert.Equal(108D, CDec(Scalar("SELECT Awal FROM Lokasi_Stock_Daily_Table WHERE Kode = 'B001' AND Lokasi = 'Gudang'")))
         Has(Run("R_Daily_Sales", "btnSales", fill:=Sub() Forms.R_Daily_Sales.dtTanggal.Value = New Date(2026, 1, 10)),
             "rptSales_Daily_Location.rpt", "{Jual_Detail.TglFak}=#" & New Date(2026, 1, 10) & "# AND {Jual_Detail.Lokasi}='Gudang'", "Naper = Apotek Sehat")
     End Sub
