@@ -258,12 +258,12 @@ Public Class Anggota_Simpanan_List
         With Reports
             .MdiParent = MDI_Parent
             .lblReport.Text = ReportType
-            ' The dates are copied before Show and the preview so that the report uses this form's
-            ' range.
-            .dtDari.Value = dtDari.Value
-            .dtSampai.Value = dtSampai.Value
             .Show()
             .Focus()
+            ' The dates are copied after Show (whose Load sets both to today) and before the
+            ' preview, so that the report uses this form's range.
+            .dtDari.Value = dtDari.Value
+            .dtSampai.Value = dtSampai.Value
             .btnPreview.PerformClick()
         End With
     End Sub

@@ -1477,6 +1477,22 @@ Public Class Reports
 
                 'Connection DB  
                 Fungsi.DBLogon()
+            Case "Simpanan Anggota"
+                ' Mengosongkan Variable  
+                Public_Var.cryRpt.Close()
+
+                'Refreh Rpt  
+                Public_Var.cryRpt.Load(Application.StartupPath & "\Report\rptAnggota_Simpanan.rpt")
+                Public_Var.cryRpt.RecordSelectionFormula = "{Anggota_Simpanan.TglTrx} IN #" & dtDari.Value.Date & "# TO #" & dtSampai.Value.Date & "#"
+
+                'Parameter  
+                GET_PARAMETER()
+
+                'Report View  
+                CR.ReportSource = Public_Var.cryRpt
+
+                'Connection DB  
+                Fungsi.DBLogon()
         End Select
 
         ' The code box is shown or hidden only here, so for these report types it appears after

@@ -286,5 +286,15 @@ Public Class FinanceTests
         Assert.Equal("S2", Scalar("SELECT NoTrx FROM Anggota_Simpanan"))
         Assert.Equal("J2", Scalar("SELECT No_Trx FROM Jurnal_Head"))
         Assert.Equal("J2", Scalar("SELECT No_Trx FROM Jurnal_Detail"))
+        ' Cetak prints the savings of the list's period.
+        Dim t = ""
+        UI(Sub()
+               Forms.Anggota_Simpanan_List.btnPrint.PerformClick()
+               t = Forms.Reports.CR.ReportText
+           End Sub)
+        Dim d1 = New Date(Date.Today.Year, Date.Today.Month, 1)
+        Assert.Contains("rptAnggota_Simpanan.rpt", t)
+        Assert.Contains("{Anggota_Simpanan.TglTrx} IN #" & d1 & "# TO #" & Date.Today & "#", t)
+        Assert.Contains("Dari = " & d1, t)
     End Sub
 End Class
