@@ -15,8 +15,8 @@ Public Class Report_Accounting
         ' the ones its report has. The five set after the Select apply to every report.
         crParameterFieldDefinitions = cryRpt.DataDefinition.ParameterFields
         GET_System()
-        ' Jurnal Umum takes its period from the Jurnal_Umum form; the other cases take it from the
-        ' Report form. If ReportType matches no case, Dari and Sampai keep their earlier values.
+        ' Jurnal Umum and Buku Besar take their period from their own forms; the other cases from
+        ' the Report form. If ReportType matches no case, Dari and Sampai keep their earlier values.
         Select Case ReportType
             Case "Jurnal Umum"
                 ' .Date drops the time part, so both bounds are whole days.
@@ -71,8 +71,8 @@ Public Class Report_Accounting
                 Dari = Report.dtDari.Value.Date
                 Sampai = Report.dtSampai.Value.Date
             Case "Buku Besar"
-                Dari = Report.dtDari.Value.Date
-                Sampai = Report.dtSampai.Value.Date
+                Dari = Buku_Besar.dtDari.Value.Date
+                Sampai = Buku_Besar.dtSampai.Value.Date
 
                 crParameterFieldLocation = crParameterFieldDefinitions.Item("NoKun")
                 crParameterValues = crParameterFieldLocation.CurrentValues

@@ -386,7 +386,7 @@ Public Class ReportTests
                Forms.Buku_Besar.btnPrint.PerformClick()
                t = Forms.Report_Accounting.CR.ReportText
            End Sub)
-        Has(t, "rpt_BukuBesar.rpt", Range("{Jurnal_Detail.Tanggal}") & " AND {Jurnal_Detail.KodeAkun}='1101'", "Saldo_Akhir = 3,000")
+        Has(t, "rpt_BukuBesar.rpt", Range("{Jurnal_Detail.Tanggal}") & " AND {Jurnal_Detail.KodeAkun}='1101'", "Saldo_Akhir = 3,000", "Dari = " & D1, "Sampai = " & D2)
     End Sub
 
     <Fact>
