@@ -49,6 +49,8 @@ Public Class List_Transaksi
         End With
         Try
             cmd.ExecuteNonQuery()
+            cmd.CommandText = "DELETE FROM Jurnal_Detail WHERE No_Trx=@No_Trx"
+            cmd.ExecuteNonQuery()
             SQL_Conn.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -244,6 +246,18 @@ Public Class List_Transaksi
                         .Focus()
                     End With
             End Select
+        End If
+    End Sub
+
+    Private Sub DGX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGX.KeyDown
+        If e.KeyCode = Keys.Delete AndAlso DGX.CurrentRow IsNot Nothing Then
+            ' Column 4 is the closed flag, as in DGX_CellDoubleClick.
+            If DGX.Item(4, DGX.CurrentRow.Index).Value = True Then
+                MsgBox("Transaksi Sudah Ditutup. Perubahan tidak dapat dilakukan.", MsgBoxStyle.Information)
+            ElseIf MsgBox("Apakah Anda Yakin Akan Menghapus Transaksi Nomor " & DGX.Item(0, DGX.CurrentRow.Index).Value & "?", MsgBoxStyle.YesNo, "Confirm") = vbYes Then
+                DEL_Jurnal_Head()
+                btnRefresh.PerformClick()
+            End If
         End If
     End Sub
 

@@ -51,6 +51,28 @@ Public Class JournalTests
     End Sub
 
     <Fact>
+    Public Sub JournalEntryIsDeletedWithItsLinesAndAPostedOneRefused()
+        For Each d In {({"T1", False}), ({"T2", True})}
+            Exec("INSERT INTO Jurnal_Head (No_Trx,Tanggal,Jenis_Trx,Nominal,Posted) VALUES (@p0,@p1,'BKM',1000,@p2)", d(0), Date.Today, d(1))
+            Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit) VALUES (@p0,@p1,1,'1101',1000,0)", d(0), Date.Today)
+        Next
+        ClickRibbon("Transaksi Akuntansi", "Kas/Bank Masuk")
+        Answers.Enqueue(DialogResult.Yes)
+        UI(Sub()
+               With Forms.List_Transaksi
+                   .DGX.CurrentCell = .DGX.Rows(0).Cells(0)
+                   Press(.DGX, Keys.Delete)
+                   Assert.Equal(1, .DGX.RowCount)
+                   .DGX.CurrentCell = .DGX.Rows(0).Cells(0)
+                   Press(.DGX, Keys.Delete)
+               End With
+           End Sub)
+        Assert.Equal("Transaksi Sudah Ditutup. Perubahan tidak dapat dilakukan.", Messages.Last)
+        Assert.Equal("T2", Scalar("SELECT No_Trx FROM Jurnal_Head"))
+        Assert.Equal("T2", Scalar("SELECT No_Trx FROM Jurnal_Detail"))
+    End Sub
+
+    <Fact>
     Public Sub EachJournalTypeIsSavedAndAnUnbalancedOneRefused()
         ClickRibbon("Transaksi Akuntansi", "Kas/Bank Masuk")
         For Each entry In {({"BKK", "5103", "1101"}), ({"MUT", "1102", "1101"}), ({"NON", "1301", "2101"}), ({"JUM", "1101", "3101"})}
