@@ -243,7 +243,7 @@ CREATE TABLE Settings (
     SS nvarchar(50),
     Penjualan_Jasa nvarchar(50),
     Penggunaan_Stock nvarchar(50),
-    Hutang_PPN nvarchar(50) DEFAULT '2102'
+    Hutang_PPN nvarchar(50) DEFAULT '2211011002'
 )
 GO
 
@@ -1909,6 +1909,8 @@ GO
 
 -- Chart of accounts: categories 1 Aktiva and 2 Passiva (balance sheet, NR=1), 3 Pendapatan and
 -- 4 Biaya (profit and loss, LR=1). CF=1 marks cash accounts, MT=1 accounts usable in transfers.
+-- Codes are as Account's tree and forms build them: category 1 character, group 2 (category
+-- and a digit), header 6 (category, group and 101...), account 10 (header and 1001...).
 INSERT INTO Akun_Category (ID, CategoryName) VALUES (1, 'Aktiva')
 GO
 INSERT INTO Akun_Category (ID, CategoryName) VALUES (2, 'Passiva')
@@ -1944,56 +1946,56 @@ GO
 INSERT INTO Akun_Header (CID, GID, HID, Header_Name) VALUES (4, 41, 441101, 'Biaya')
 GO
 
-INSERT INTO Akun_Daftar VALUES (1, 11, 111101, '1101', 'Kas', 'Debet', 0, 1, 1, 1, 0, 0)
+INSERT INTO Akun_Daftar VALUES (1, 11, 111101, '1111011001', 'Kas', 'Debet', 0, 1, 1, 1, 0, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (1, 11, 111101, '1102', 'Bank', 'Debet', 0, 1, 1, 1, 0, 0)
+INSERT INTO Akun_Daftar VALUES (1, 11, 111101, '1111011002', 'Bank', 'Debet', 0, 1, 1, 1, 0, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (1, 11, 111102, '1201', 'Piutang Dagang', 'Debet', 0, 0, 0, 1, 0, 0)
+INSERT INTO Akun_Daftar VALUES (1, 11, 111102, '1111021001', 'Piutang Dagang', 'Debet', 0, 0, 0, 1, 0, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (1, 11, 111103, '1301', 'Persediaan Barang', 'Debet', 0, 0, 0, 1, 0, 0)
+INSERT INTO Akun_Daftar VALUES (1, 11, 111103, '1111031001', 'Persediaan Barang', 'Debet', 0, 0, 0, 1, 0, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (2, 21, 221101, '2101', 'Hutang Dagang', 'Kredit', 0, 0, 0, 1, 0, 0)
+INSERT INTO Akun_Daftar VALUES (2, 21, 221101, '2211011001', 'Hutang Dagang', 'Kredit', 0, 0, 0, 1, 0, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (2, 21, 221101, '2102', 'Hutang PPN', 'Kredit', 0, 0, 0, 1, 0, 0)
+INSERT INTO Akun_Daftar VALUES (2, 21, 221101, '2211011002', 'Hutang PPN', 'Kredit', 0, 0, 0, 1, 0, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (2, 21, 221101, '2103', 'Simpanan Sukarela', 'Kredit', 0, 0, 0, 1, 0, 0)
+INSERT INTO Akun_Daftar VALUES (2, 21, 221101, '2211011003', 'Simpanan Sukarela', 'Kredit', 0, 0, 0, 1, 0, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (2, 22, 222101, '3101', 'Modal', 'Kredit', 0, 0, 0, 1, 0, 1)
+INSERT INTO Akun_Daftar VALUES (2, 22, 222101, '2221011001', 'Modal', 'Kredit', 0, 0, 0, 1, 0, 1)
 GO
-INSERT INTO Akun_Daftar VALUES (2, 22, 222101, '3102', 'Laba Ditahan', 'Kredit', 0, 0, 0, 1, 0, 1)
+INSERT INTO Akun_Daftar VALUES (2, 22, 222101, '2221011002', 'Laba Ditahan', 'Kredit', 0, 0, 0, 1, 0, 1)
 GO
-INSERT INTO Akun_Daftar VALUES (2, 22, 222101, '3103', 'Simpanan Pokok', 'Kredit', 0, 0, 0, 1, 0, 1)
+INSERT INTO Akun_Daftar VALUES (2, 22, 222101, '2221011003', 'Simpanan Pokok', 'Kredit', 0, 0, 0, 1, 0, 1)
 GO
-INSERT INTO Akun_Daftar VALUES (2, 22, 222101, '3104', 'Simpanan Wajib', 'Kredit', 0, 0, 0, 1, 0, 1)
+INSERT INTO Akun_Daftar VALUES (2, 22, 222101, '2221011004', 'Simpanan Wajib', 'Kredit', 0, 0, 0, 1, 0, 1)
 GO
-INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '4101', 'Penjualan', 'Kredit', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '3311011001', 'Penjualan', 'Kredit', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '4102', 'Pendapatan Jasa', 'Kredit', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '3311011002', 'Pendapatan Jasa', 'Kredit', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '4103', 'Pendapatan Discount', 'Kredit', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '3311011003', 'Pendapatan Discount', 'Kredit', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '4104', 'Pendapatan Selisih HPP', 'Kredit', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '3311011004', 'Pendapatan Selisih HPP', 'Kredit', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '4105', 'Pendapatan Selisih Stock', 'Kredit', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (3, 31, 331101, '3311011005', 'Pendapatan Selisih Stock', 'Kredit', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '5101', 'Harga Pokok Penjualan', 'Debet', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '4411011001', 'Harga Pokok Penjualan', 'Debet', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '5102', 'Biaya Discount', 'Debet', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '4411011002', 'Biaya Discount', 'Debet', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '5103', 'Biaya Retur', 'Debet', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '4411011003', 'Biaya Retur', 'Debet', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '5104', 'Biaya Selisih HPP', 'Debet', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '4411011004', 'Biaya Selisih HPP', 'Debet', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '5105', 'Biaya Selisih Stock', 'Debet', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '4411011005', 'Biaya Selisih Stock', 'Debet', 0, 0, 0, 0, 1, 0)
 GO
-INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '5106', 'Biaya Penggunaan Stock', 'Debet', 0, 0, 0, 0, 1, 0)
+INSERT INTO Akun_Daftar VALUES (4, 41, 441101, '4411011006', 'Biaya Penggunaan Stock', 'Debet', 0, 0, 0, 0, 1, 0)
 GO
 
 -- The linked accounts, in the column order Read_Setting reads them.
 INSERT INTO Settings (Kas, Persediaan, Piutang, Hutang, Penjualan, HPP, By_Disc, Pnd_Disc,
     By_Retur, Pnd_HPP, By_HPP, Pnd_Stok, By_Stok, Laba_Ditahan, SP, SW, SS, Penjualan_Jasa,
     Penggunaan_Stock, Hutang_PPN)
-VALUES ('1101', '1301', '1201', '2101', '4101', '5101', '5102', '4103',
-    '5103', '4104', '5104', '4105', '5105', '3102', '3103', '3104', '2103', '4102',
-    '5106', '2102')
+VALUES ('1111011001', '1111031001', '1111021001', '2211011001', '3311011001', '4411011001', '4411011002',
+    '3311011003', '4411011003', '3311011004', '4411011004', '3311011005', '4411011005', '2221011002',
+    '2221011003', '2221011004', '2211011003', '3311011002', '4411011006', '2211011002')
 GO

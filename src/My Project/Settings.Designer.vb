@@ -470,7 +470,7 @@ Namespace My
         End Property
 
         <Global.System.Configuration.UserScopedSettingAttribute()> _
-        <Global.System.Configuration.DefaultSettingValueAttribute("1101")> _
+        <Global.System.Configuration.DefaultSettingValueAttribute("1111011001")> _
         Public Property Kas() As String
             Get
                 Return CType(Me("Kas"), String)

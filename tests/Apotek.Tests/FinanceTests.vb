@@ -58,8 +58,8 @@ Public Class FinanceTests
         Assert.Contains("Pembayaran Lebih Besar Dari Sisa Faktur.", Messages)
         Assert.Equal(0D, CDec(Scalar("SELECT SUM(Sisa_Faktur) FROM JualHead")))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM JualHead WHERE Lunas=1")))
-        Assert.Equal("0 80,000 0 80,000", Ledger("1101"))
-        Assert.Equal("0 0 80,000 -80,000", Ledger("1201"))
+        Assert.Equal("0 80,000 0 80,000", Ledger("1111011001"))
+        Assert.Equal("0 0 80,000 -80,000", Ledger("1111021001"))
         UI(Sub() Assert.Equal(3, Forms.Piutang_List.DGX.RowCount))
         ' Deleting the 30,000 payment of F002 gives the invoice its balance back and drops its journal.
         Answers.Enqueue(DialogResult.Yes)
@@ -72,7 +72,7 @@ Public Class FinanceTests
            End Sub)
         Assert.Equal(30000D, CDec(Scalar("SELECT Sisa_Faktur FROM JualHead WHERE NoFaktur='F002'")))
         Assert.Equal(False, CBool(Scalar("SELECT Lunas FROM JualHead WHERE NoFaktur='F002'")))
-        Assert.Equal("0 50,000 0 50,000", Ledger("1101"))
+        Assert.Equal("0 50,000 0 50,000", Ledger("1111011001"))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Head")))
     End Sub
 
@@ -92,7 +92,7 @@ Public Class FinanceTests
                    Dim c = Function(name As String) f.Controls.Find(name, True)(0)
                    c("txtKode_S").Text = code
                    Press(c("txtKode_S"), Keys.Enter)
-                   CType(c("cboAkun"), ComboBox).SelectedValue = "1102"
+                   CType(c("cboAkun"), ComboBox).SelectedValue = "1111011002"
                    c("txtBayar").Text = amount
                    Press(c("txtBayar"), Keys.Enter)
                    CType(c("btnSimpan"), Button).PerformClick()
@@ -103,8 +103,8 @@ Public Class FinanceTests
         Assert.Contains("Pembayaran Lebih Besar Dari Hutang. Apakah Akan Dilanjutkan..??", Messages)
         Assert.Equal(0D, CDec(Scalar("SELECT Saldo FROM Customer_Detail WHERE Kode='C01'")))
         Assert.Equal(0D, CDec(Scalar("SELECT Saldo FROM Supplier_Detail WHERE Kode='S01'")))
-        Assert.Equal("0 80,000 80,000 0", Ledger("1102"))
-        Assert.Equal("0 80,000 0 -80,000", Ledger("2101"))
+        Assert.Equal("0 80,000 80,000 0", Ledger("1111011002"))
+        Assert.Equal("0 80,000 0 -80,000", Ledger("2211011001"))
         UI(Sub()
                Assert.Equal(2, Forms.Piutang_List.DGX.RowCount)
                Assert.Equal(2, Forms.Hutang_List.DGX.RowCount)
@@ -132,7 +132,7 @@ Public Class FinanceTests
         Assert.Contains("Pembayaran Lebih Besar Dari Sisa Faktur.", Messages)
         Assert.Equal(0D, CDec(Scalar("SELECT SUM(Sisa_Faktur) FROM BeliHead")))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM BeliHead WHERE Lunas=1")))
-        Assert.Equal("0 0 80,000 -80,000", Ledger("1101"))
+        Assert.Equal("0 0 80,000 -80,000", Ledger("1111011001"))
         Answers.Enqueue(DialogResult.Yes)
         UI(Sub()
                Dim g = Forms.Hutang_List.DGX
@@ -142,7 +142,7 @@ Public Class FinanceTests
            End Sub)
         Assert.Equal(30000D, CDec(Scalar("SELECT Sisa_Faktur FROM BeliHead WHERE NoFaktur='BF002'")))
         Assert.Equal(False, CBool(Scalar("SELECT Lunas FROM BeliHead WHERE NoFaktur='BF002'")))
-        Assert.Equal("0 0 50,000 -50,000", Ledger("1101"))
+        Assert.Equal("0 0 50,000 -50,000", Ledger("1111011001"))
     End Sub
 
     <Fact>
@@ -187,7 +187,7 @@ Public Class FinanceTests
     <Fact>
     Public Sub OpeningBalancesAreSavedShownInTheCashBookAndAnUnbalancedSetFlagged()
         ClickRibbon("Tools", "Set Saldo Awal")
-        For Each p In {({"DGXAktiva", "1101"}), ({"DGXPassiva", "3101"})}
+        For Each p In {({"DGXAktiva", "1111011001"}), ({"DGXPassiva", "2221011001"})}
             Dim grid = p(0), code = p(1)
             UI(Sub()
                    Dim g = CType(Forms.Saldo_Awal.Controls.Find(grid, True)(0), DataGridView)
@@ -198,13 +198,13 @@ Public Class FinanceTests
                    Press(Forms.Saldo_Update.txtAwal, Keys.Enter)
                    Forms.Saldo_Update.btnSave.PerformClick()
                End Sub)
-            If code = "1101" Then UI(Sub() Assert.Equal("250,000", Forms.Saldo_Awal.txtBalance.Text))
+            If code = "1111011001" Then UI(Sub() Assert.Equal("250,000", Forms.Saldo_Awal.txtBalance.Text))
         Next
         UI(Sub() Assert.Equal("0", Forms.Saldo_Awal.txtBalance.Text))
-        Assert.Equal(250000D, CDec(Scalar("SELECT Saldo_Awal FROM Akun_Daftar WHERE KodeAkun='3101'")))
+        Assert.Equal(250000D, CDec(Scalar("SELECT Saldo_Awal FROM Akun_Daftar WHERE KodeAkun='2221011001'")))
         ClickRibbon("Laporan Akuntansi", "Kas Harian")
         UI(Sub() Assert.Equal("250,000", Forms.Buku_Besar.txtSaldo.Text))
-        Exec("UPDATE Akun_Daftar SET Saldo_Awal=0 WHERE KodeAkun='3101'")
+        Exec("UPDATE Akun_Daftar SET Saldo_Awal=0 WHERE KodeAkun='2221011001'")
         UI(Sub()
                Forms.Saldo_Awal.btnRefresh.PerformClick()
                Forms.Saldo_Awal.Close()
@@ -214,25 +214,25 @@ Public Class FinanceTests
 
     <Fact>
     Public Sub LinkedAccountChosenIsSavedAndTakenUpByTheProgram()
-        Exec("INSERT INTO Akun_Daftar VALUES (1, 11, 111102, '1202', 'Piutang Lain', 'Debet', 0, 0, 0, 1, 0, 0)")
+        Exec("INSERT INTO Akun_Daftar VALUES (1, 11, 111102, '1111021002', 'Piutang Lain', 'Debet', 0, 0, 0, 1, 0, 0)")
         ClickRibbon("Tools", "Auto Journal")
         UI(Sub()
                Forms.Conected_Account.Button3.PerformClick()
                Dim g = Forms.Find_Account.DGX
-               g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(3).Value) = "1202").Cells(0)
+               g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(3).Value) = "1111021002").Cells(0)
                Press(g, Keys.Enter)
-               Assert.Equal("1202", Forms.Conected_Account.txtPiutang_ID.Text)
+               Assert.Equal("1111021002", Forms.Conected_Account.txtPiutang_ID.Text)
                Forms.Conected_Account.btnSave.PerformClick()
-               Assert.Equal("1202", Forms.MDI_Parent.Piutang)
+               Assert.Equal("1111021002", Forms.MDI_Parent.Piutang)
            End Sub)
         Assert.Contains("Pengaturan Tersimpan", Messages)
-        Assert.Equal("1202", Scalar("SELECT Piutang FROM Settings"))
-        Assert.Equal("2102", Scalar("SELECT Hutang_PPN FROM Settings"))
+        Assert.Equal("1111021002", Scalar("SELECT Piutang FROM Settings"))
+        Assert.Equal("2211011002", Scalar("SELECT Hutang_PPN FROM Settings"))
     End Sub
 
     <Fact>
     Public Sub JournalListTotalsAndSearchFindEntriesAndAnEmptyKeywordIsRefused()
-        For Each j In {({"J1", "1101", "4101", "1000", "Jual tunai"}), ({"J2", "5103", "1101", "400", "Biaya retur"})}
+        For Each j In {({"J1", "1111011001", "3311011001", "1000", "Jual tunai"}), ({"J2", "4411011003", "1111011001", "400", "Biaya retur"})}
             Exec("INSERT INTO Jurnal_Head (No_Trx,Tanggal,Jenis_Trx,Nominal) VALUES (@p0,@p1,'JUM',@p2)", j(0), Date.Today, CDec(j(3)))
             Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit,Keterangan) VALUES (@p0,@p1,1,@p2,@p4,0,@p5)", j(0), Date.Today, j(1), j(2), CDec(j(3)), j(4))
             Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit,Keterangan) VALUES (@p0,@p1,2,@p3,0,@p4,@p5)", j(0), Date.Today, j(1), j(2), CDec(j(3)), j(4))
@@ -257,7 +257,7 @@ Public Class FinanceTests
                End With
            End Sub)
         Assert.Contains("Masukkan Kata Kunci Pencarian", Messages)
-        Assert.Equal("0 1,000 400 600", Ledger("1101"))
+        Assert.Equal("0 1,000 400 600", Ledger("1111011001"))
     End Sub
 
     <Fact>
@@ -267,7 +267,7 @@ Public Class FinanceTests
         For Each d In {({"S1", "J1", "100000"}), ({"S2", "J2", "50000"})}
             Exec("INSERT INTO Anggota_Simpanan (NoTrx,TglTrx,Customer,SP,SW,SS,Jurnal_ID) VALUES (@p0,@p1,'C01',@p2,0,0,@p3)", d(0), Date.Today, CDec(d(2)), d(1))
             Exec("INSERT INTO Jurnal_Head (No_Trx,Tanggal,Jenis_Trx,Nominal,Posted) VALUES (@p0,@p1,'Auto',@p2,@p3)", d(1), Date.Today, CDec(d(2)), d(1) = "J2")
-            Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit) VALUES (@p0,@p1,1,'1101',@p2,0)", d(1), Date.Today, CDec(d(2)))
+            Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit) VALUES (@p0,@p1,1,'1111011001',@p2,0)", d(1), Date.Today, CDec(d(2)))
         Next
         ClickRibbon("Transaksi", "Simpanan Anggota")
         Answers.Enqueue(DialogResult.Yes)

@@ -23,16 +23,16 @@ Public Class JournalTests
         UI(Sub()
                With Forms.Transaksi_Kas_Masuk
                    no = .txtNo.Text
-                   Assert.Equal("1101", .txtNokun.Text)
+                   Assert.Equal("1111011001", .txtNokun.Text)
                    .txtJumlah.Text = "150000"
                    .btnTambah.PerformClick()
-                   AddLine(Forms.Transaksi_Kas_Masuk, "Kredit", "4102", "150000")
+                   AddLine(Forms.Transaksi_Kas_Masuk, "Kredit", "3311011002", "150000")
                    .btnSimpan.PerformClick()
                End With
                Assert.Equal(1, Forms.List_Transaksi.DGX.Rows.Count)
            End Sub)
         Assert.Equal("BKM", Scalar("SELECT Jenis_Trx FROM Jurnal_Head WHERE No_Trx=@p0", no))
-        Assert.Equal(150000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx=@p0 AND KodeAkun='1101'", no)))
+        Assert.Equal(150000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx=@p0 AND KodeAkun='1111011001'", no)))
         UIBegin(Sub()
                     Dim g = Forms.List_Transaksi.DGX
                     g.CurrentCell = g.Rows(0).Cells(0)
@@ -41,8 +41,8 @@ Public Class JournalTests
         UI(Sub()
                With Forms.Transaksi_Kas_Masuk
                    Assert.Equal(2, .DGX.Rows.Count)
-                   AddLine(Forms.Transaksi_Kas_Masuk, "Debet", "1101", "5000")
-                   AddLine(Forms.Transaksi_Kas_Masuk, "Kredit", "4101", "5000")
+                   AddLine(Forms.Transaksi_Kas_Masuk, "Debet", "1111011001", "5000")
+                   AddLine(Forms.Transaksi_Kas_Masuk, "Kredit", "3311011001", "5000")
                    .btnSimpan.PerformClick()
                End With
            End Sub)
@@ -54,7 +54,7 @@ Public Class JournalTests
     Public Sub JournalEntryIsDeletedWithItsLinesAndAPostedOneRefused()
         For Each d In {({"T1", False}), ({"T2", True})}
             Exec("INSERT INTO Jurnal_Head (No_Trx,Tanggal,Jenis_Trx,Nominal,Posted) VALUES (@p0,@p1,'BKM',1000,@p2)", d(0), Date.Today, d(1))
-            Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit) VALUES (@p0,@p1,1,'1101',1000,0)", d(0), Date.Today)
+            Exec("INSERT INTO Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,Debet,Kredit) VALUES (@p0,@p1,1,'1111011001',1000,0)", d(0), Date.Today)
         Next
         ClickRibbon("Transaksi Akuntansi", "Kas/Bank Masuk")
         Answers.Enqueue(DialogResult.Yes)
@@ -75,7 +75,7 @@ Public Class JournalTests
     <Fact>
     Public Sub EachJournalTypeIsSavedAndAnUnbalancedOneRefused()
         ClickRibbon("Transaksi Akuntansi", "Kas/Bank Masuk")
-        For Each entry In {({"BKK", "5103", "1101"}), ({"MUT", "1102", "1101"}), ({"NON", "1301", "2101"}), ({"JUM", "1101", "3101"})}
+        For Each entry In {({"BKK", "4411011003", "1111011001"}), ({"MUT", "1111011002", "1111011001"}), ({"NON", "1111031001", "2211011001"}), ({"JUM", "1111011001", "2221011001"})}
             Dim e = entry
             UI(Sub()
                    Public_Var.List_Type = e(0)
@@ -91,8 +91,8 @@ Public Class JournalTests
         UI(Sub()
                Public_Var.List_Type = "JUM"
                Forms.List_Transaksi.btnNew.PerformClick()
-               AddLine(Forms.Transaksi_Jurnal, "Debet", "1101", "1000")
-               AddLine(Forms.Transaksi_Jurnal, "Kredit", "3101", "900")
+               AddLine(Forms.Transaksi_Jurnal, "Debet", "1111011001", "1000")
+               AddLine(Forms.Transaksi_Jurnal, "Kredit", "2221011001", "900")
                Forms.Transaksi_Jurnal.btnSimpan.PerformClick()
            End Sub)
         Assert.StartsWith("Jurnal Tidak Seimbang", Messages.Last)
@@ -100,14 +100,15 @@ Public Class JournalTests
     End Sub
 
     <Fact>
-    Public Sub NewAccountAppearsInTheTree()
+    Public Sub NewAccountAppearsInTheTreeAndASeededOneIsEdited()
         ClickRibbon("Tools", "Account List")
+        Dim kas = Function() Forms.Account.TreeView.Nodes(0).Nodes("1").Nodes("11").Nodes("111101")
         UI(Sub()
                ' Selecting a node loads its children, as a user's clicks down the tree do.
                Dim tv = Forms.Account.TreeView
                tv.SelectedNode = tv.Nodes(0).Nodes("1")
                tv.SelectedNode = tv.Nodes(0).Nodes("1").Nodes("11")
-               tv.SelectedNode = tv.Nodes(0).Nodes("1").Nodes("11").Nodes("111101")
+               tv.SelectedNode = kas()
            End Sub)
         UIBegin(Sub() Forms.Account.btnNew.PerformClick())
         Dim code As String = Nothing
@@ -117,8 +118,21 @@ Public Class JournalTests
                    .txtNamaAkun.Text = "Kas Kecil"
                    .btnSave.PerformClick()
                End With
-               Assert.True(Forms.Account.TreeView.Nodes(0).Nodes("1").Nodes("11").Nodes("111101").Nodes.ContainsKey(code))
+               Assert.True(kas().Nodes.ContainsKey(code))
            End Sub)
+        ' The seeded Kas and Bank come first under their header.
+        Assert.Equal("1111011003", code)
         Assert.Equal("Kas Kecil", Scalar("SELECT NamaAkun FROM Akun_Daftar WHERE KodeAkun=@p0", code))
+        ' Edit This Level on a seeded account opens it in Account_Daftar.
+        UI(Sub() Forms.Account.TreeView.SelectedNode = kas().Nodes("1111011001"))
+        UIBegin(Sub() Forms.Account.btnEdit.PerformClick())
+        UI(Sub()
+               With Forms.Account_Daftar
+                   Assert.Equal("Kas", .txtNamaAkun.Text)
+                   .txtNamaAkun.Text = "Kas Besar"
+                   .btnSave.PerformClick()
+               End With
+           End Sub)
+        Assert.Equal("Kas Besar", Scalar("SELECT NamaAkun FROM Akun_Daftar WHERE KodeAkun='1111011001'"))
     End Sub
 End Class

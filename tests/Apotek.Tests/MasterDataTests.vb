@@ -345,7 +345,7 @@ Public Class MasterDataTests
                Forms.Find_Account.txtCari.Text = "bank"
                Press(Forms.Find_Account.DGX, Keys.Enter)
            End Sub)
-        Assert.Equal("1102", UIText(Function() Forms.Conected_Account.txtKas_ID))
+        Assert.Equal("1111011002", UIText(Function() Forms.Conected_Account.txtKas_ID))
         UI(Sub()
                Forms.MDI_Parent.PenjualanPerUserToolStripMenuItem.PerformClick()
                Forms.Sales_User.btnCari.PerformClick()

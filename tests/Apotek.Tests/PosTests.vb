@@ -62,7 +62,7 @@ Public Class PosTests
         Assert.Equal(3D, CDec(Scalar("SELECT SUM(Qty) FROM JualDetail WHERE NoFak = @p0", noFak)))
         Assert.Equal(7D, Stock())
         Dim jid = Scalar("SELECT Jurnal_ID FROM JualHead WHERE NoFaktur = @p0", noFak)
-        Assert.Equal(4500D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '1101'", jid)))
+        Assert.Equal(4500D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '1111011001'", jid)))
         Assert.Equal(CDec(Scalar("SELECT SUM(Debet) FROM Jurnal_Detail WHERE No_Trx = @p0", jid)), CDec(Scalar("SELECT SUM(Kredit) FROM Jurnal_Detail WHERE No_Trx = @p0", jid)))
         Assert.Empty(Messages)
     End Sub
@@ -82,7 +82,7 @@ Public Class PosTests
         CloseCashBack()
         Assert.Equal(3000D, CDec(Scalar("SELECT Nominal FROM CardDetail WHERE NoFaktur = @p0 AND NomorKartu = '4111'", noFak)))
         Dim jid = Scalar("SELECT Jurnal_ID FROM JualHead WHERE NoFaktur = @p0", noFak)
-        Assert.Equal(3000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '1102'", jid)))
+        Assert.Equal(3000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '1111011002'", jid)))
         Assert.Equal(8D, Stock())
     End Sub
 

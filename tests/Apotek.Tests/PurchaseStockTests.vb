@@ -68,7 +68,7 @@ Public Class PurchaseStockTests
         Assert.Equal(18000D, CDec(Scalar("SELECT Saldo FROM Supplier_Detail WHERE Kode = 'S01'")))
         Dim jid = Scalar("SELECT Jurnal_ID FROM BeliHead WHERE NoFaktur = @p0", noFak)
         Assert.Equal({20000D, 20000D}, Journal(jid))
-        Assert.Equal(18000D, CDec(Scalar("SELECT Kredit FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '2101'", jid)))
+        Assert.Equal(18000D, CDec(Scalar("SELECT Kredit FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '2211011001'", jid)))
         ' The new purchase that the form opens afterwards holds the only other journal number.
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Head")))
         ' A new item entered from the purchase comes back into it; its selling price is updated there.
@@ -124,8 +124,8 @@ Public Class PurchaseStockTests
         ' The return takes the goods out of stock and the amount off the payable.
         Dim jid = Scalar("SELECT Jurnal_ID FROM ReturBeliHead")
         Assert.Equal({6000D, 6000D}, Journal(jid))
-        Assert.Equal(6000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '2101'", jid)))
-        Assert.Equal(6000D, CDec(Scalar("SELECT Kredit FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '1301'", jid)))
+        Assert.Equal(6000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '2211011001'", jid)))
+        Assert.Equal(6000D, CDec(Scalar("SELECT Kredit FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '1111031001'", jid)))
         ' Deleting the return from its list gives the invoice its balance back.
         Answers.Enqueue(DialogResult.Yes)
         UI(Sub()
@@ -154,9 +154,9 @@ Public Class PurchaseStockTests
         Assert.Equal(8D, Stock("B002"))
         Dim ids = {Scalar("SELECT Jurnal_ID FROM AturStock WHERE KodeBrg = 'B001'"), Scalar("SELECT Jurnal_ID FROM AturStock WHERE KodeBrg = 'B002'")}
         Assert.Equal({2000D, 2000D}, Journal(ids(0)))
-        Assert.Equal(2000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '5105'", ids(0))))
+        Assert.Equal(2000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '4411011005'", ids(0))))
         Assert.Equal({6000D, 6000D}, Journal(ids(1)))
-        Assert.Equal(6000D, CDec(Scalar("SELECT Kredit FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '4105'", ids(1))))
+        Assert.Equal(6000D, CDec(Scalar("SELECT Kredit FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '3311011005'", ids(1))))
     End Sub
 
     <Fact>
@@ -186,7 +186,7 @@ Public Class PurchaseStockTests
         ' 5 strips in stock lose 1,500 each.
         Dim jid = Scalar("SELECT Jurnal_ID FROM LR_By_HPP WHERE KodeBrg = 'B002'")
         Assert.Equal({7500D, 7500D}, Journal(jid))
-        Assert.Equal(7500D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '5104'", jid)))
+        Assert.Equal(7500D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '4411011004'", jid)))
     End Sub
 
     <Fact>
@@ -229,7 +229,7 @@ Public Class PurchaseStockTests
         Assert.Equal(3D, Stock("B002"))
         Dim jid = Scalar("SELECT Jurnal_ID FROM PStockHead WHERE Total = 6000")
         Assert.Equal({6000D, 6000D}, Journal(jid))
-        Assert.Equal(6000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '5106'", jid)))
+        Assert.Equal(6000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '4411011006'", jid)))
     End Sub
 
     <Fact>

@@ -24,8 +24,8 @@ Public Class ReportTests
         Exec("INSERT INTO BeliDetail VALUES ('P1',1,'2026-01-05','B001',1000,0,10,10000,0,'01','Gudang')," &
              "('P2',1,'2026-02-05','B002',2000,0,5,10000,0,'01','Gudang')")
         Exec("INSERT INTO Jurnal_Head VALUES ('T1','2026-01-10','JUM',3000,0),('T2','2026-02-10','JUM',6000,0)")
-        Exec("INSERT INTO Jurnal_Detail VALUES ('T1','2026-01-10',1,'1101','Kas',3000,0,'Jual',0),('T1','2026-01-10',2,'4101','Penjualan',0,3000,'Jual',0)," &
-             "('T2','2026-02-10',1,'1101','Kas',6000,0,'Jual',0),('T2','2026-02-10',2,'4101','Penjualan',0,6000,'Jual',0)")
+        Exec("INSERT INTO Jurnal_Detail VALUES ('T1','2026-01-10',1,'1111011001','Kas',3000,0,'Jual',0),('T1','2026-01-10',2,'3311011001','Penjualan',0,3000,'Jual',0)," &
+             "('T2','2026-02-10',1,'1111011001','Kas',6000,0,'Jual',0),('T2','2026-02-10',2,'3311011001','Penjualan',0,6000,'Jual',0)")
         Host.LogIn()
     End Sub
 
@@ -377,7 +377,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub LedgerOfCash()
-        ' Kas Harian opens the ledger on the Kas account of the settings (1101).
+        ' Kas Harian opens the ledger on the Kas account of the settings (1111011001).
         Pick("btnLAKas")
         Run("Buku_Besar", "btnRefresh")
         Dim t = ""
@@ -386,7 +386,7 @@ Public Class ReportTests
                Forms.Buku_Besar.btnPrint.PerformClick()
                t = Forms.Report_Accounting.CR.ReportText
            End Sub)
-        Has(t, "rpt_BukuBesar.rpt", Range("{Jurnal_Detail.Tanggal}") & " AND {Jurnal_Detail.KodeAkun}='1101'", "Saldo_Akhir = 3,000", "Dari = " & D1, "Sampai = " & D2)
+        Has(t, "rpt_BukuBesar.rpt", Range("{Jurnal_Detail.Tanggal}") & " AND {Jurnal_Detail.KodeAkun}='1111011001'", "Saldo_Akhir = 3,000", "Dari = " & D1, "Sampai = " & D2)
     End Sub
 
     <Fact>

@@ -65,7 +65,7 @@ Public Class ToolsTests
                    .txtMaxDisc.Text = "15"
                    .cboStyle.Text = "2"
                    .txtBackup.Text = Path.Combine(Dir, "Apotek.Bak")
-                   .cboAkun.SelectedValue = "1102"
+                   .cboAkun.SelectedValue = "1111011002"
                    .txtTerminal.Text = "02"
                    .btnSave.PerformClick()
                    Assert.Equal("Office 2007 Black", .txtTheme.Text)
@@ -91,7 +91,7 @@ Public Class ToolsTests
                    Assert.Equal("15", .txtMaxDisc.Text)
                    Assert.Equal("2", .cboStyle.Text)
                    Assert.Equal(Path.Combine(Dir, "Apotek.Bak"), .txtBackup.Text)
-                   Assert.Equal("1102", .cboAkun.SelectedValue)
+                   Assert.Equal("1111011002", .cboAkun.SelectedValue)
                    Assert.Equal(Drawing.Color.FromArgb(125, 125, 125), .BackColor)
                End With
            End Sub)
@@ -162,8 +162,8 @@ Public Class ToolsTests
         Exec("INSERT INTO Piutang (NoFaktur, Customer, Bayar) VALUES ('PP1', '000', 500)")
         Exec("INSERT INTO BeliHead (NoFaktur, Supplier, Total, Bayar, Sisa) VALUES ('P1', '000', 5000, 0, 5000)")
         Exec("INSERT INTO Hutang (NoFaktur, Supplier, Bayar) VALUES ('H1', '000', 1500)")
-        Exec("INSERT INTO Jurnal_Detail (No_Trx, Idx, KodeAkun, Debet, Kredit, Posted) VALUES ('J1', 1, '1101', 3000, 0, 0)")
-        Exec("INSERT INTO Jurnal_Detail (No_Trx, Idx, KodeAkun, Debet, Kredit, Posted) VALUES ('J1', 2, '4101', 0, 3000, 0)")
+        Exec("INSERT INTO Jurnal_Detail (No_Trx, Idx, KodeAkun, Debet, Kredit, Posted) VALUES ('J1', 1, '1111011001', 3000, 0, 0)")
+        Exec("INSERT INTO Jurnal_Detail (No_Trx, Idx, KodeAkun, Debet, Kredit, Posted) VALUES ('J1', 2, '3311011001', 0, 3000, 0)")
         Dim bak = Path.Combine(Dir, "Apotek.Bak")
         ClickRibbon("Tools", "Database Maintenance")
         Answers.Enqueue(DialogResult.OK)
@@ -179,9 +179,9 @@ Public Class ToolsTests
         Assert.Equal(12D, CDec(Scalar("SELECT Stock FROM Lokasi_Stock WHERE Kode = 'B1'")))
         Assert.Equal(1500D, CDec(Scalar("SELECT SaldoAwal FROM Customer WHERE Kode = '000'")))
         Assert.Equal(3500D, CDec(Scalar("SELECT SaldoAwal FROM Supplier WHERE Kode = '000'")))
-        Assert.Equal(3000D, CDec(Scalar("SELECT Saldo_Awal FROM Akun_Daftar WHERE KodeAkun = '1101'")))
-        Assert.Equal(3000D, CDec(Scalar("SELECT Saldo_Awal FROM Akun_Daftar WHERE KodeAkun = '3102'")))
-        Assert.Equal(0D, CDec(Scalar("SELECT Saldo_Awal FROM Akun_Daftar WHERE KodeAkun = '4101'")))
+        Assert.Equal(3000D, CDec(Scalar("SELECT Saldo_Awal FROM Akun_Daftar WHERE KodeAkun = '1111011001'")))
+        Assert.Equal(3000D, CDec(Scalar("SELECT Saldo_Awal FROM Akun_Daftar WHERE KodeAkun = '2221011002'")))
+        Assert.Equal(0D, CDec(Scalar("SELECT Saldo_Awal FROM Akun_Daftar WHERE KodeAkun = '3311011001'")))
         Assert.Equal(0, CInt(Scalar("SELECT (SELECT COUNT(*) FROM JualHead) + (SELECT COUNT(*) FROM BeliDetail) + (SELECT COUNT(*) FROM Jurnal_Detail) + (SELECT COUNT(*) FROM Hutang)")))
     End Sub
 
