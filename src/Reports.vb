@@ -887,7 +887,7 @@ Public Class Reports
                 'Connection DB  
                 Fungsi.DBLogon()
             Case "Periodic Sales Per Kasir Header"
-                SUM_Card_User()
+                SUM_Card_Kasir()
                 ' Mengosongkan Variable  
                 Public_Var.cryRpt.Close()
 
@@ -905,7 +905,7 @@ Public Class Reports
                 'Connection DB  
                 Fungsi.DBLogon()
             Case "Periodic Sales Per Kasir Detail"
-                SUM_Card_User()
+                SUM_Card_Kasir()
                 ' Mengosongkan Variable  
                 Public_Var.cryRpt.Close()
 
@@ -1471,6 +1471,22 @@ Public Class Reports
 
                 'Parameter  
                 GET_PARAMETER_WITHOUT_DATE()
+
+                'Report View  
+                CR.ReportSource = Public_Var.cryRpt
+
+                'Connection DB  
+                Fungsi.DBLogon()
+            Case "Simpanan Anggota"
+                ' Mengosongkan Variable  
+                Public_Var.cryRpt.Close()
+
+                'Refreh Rpt  
+                Public_Var.cryRpt.Load(Application.StartupPath & "\Report\rptAnggota_Simpanan.rpt")
+                Public_Var.cryRpt.RecordSelectionFormula = "{Anggota_Simpanan.TglTrx} IN #" & dtDari.Value.Date & "# TO #" & dtSampai.Value.Date & "#"
+
+                'Parameter  
+                GET_PARAMETER()
 
                 'Report View  
                 CR.ReportSource = Public_Var.cryRpt

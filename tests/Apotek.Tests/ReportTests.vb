@@ -24,8 +24,8 @@ Public Class ReportTests
         Exec("INSERT INTO BeliDetail VALUES ('P1',1,'2026-01-05','B001',1000,0,10,10000,0,'01','Gudang')," &
              "('P2',1,'2026-02-05','B002',2000,0,5,10000,0,'01','Gudang')")
         Exec("INSERT INTO Jurnal_Head VALUES ('T1','2026-01-10','JUM',3000,0),('T2','2026-02-10','JUM',6000,0)")
-        Exec("INSERT INTO Jurnal_Detail VALUES ('T1','2026-01-10',1,'1101','Kas',3000,0,'Jual',0),('T1','2026-01-10',2,'4101','Penjualan',0,3000,'Jual',0)," &
-             "('T2','2026-02-10',1,'1101','Kas',6000,0,'Jual',0),('T2','2026-02-10',2,'4101','Penjualan',0,6000,'Jual',0)")
+        Exec("INSERT INTO Jurnal_Detail VALUES ('T1','2026-01-10',1,'1111011001','Kas',3000,0,'Jual',0),('T1','2026-01-10',2,'3311011001','Penjualan',0,3000,'Jual',0)," &
+             "('T2','2026-02-10',1,'1111011001','Kas',6000,0,'Jual',0),('T2','2026-02-10',2,'3311011001','Penjualan',0,6000,'Jual',0)")
         Host.LogIn()
     End Sub
 
@@ -113,7 +113,12 @@ Public Class ReportTests
 
     <Fact>
     Public Sub DailySalesOfOneDay()
+        ' Showing the form copies today's sales and stock into its work tables.
+        Exec("INSERT INTO JualDetail VALUES ('J3',1,@p0,1,'B001',1000,1500,0,3,3000,4500,0,'01','Gudang')", Date.Today)
         Pick("btnDailySales")
+        Assert.Equal("J3", Scalar("SELECT NoFak FROM JualDetail_Daily"))
+        Assert.Equal(3D, CDec(Scalar("SELECT Jual FROM Stock_Daily_Table WHERE Kode = 'B001' AND Tanggal = @p0", Date.Today)))
+        Assert.Equal(108D, CDec(Scalar("SELECT Awal FROM Lokasi_Stock_Daily_Table WHERE Kode = 'B001' AND Lokasi = 'Gudang'")))
         Has(Run("R_Daily_Sales", "btnSales", fill:=Sub() Forms.R_Daily_Sales.dtTanggal.Value = New Date(2026, 1, 10)),
             "rptSales_Daily_Location.rpt", "{Jual_Detail.TglFak}=#" & New Date(2026, 1, 10) & "# AND {Jual_Detail.Lokasi}='Gudang'", "Naper = Apotek Sehat")
     End Sub
@@ -267,11 +272,12 @@ Public Class ReportTests
         Has(Typed("ButtonItem22"), "rptSales_Consigment_All.rpt", Range("{Jual_Detail_Consigment.TglFak}"))
         Has(Typed("ButtonItem23", "000"), "Consigment", "'000'")
         Has(Typed("btnLStockKonsinyasi", "000"), "rpt_Stock_Consigment.rpt", "{Stock.Consignor}='000'", "Consignor_Code = 000")
-        ' The cashier reports are of today and of the cashier logged in.
+        ' The cashier reports are of today and of the cashier logged in, with the day's card total.
+        Exec("INSERT INTO CardDetail VALUES ('J3','Debit','BCA','4111',30000,@p0,'01')", Date.Today)
         Dim today = "{Jual_Detail.TglFak} IN #" & Date.Today & "# TO #" & Date.Today & "# And {Jual_Detail.UserID}='01'"
-        Has(Typed("btnLKPenjualan"), "rptSales_Kasir", today)
-        Has(Typed("btnLKasirHeader"), "rptSales_User_Header.rpt", today, "Dari = " & Date.Today)
-        Has(Typed("btnLKasirHeaderDetail"), "rptSales_User.rpt", today, "UserName = Admin")
+        Has(Typed("btnLKPenjualan"), "rptSales_Kasir", today, "Card = 30000")
+        Has(Typed("btnLKasirHeader"), "rptSales_User_Header.rpt", today, "Dari = " & Date.Today, "Card = 30000")
+        Has(Typed("btnLKasirHeaderDetail"), "rptSales_User.rpt", today, "UserName = Admin", "Card = 30000")
     End Sub
 
     <Fact>
@@ -371,7 +377,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub LedgerOfCash()
-        ' Kas Harian opens the ledger on the Kas account of the settings (1101).
+        ' Kas Harian opens the ledger on the Kas account of the settings (1111011001).
         Pick("btnLAKas")
         Run("Buku_Besar", "btnRefresh")
         Dim t = ""
@@ -380,7 +386,7 @@ Public Class ReportTests
                Forms.Buku_Besar.btnPrint.PerformClick()
                t = Forms.Report_Accounting.CR.ReportText
            End Sub)
-        Has(t, "rpt_BukuBesar.rpt", Range("{Jurnal_Detail.Tanggal}") & " AND {Jurnal_Detail.KodeAkun}='1101'", "Saldo_Akhir = 3,000")
+        Has(t, "rpt_BukuBesar.rpt", Range("{Jurnal_Detail.Tanggal}") & " AND {Jurnal_Detail.KodeAkun}='1111011001'", "Saldo_Akhir = 3,000", "Dari = " & D1, "Sampai = " & D2)
     End Sub
 
     <Fact>
