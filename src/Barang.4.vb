@@ -233,7 +233,8 @@ Partial Public Class Barang
     End Sub
 
     ''' <summary>
-    ''' Opening stock of the item at the location in cboLocation; 0 when there is none.
+    ''' Opening stock of the saved item at the location in cboLocation; 0 when there is none. An
+    ''' item not saved yet keeps the stock typed or brought back from Barang_Deleted.
     ''' </summary>
     Public Sub CEK_Stock_Awal()
         Dim cmd As New SqlCommand
@@ -246,7 +247,7 @@ Partial Public Class Barang
                 Reader = .ExecuteReader()
                 If Reader.Read Then
                     txtStock_A.Text = Format(Angka(Reader.GetValue(0)), "###,##0.##")
-                Else
+                ElseIf btnSimpan.Text = "Update" Then
                     txtStock_A.Text = 0
                 End If
                 SQL_Conn.Close()

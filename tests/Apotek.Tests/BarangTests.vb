@@ -99,6 +99,7 @@ Public Class BarangTests
                Forms.Barang.btnSimpan.PerformClick()
            End Sub)
         Assert.Equal("Antasida", Scalar("SELECT Nama FROM Barang WHERE Kode = @p0", "B001"))
+        Assert.Equal(5D, CDec(Scalar("SELECT SUM(Stock) FROM Lokasi_Stock WHERE Kode = @p0", "B001")))
     End Sub
 
     <Fact>
