@@ -856,12 +856,20 @@ Friend Class Engine
     End Function
 
     ' CREATE TABLE with T-SQL types: keeps the type names, text columns compare without case,
-    ' drops IDENTITY, CLUSTERED, WITH (...) and ON [PRIMARY].
+    ' drops IDENTITY, CLUSTERED, WITH (...) and ON [PRIMARY]. Integer columns get triggers that
+    ' store blank text as 0, as SQL Server converts it (SQLite converts only numeric text).
     Private Function CreateTable(toks As List(Of Tok)) As String
         Dim open = toks.FindIndex(Function(k) k.Kind = "o"c AndAlso k.Text = "(")
         Dim close = Closing(toks, open)
         Dim defs = SplitCommas(toks, open + 1, close).Select(Function(d) ColumnDef(d)).ToList()
-        Return Join(toks.Take(open)) & " (" & String.Join(", ", defs) & ")"
+        Dim sql = Join(toks.Take(open)) & " (" & String.Join(", ", defs) & ")"
+        Dim t = toks(open - 1)
+        For Each d In SplitCommas(toks, open + 1, close).Where(Function(c) c.Count > 1 AndAlso Regex.IsMatch(c(1).Text, "^(big|small|tiny)?int(eger)?$", RegexOptions.IgnoreCase))
+            For Each ev In {"INSERT", "UPDATE OF " & d(0).Sql()}
+                sql &= "; CREATE TRIGGER [" & t.Text & "_" & d(0).Text & "_" & ev(0) & "] AFTER " & ev & " ON " & t.Sql() & " WHEN trim(NEW." & d(0).Sql() & ") = '' BEGIN UPDATE " & t.Sql() & " SET " & d(0).Sql() & " = 0 WHERE rowid = NEW.rowid; END"
+            Next
+        Next
+        Return sql
     End Function
 
     Private Function ColumnDef(def As List(Of Tok)) As String

@@ -18,7 +18,7 @@ Public Class MasterDataTests
         ClickRibbon("Master Data", "Jenis Obat")
         UI(Sub()
                With Forms.Jenis
-                   For Each k In {"5", "6"}
+                   For Each k In {"5", "6", ""}
                        .txtKode.Text = k
                        Press(.txtKode, Keys.Enter)
                        .txtNama.Text = "Jenis " & k
@@ -38,6 +38,8 @@ Public Class MasterDataTests
                End With
            End Sub)
         Assert.Equal("Antibiotik", Scalar("SELECT NamaJenis FROM Jenis WHERE KodeJenis = 5"))
+        Assert.Equal("Jenis ", Scalar("SELECT NamaJenis FROM Jenis WHERE KodeJenis = 0"))
+        Assert.DoesNotContain(Messages, Function(m) m.StartsWith("Program"))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Jenis WHERE KodeJenis = 6")))
         Assert.StartsWith("Ini adalah Kode Standard untuk jasa.", Messages.Last)
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Jenis WHERE KodeJenis = 1000")))
