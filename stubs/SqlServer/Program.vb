@@ -43,20 +43,36 @@ Friend Module Program
         Return New SqliteConnection(New SqliteConnectionStringBuilder With {.DataSource = file, .Pooling = pooling}.ToString())
     End Function
 
-    ' Opens the database's SQLite file; a new one gets the schema script first.
-    Function OpenDb(name As String, Optional create As Boolean = True, Optional withSchema As Boolean = True) As SqliteConnection
+    ' Opens the database's SQLite file; a new one gets the schema script first, or is a copy of the
+    ' SQLite file the login asks to attach (AttachDbFilename), failing as SQL Server does when the
+    ' name is taken by another file, the file is missing or it is not such a file.
+    Function OpenDb(name As String, Optional create As Boolean = True, Optional withSchema As Boolean = True, Optional attach As String = "") As SqliteConnection
         Dim file = Path.Combine(DataDir, Regex.Replace(name, "[\\/:*?""<>|]", "_") & ".db")
         SyncLock CreateLock
             ' Database names compare without case, as on SQL Server.
             Dim same = Directory.GetFiles(DataDir, "*.db").FirstOrDefault(Function(f) f.Equals(file, StringComparison.OrdinalIgnoreCase))
             If same IsNot Nothing Then file = same
+            If attach <> "" Then
+                If IO.File.Exists(file) AndAlso Path.GetFullPath(attach) <> Path.GetFullPath(file) Then Throw New SqlError("Database '" & name & "' already exists. Choose a different database name.", 1801)
+                If Not IO.File.Exists(attach) Then Throw New SqlError("Unable to open the physical file """ & attach & """. Operating system error 2: ""2(The system cannot find the file specified.)"".", 5120)
+                Dim head(15) As Byte
+                Using f = IO.File.OpenRead(attach)
+                    f.Read(head, 0, 16)
+                End Using
+                If Text.Encoding.ASCII.GetString(head) <> "SQLite format 3" & ChrW(0) Then Throw New SqlError("Could not open new database '" & name & "'. CREATE DATABASE is aborted.", 1813)
+            End If
             If Not IO.File.Exists(file) Then
                 If Not create Then Throw New SqlError("Database '" & name & "' does not exist.")
                 Dim tmp = file & ".new"
                 If IO.File.Exists(tmp) Then IO.File.Delete(tmp)
                 Using c = NewConn(tmp, False)
                     c.Open()
-                    If withSchema AndAlso SchemaFile <> "" AndAlso Not name.Equals("master", StringComparison.OrdinalIgnoreCase) Then
+                    If attach <> "" Then
+                        Using src = NewConn(attach, False)
+                            src.Open()
+                            src.BackupDatabase(c)
+                        End Using
+                    ElseIf withSchema AndAlso SchemaFile <> "" AndAlso Not name.Equals("master", StringComparison.OrdinalIgnoreCase) Then
                         Dim eng As New Engine(c, name)
                         For Each batch In Regex.Split(IO.File.ReadAllText(SchemaFile), "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
                             For Each o In eng.Run(batch, Nothing)

@@ -10,8 +10,10 @@ Imports Microsoft.Data.Sqlite
 
 Friend Class SqlError
     Inherits Exception
-    Sub New(message As String)
+    Public ReadOnly Number As Integer
+    Sub New(message As String, Optional number As Integer = 0)
         MyBase.New(message)
+        Me.Number = number
     End Sub
 End Class
 

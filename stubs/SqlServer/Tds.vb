@@ -115,11 +115,14 @@ Friend Class Session
         Dim dbOff = BitConverter.ToUInt16(msg, 68), dbLen = BitConverter.ToUInt16(msg, 70)
         Dim db = Encoding.Unicode.GetString(msg, dbOff, dbLen * 2)
         If db = "" Then db = "master"
+        Dim attach = Program.HostPath(Encoding.Unicode.GetString(msg, BitConverter.ToUInt16(msg, 82), BitConverter.ToUInt16(msg, 84) * 2))
         Dim w As New TdsWriter
         Try
-            Engine = New Engine(Program.OpenDb(db), db)
+            Engine = New Engine(Program.OpenDb(db, attach:=attach), db)
         Catch ex As Exception
-            w.ErrorToken(4060, "Cannot open database """ & db & """ requested by the login. " & ex.Message)
+            ' A failed attach gives SQL Server's own error; any other failure its 4060.
+            Dim e = TryCast(ex, SqlError)
+            If e IsNot Nothing AndAlso e.Number > 0 Then w.ErrorToken(e.Number, e.Message) Else w.ErrorToken(4060, "Cannot open database """ & db & """ requested by the login. " & ex.Message)
             w.Done(&HFD, 2, 0, 0)
             Send(w.ToArray())
             Return

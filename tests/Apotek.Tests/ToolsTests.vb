@@ -138,6 +138,37 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub AnAttachedBackupIsLoggedIntoUnderTheNameGiven()
+        Dim bak = Path.Combine(Dir, "Attach.Bak")
+        Exec("UPDATE System SET NamaPerusahaan = 'Apotek Cabang'")
+        Exec("BACKUP DATABASE [" & Settings.DBName & "] TO DISK='" & bak & "' WITH FORMAT")
+        Exec("UPDATE System SET NamaPerusahaan = 'Apotek Pusat'")
+        ' The stand-in listens on a port of its own, so the server is named with it, without Online.
+        Settings.TCP = False
+        Settings.Server = "127.0.0.1," & Port
+        ClickRibbon("Tools", "Server Setting")
+        UI(Sub()
+               Forms.Server.btnAttach.PerformClick()
+               With Forms.DB_Attach
+                   .cmbAuthentication.Text = "SQL Server Authentication"
+                   .txtUserID.Text = "sa"
+                   .txtPassword.Text = "x"
+                   .txtDBName.Text = Settings.DBName & "_Cabang"
+                   .txtLocation.Text = Path.Combine(Dir, "None.Bak")
+                   .btnAttach.PerformClick()
+                   .txtLocation.Text = bak
+                   .btnAttach.PerformClick()
+               End With
+               Assert.True(Forms.SplashScreen.Visible)
+           End Sub)
+        Assert.StartsWith("Attach Database Gagal Unable to open the physical file", Messages(0))
+        Assert.Equal("Attach Database Sukses", Messages.Last)
+        Host.LogIn()
+        UI(Sub() Assert.False(Forms.Login.Visible))
+        Assert.Equal("Apotek Cabang", Scalar("SELECT NamaPerusahaan FROM System"))
+    End Sub
+
+    <Fact>
     Public Sub AnOlderDatabaseIsUpgradedAtLogin()
         Host.Fresh()
         Exec("UPDATE Ver SET DB_Ver = '9'")
