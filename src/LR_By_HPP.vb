@@ -600,8 +600,8 @@ Public Class LR_By_HPP
                 txtHarga_G.Text = HPP_Baru * PPN_Val * Convert.ToDouble(My.Settings.Ratio_HG)
                 txtHarga_GS.Text = txtHarga_G.Text
             Else
-                txtHarga.Text = HPP_Baru * PPN_Val * Convert.ToDouble(My.Settings.Ratio_HJ)
-                txtHarga_G.Text = HPP_Baru * PPN_Val * Convert.ToDouble(My.Settings.Ratio_HG)
+                txtHarga.Text = HPP_Baru * Convert.ToDouble(My.Settings.Ratio_HJ)
+                txtHarga_G.Text = HPP_Baru * Convert.ToDouble(My.Settings.Ratio_HG)
                 txtHarga_GS.Text = txtHarga_G.Text
             End If
             txtHarga.Select()

@@ -249,6 +249,8 @@ Partial Class Pecah_Stock_List
         Me.DGX.GridColor = System.Drawing.Color.FromArgb(CType(CType(208, Byte), Integer), CType(CType(215, Byte), Integer), CType(CType(229, Byte), Integer))
         Me.DGX.Location = New System.Drawing.Point(0, 83)
         Me.DGX.Name = "DGX"
+        ' The delete menu (Hapus) opens on a right click in the list.
+        Me.DGX.ContextMenuStrip = Me.ContextMenu
         Me.DGX.Size = New System.Drawing.Size(552, 331)
         Me.DGX.TabIndex = 151
         '

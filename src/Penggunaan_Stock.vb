@@ -1037,7 +1037,7 @@ Public Class Penggunaan_Stock
             .Status_LR_HPP = "Purchase"
             .txtKodeBarang.Text = txtKodeBrg.Text
             .Show()
-            .CEK_Stock()
+            .CEK_Barang()
             .CEK_Stock()
         End With
     End Sub

@@ -131,6 +131,8 @@ Partial Public Class Purchase
             .ValueMember = "KodeAkun"
             .SelectedValue = MDI_Parent.Kas
         End With
+        ' Mono raises no SelectedIndexChanged for the binding above, which fills txtNokun on .NET.
+        txtNokun.Text = cboAkun.SelectedValue & ""
     End Sub
 
     Public Sub SELECT_Supplier()

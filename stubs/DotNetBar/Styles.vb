@@ -126,6 +126,13 @@ Namespace DevComponents.DotNetBar
             If window.Handle <> _handle Then window.AssignHandle(_handle)
         End Sub
 
+        ''' <summary>Mono validates every child when a form closes, and its bindings refuse numbers
+        ''' with group separators ("12,000") that Windows reads, so a form holding such a bound box
+        ''' could not be closed. Closing validates as on Windows: the active control only.</summary>
+        Public Overrides Function ValidateChildren() As Boolean
+            Return Validate()
+        End Function
+
         ''' <summary>A form that is gone lets its list boxes go of the data they show. Under Mono
         ''' they otherwise stay bound to the program's shared data sets, and their handlers run
         ''' (on the shared connection) whenever another form refills those sets.</summary>

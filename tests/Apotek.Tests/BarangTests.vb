@@ -109,7 +109,14 @@ Public Class BarangTests
         UI(Sub()
                Assert.Equal("B001", Forms.LR_By_HPP.txtKodeBarang.Text)
                Assert.Equal("Antalgin", Forms.LR_By_HPP.txtNamaBarang.Text)
+               ' Once it has proposed prices it still closes, taking its reserved row along.
+               Dim lr = Forms.LR_By_HPP
+               lr.txtHPP_Baru.Text = "1500"
+               Press(lr.txtHPP_Baru, Keys.Enter)
+               lr.Close()
+               Assert.True(lr.IsDisposed)
            End Sub)
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM LR_By_HPP")))
     End Sub
 
     <Fact>

@@ -182,6 +182,15 @@ Public Class PurchaseStockTests
            End Sub)
         Assert.Equal(1D, Stock("B001"))
         Assert.Equal(13D, Stock("B002"))
+        ' A split deleted from the list's menu gives its stock back.
+        Answers.Enqueue(DialogResult.Yes)
+        UI(Sub()
+               Forms.Pecah_Stock_List.btnRefresh.PerformClick()
+               Forms.Pecah_Stock_List.DGX.CurrentCell = Forms.Pecah_Stock_List.DGX(0, 0)
+               Forms.Pecah_Stock_List.DGX.ContextMenuStrip.Items("HapusToolStripMenuItem").PerformClick()
+           End Sub)
+        Assert.Equal(3D, Stock("B001"))
+        Assert.Equal(9D, Stock("B002"))
         Assert.Equal(500D, CDec(Scalar("SELECT HPP FROM Barang WHERE Kode = 'B002'")))
         ' 5 strips in stock lose 1,500 each.
         Dim jid = Scalar("SELECT Jurnal_ID FROM LR_By_HPP WHERE KodeBrg = 'B002'")
@@ -218,6 +227,12 @@ Public Class PurchaseStockTests
         UI(Sub()
                Forms.Penggunaan_Stock_List.btnNew.PerformClick()
                Dim f = Forms.Penggunaan_Stock
+               ' Ubah HPP of B002 (cost 2,000, stock 5) to 2,100 revalues the stock by 5 x 100.
+               Enter(f.txtKodeBrg, "B002")
+               f.btnHPP.PerformClick()
+               Enter(Forms.LR_By_HPP.txtHPP_Baru, "2100")
+               Assert.Equal({"2,000", "100", "500"}, {Forms.LR_By_HPP.txtHPP_Lama.Text, Forms.LR_By_HPP.txtSelisih.Text, Forms.LR_By_HPP.txtSubtotal.Text})
+               Forms.LR_By_HPP.btnClose.PerformClick()
                For Each kode In {"B001", "B002"}
                    Enter(f.txtKodeBrg, kode)
                    Enter(f.txtQty, "2")
@@ -302,5 +317,34 @@ Public Class PurchaseStockTests
                Assert.Same(Forms.MDI_Parent, Forms.Purchase.MdiParent)
                Assert.True(Forms.Purchase.IsHandleCreated)
            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CashPurchaseWithANewCostFromItsHppButton()
+        ClickRibbon("Transaksi", "Pembelian")
+        UI(Sub()
+               Forms.Purchase_List.btnNew.PerformClick()
+               Dim f = Forms.Purchase
+               Enter(f.txtKode_S, "S01")
+               Enter(f.txtKodeBarang, "B001")
+               ' Cost 1,000 to 1,100: with PPN off the prices proposed are cost x 1.2 and x 1.1.
+               f.btnHPP.PerformClick()
+               Dim lr = Forms.LR_By_HPP
+               Enter(lr.txtHPP_Baru, "1100")
+               Assert.Equal({"1320", "1210"}, {lr.txtHarga.Text, lr.txtHarga_G.Text})
+               lr.btnSimpan.PerformClick()
+               Assert.True(lr.IsDisposed)
+               Enter(f.txtQty, "10")
+               Enter(f.txtDisc, "0")
+               Press(f.txtDisc2, Keys.Enter)
+               Press(f.txtDisc3, Keys.Enter)
+               Enter(f.txtBayar, "11000")
+               f.btnSimpan.PerformClick()
+           End Sub)
+        ' The saved revaluation is the only LR_By_HPP row: the closed form left no reserved one.
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM LR_By_HPP")))
+        Assert.Equal(1320D, CDec(Scalar("SELECT Harga FROM Barang WHERE Kode = 'B001'")))
+        Dim jid = Scalar("SELECT Jurnal_ID FROM BeliHead WHERE Supplier = 'S01'")
+        Assert.Equal(11000D, CDec(Scalar("SELECT Kredit FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '1111011001'", jid)))
     End Sub
 End Class
