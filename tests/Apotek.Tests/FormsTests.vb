@@ -11,6 +11,9 @@ Public Class FormsTests
         Dim failed As New List(Of String)
         Dim types = GetType(Apotek.Login).Assembly.GetTypes.Where(Function(t) GetType(Form).IsAssignableFrom(t) AndAlso Not t.IsAbstract).ToList
         Assert.True(types.Count > 100)
+        ' Find_Account opens as Auto Journal's look-up: with no opener it runs the query Account's tree
+        ' left in strSQLAkun, and the shared MDT_Akun table keeps those two columns first all the run.
+        Public_Var.StatusAkun = "Conected Account"
         For Each t In types
             UI(Sub()
                    Try
