@@ -863,10 +863,11 @@ Friend Class Engine
     Private Function CreateTable(toks As List(Of Tok)) As String
         Dim open = toks.FindIndex(Function(k) k.Kind = "o"c AndAlso k.Text = "(")
         Dim close = Closing(toks, open)
-        Dim defs = SplitCommas(toks, open + 1, close).Select(Function(d) ColumnDef(d)).ToList()
+        Dim cols = SplitCommas(toks, open + 1, close)
+        Dim defs = cols.Select(Function(d) ColumnDef(d)).ToList()
         Dim sql = Join(toks.Take(open)) & " (" & String.Join(", ", defs) & ")"
         Dim t = toks(open - 1)
-        For Each d In SplitCommas(toks, open + 1, close).Where(Function(c) c.Count > 1 AndAlso Regex.IsMatch(c(1).Text, "^(big|small|tiny)?int(eger)?$", RegexOptions.IgnoreCase))
+        For Each d In cols.Where(Function(c) c.Count > 1 AndAlso Regex.IsMatch(c(1).Text, "^(big|small|tiny)?int(eger)?$", RegexOptions.IgnoreCase))
             For Each ev In {"INSERT", "UPDATE OF " & d(0).Sql()}
                 sql &= "; CREATE TRIGGER [" & t.Text & "_" & d(0).Text & "_" & ev(0) & "] AFTER " & ev & " ON " & t.Sql() & " WHEN trim(NEW." & d(0).Sql() & ") = '' BEGIN UPDATE " & t.Sql() & " SET " & d(0).Sql() & " = 0 WHERE rowid = NEW.rowid; END"
             Next
