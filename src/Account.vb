@@ -44,6 +44,7 @@ Public Class Account
         Catch ex As Exception
             MsgBox("Program Error" & ex.Message)
             SQL_Conn.Close()
+            Reader = Nothing
         End Try
     End Sub
     Public Sub SELECT_Akun_Header()
@@ -60,6 +61,7 @@ Public Class Account
         Catch ex As Exception
             MsgBox("Program Error" & ex.Message)
             SQL_Conn.Close()
+            Reader = Nothing
         End Try
     End Sub
     Public Sub SELECT_Akun()
@@ -76,6 +78,7 @@ Public Class Account
         Catch ex As Exception
             MsgBox("Program Error" & ex.Message)
             SQL_Conn.Close()
+            Reader = Nothing
         End Try
     End Sub
 
@@ -112,7 +115,7 @@ Public Class Account
                 SELECT_Akun_Group()
                 ' The SELECT_ helpers leave the reader and connection open. This loop reads them,
                 ' and the Close below ends both.
-                Do While Reader.Read
+                Do While Reader IsNot Nothing AndAlso Reader.Read
                     With TreeView
                         .Nodes(0).Nodes(n0).Nodes.Add(Reader.GetValue(0).ToString, Reader.GetValue(0).ToString + " " + Reader.GetValue(1))
                     End With
@@ -127,7 +130,7 @@ Public Class Account
                 TreeView.Nodes(0).Nodes(n0).Nodes(n1).Nodes.Clear()
                 strSQLAkunHeader = "Select (HID),(Header_Name) From Akun_Header Where GID=" & Format(CInt(TreeView.SelectedNode.Name), "") & " Order By HID"
                 SELECT_Akun_Header()
-                Do While Reader.Read
+                Do While Reader IsNot Nothing AndAlso Reader.Read
                     With TreeView
                         .Nodes(0).Nodes(n0).Nodes(n1).Nodes.Add(Reader.GetValue(0).ToString, Reader.GetValue(0).ToString + " " + Reader.GetValue(1))
                     End With
@@ -143,7 +146,7 @@ Public Class Account
                 TreeView.Nodes(0).Nodes(n0).Nodes(n1).Nodes(n2).Nodes.Clear()
                 strSQLAkun = "Select (KodeAkun),(NamaAkun) From Akun_Daftar Where HID=" & Format(CInt(TreeView.SelectedNode.Name), "") & " Order By KodeAkun"
                 SELECT_Akun()
-                Do While Reader.Read
+                Do While Reader IsNot Nothing AndAlso Reader.Read
                     With TreeView
                         .Nodes(0).Nodes(n0).Nodes(n1).Nodes(n2).Nodes.Add(Reader.GetValue(0).ToString, Reader.GetValue(0).ToString + " " + Reader.GetValue(1))
                     End With
