@@ -7,6 +7,7 @@ Public Class Account_Category
     ''' </summary>
     Public Status As String
     Dim cmdCategory As SqlCommand
+    Dim lastWriteFailed As Boolean
     ''' <summary>
     ''' Read only by Bind_Text in Edit mode to pick the row to load.
     ''' </summary>
@@ -29,6 +30,7 @@ Public Class Account_Category
 
     Public Sub INS_Category()
         cmdCategory = New SqlCommand
+        lastWriteFailed = False
         With cmdCategory
             .Connection = SQL_Conn.Open
             .Parameters.Clear()
@@ -46,6 +48,8 @@ Public Class Account_Category
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                lastWriteFailed = True
+                Exit Sub
             End Try
         End With
         MsgBox("Data Tersimpan.", MsgBoxStyle.Information)
@@ -82,6 +86,7 @@ Public Class Account_Category
 
     Public Sub DELETE_Category()
         cmdCategory = New SqlCommand
+        lastWriteFailed = False
         With cmdCategory
             .Connection = SQL_Conn.Open
             .Parameters.AddWithValue("@ID", txtID.Text)
@@ -92,6 +97,8 @@ Public Class Account_Category
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                lastWriteFailed = True
+                Exit Sub
             End Try
         End With
         MsgBox("Data Terhapus.", MsgBoxStyle.Information)
@@ -171,6 +178,7 @@ Public Class Account_Category
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         INS_Category()
+        If lastWriteFailed Then Exit Sub
         ' The tree is rebuilt after the write so it shows the saved row.
         Account.TREE_Category()
         CLEAR_TEXT()
@@ -181,6 +189,7 @@ Public Class Account_Category
         Msg = MsgBox("Yakin Akan Menghapus Kategori " & txtID.Text & "  " & txtCategoryName.Text & "?", MsgBoxStyle.YesNo)
         If Msg = vbYes Then
             DELETE_Category()
+            If lastWriteFailed Then Exit Sub
             Account.TREE_Category()
             CLEAR_TEXT()
             Me.Close()
