@@ -4,6 +4,7 @@ Public Class Account_Group
 
     Public Status As String
     Dim cmdGroup As SqlCommand
+    Dim OpFailed As Boolean
     Public ID, GID As Integer
 
     Sub GET_ID()
@@ -51,6 +52,8 @@ Public Class Account_Group
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                OpFailed = True
+                Exit Sub
             End Try
         End With
 
@@ -101,6 +104,8 @@ Public Class Account_Group
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                OpFailed = True
+                Exit Sub
             End Try
         End With
         MsgBox("Data Terhapus.", MsgBoxStyle.Information)
@@ -152,7 +157,9 @@ Public Class Account_Group
         End If
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        OpFailed = False
         INS_Group()
+        If OpFailed Then Exit Sub
         ' The tree is refreshed only after the write, so it shows the saved row.
         My.Forms.Account.EXPAND_Selection()
         CLEAR_TEXT()
@@ -161,7 +168,9 @@ Public Class Account_Group
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Msg = MsgBox("Yakin Akan Menghapus Group " & txtGID.Text & "  " & txtGroupName.Text & "?", MsgBoxStyle.YesNo)
         If Msg = vbYes Then
+            OpFailed = False
             DELETE_Group()
+            If OpFailed Then Exit Sub
             ' The tree is refreshed after the delete so the removed group no longer shows.
             My.Forms.Account.EXPAND_Selection()
             CLEAR_TEXT()
