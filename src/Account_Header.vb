@@ -2,6 +2,7 @@ Public Class Account_Header
     Public Status As String
     Dim cmdHeader As SqlClient.SqlCommand
     Public ID, GID, HID As Integer
+    Private opSucceeded As Boolean
 
     Sub GET_ID()
         Dim nextNumber As Integer
@@ -45,15 +46,19 @@ Public Class Account_Header
             If btnSave.Text = "Save" Then
                 .CommandText = "Insert Into Akun_Header (CID,GID,HID,Header_Name) VALUES(@ID,@GID,@HID,@Name)"
             Else
-                ' The row is matched by the HID currently in txtHID.
-                .CommandText = "UPDATE Akun_Header SET CID=@ID,GID=@GID,HID=@HID,Header_Name=@Name Where HID=@HID"
+                ' The row is matched by the HID the form was opened with.
+                .Parameters.AddWithValue("@OldHID", HID)
+                .CommandText = "UPDATE Akun_Header SET CID=@ID,GID=@GID,HID=@HID,Header_Name=@Name Where HID=@OldHID"
             End If
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
+                opSucceeded = True
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                opSucceeded = False
+                Exit Sub
             End Try
 
         End With
@@ -106,9 +111,12 @@ Public Class Account_Header
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
+                opSucceeded = True
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                opSucceeded = False
+                Exit Sub
             End Try
         End With
         MsgBox("Data Terhapus.", MsgBoxStyle.Information)
@@ -205,6 +213,7 @@ Public Class Account_Header
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         INS_Header()
+        If Not opSucceeded Then Exit Sub
         Account.EXPAND_Selection()
         CLEAR_TEXT()
         Close()
@@ -215,6 +224,7 @@ Public Class Account_Header
         ' 6 is the value of MsgBoxResult.Yes.
         If Msg = 6 Then
             DELETE_Header()
+            If Not opSucceeded Then Exit Sub
             Account.EXPAND_Selection()
             CLEAR_TEXT()
             Close()
