@@ -116,6 +116,7 @@ Public Class Aktiva_List
     Public Sub GET_KODE()
         ' Status_Form is set by whoever opens this form. Any other value opens the member form
         ' instead.
+        If DG.CurrentRow Is Nothing Then Exit Sub
         If Status_Form = "From Simpanan" Then
             With Anggota_Simpanan
                 ' Needs a current row. The code in column 0 is handed to the savings form, and
