@@ -105,6 +105,7 @@ Partial Public Class Barang
                     .ExecuteNonQuery()
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
+                    Exit Sub
                 End Try
             End With
             Dim i As Integer
@@ -437,7 +438,7 @@ Partial Public Class Barang
     ''' </summary>
     Private Sub txtHarga_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
         If Source2 = "Harga" Or Source2 = "Cek" Then
-            If CDbl(txtHPP.Text) <= 0 Then
+            If txtHPP.Text = "" OrElse CDbl(txtHPP.Text) <= 0 Then
                 txtMarginH.Text = 0
                 Exit Sub
             End If
@@ -474,7 +475,7 @@ Partial Public Class Barang
     ''' </summary>
     Private Sub txtMarginH_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMarginH.TextChanged
         If Source2 <> "MarginH" Then Exit Sub
-        If CDbl(txtHPP.Text) <= 0 Then
+        If txtHPP.Text = "" OrElse CDbl(txtHPP.Text) <= 0 Then
             Exit Sub
         End If
         If txtMarginH.Text = "" Then
@@ -496,7 +497,7 @@ Partial Public Class Barang
     ''' </summary>
     Private Sub txtHarga_G_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHarga_G.TextChanged
         If Source2 = "Harga_G" Or Source2 = "Cek" Then
-            If CDbl(txtHPP.Text) <= 0 Then
+            If txtHPP.Text = "" OrElse CDbl(txtHPP.Text) <= 0 Then
                 txtMarginHG.Text = 0
                 Exit Sub
             End If
@@ -531,7 +532,7 @@ Partial Public Class Barang
     ''' </summary>
     Private Sub txtMarginHG_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMarginHG.TextChanged
         If Source2 <> "MarginHG" Then Exit Sub
-        If CDbl(txtHPP.Text) <= 0 Then
+        If txtHPP.Text = "" OrElse CDbl(txtHPP.Text) <= 0 Then
             Exit Sub
         End If
         If txtMarginHG.Text = "" Then
