@@ -217,8 +217,11 @@ Partial Public Class Barang
                     Else
                         txtNama.Select()
                     End If
+                    Reader.Close()
                 Catch ex As Exception
-                    txtNama.Select()
+                    MsgBox("Program Error" & ex.Message)
+                Finally
+                    SQL_Conn.Close()
                 End Try
             Else
                 txtNama.Select()
@@ -234,7 +237,7 @@ Partial Public Class Barang
         End If
     End Sub
     Private Sub txtConsignor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtConsignor.KeyDown
-        If e.KeyCode = Keys.Enter And txtConsignor.Text <> "" Then
+        If e.KeyCode = Keys.Enter And txtConsignor.Text <> "" And txtConsignor.Text <> "-" Then
             Call CEK_Consignor()
         ElseIf e.KeyCode = Keys.Enter And txtConsignor.Text = "" Then
             txtConsignor.Text = "000"
@@ -410,7 +413,7 @@ Partial Public Class Barang
                     MsgBox("Data Terupdate", MsgBoxStyle.Information)
                 Else
                     With Purchase
-                        .txtKodeBarang.Text = txtKodeBaru.Text
+                        .txtKodeBarang.Text = If(txtKodeBaru.Text <> "", txtKodeBaru.Text, txtKodeBrg.Text)
                         .CEK_Barang()
                     End With
                     Me.Close()
