@@ -161,8 +161,10 @@ Public Class Barang_Deleted
         End If
         ' Load, bind, then format; FORMAT_DGX needs the columns created by binding.
         SELECT_Barang()
-        DGX_Barang()
-        FORMAT_DGX()
+        If dsBarang.Tables.Contains("MDT_Barang") Then
+            DGX_Barang()
+            FORMAT_DGX()
+        End If
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
