@@ -10,8 +10,8 @@ Public Class Barcode
             .Connection = SQL_Conn.Open
             .CommandText = "SELECT (NamaPerusahaan),(Alamat),(Tlp),(Promo) FROM System"
         End With
-        Reader = cmdSystem.ExecuteReader
         Try
+            Reader = cmdSystem.ExecuteReader
             ' With several rows the last one wins, and with no rows the earlier values stay.
             Do While Reader.Read = True
                 Naper = Reader.GetValue(0)
