@@ -14,6 +14,8 @@ Public Class Buku_Besar
     Dim Kredit As Double
 
     Dim Saldo As Double
+
+    Dim Detail_OK As Boolean
     Sub SELECT_Jurnal_Detail()
         cmdJurnal = New SqlClient.SqlCommand
         With cmdJurnal
@@ -30,8 +32,10 @@ Public Class Buku_Besar
                 ' The table name must match the DataMember set in DGX_Jurnal.
                 daJurnal.Fill(dsJurnal, "MDT_Jurnal")
                 dtJurnal = dsJurnal.Tables("MDT_Jurnal")
+                Detail_OK = True
             Catch ex As Exception
-
+                Detail_OK = False
+                MsgBox(ex.Message)
             End Try
             SQL_Conn.Close()
         End With
@@ -139,15 +143,15 @@ Public Class Buku_Besar
         End With
         Try
             Reader = cmdSumJurnal.ExecuteReader
-            ' A Sum over no matching rows returns NULL. Assigning that to a Double throws, and the
-            ' Catch turns it into 0.
+            ' A Sum over no matching rows returns NULL, which is read as 0.
             While Reader.Read
-                D_Before = (Reader.GetValue(0))
+                D_Before = If(IsDBNull(Reader.GetValue(0)), 0.0, CDbl(Reader.GetValue(0)))
                 Progress.Value += 10
             End While
 
-        Catch
+        Catch ex As Exception
             D_Before = 0
+            MsgBox(ex.Message)
         End Try
         SQL_Conn.Close()
     End Sub
@@ -164,13 +168,14 @@ Public Class Buku_Besar
         Try
             Reader = cmdSumJurnal.ExecuteReader
             While Reader.Read
-                K_Before = (Reader.GetValue(0))
+                K_Before = If(IsDBNull(Reader.GetValue(0)), 0.0, CDbl(Reader.GetValue(0)))
 
                 Progress.Value += 10
             End While
 
-        Catch
+        Catch ex As Exception
             K_Before = 0
+            MsgBox(ex.Message)
         End Try
         SQL_Conn.Close()
 
@@ -204,13 +209,14 @@ Public Class Buku_Besar
         Try
             Reader = cmdSumJurnal.ExecuteReader
             While Reader.Read
-                Debet = (Reader.GetValue(0))
+                Debet = If(IsDBNull(Reader.GetValue(0)), 0.0, CDbl(Reader.GetValue(0)))
 
                 Progress.Value += 10
             End While
 
-        Catch
+        Catch ex As Exception
             Debet = 0
+            MsgBox(ex.Message)
         End Try
         txtSumDebet.Text = Format(CDec(Debet), "###,##0")
         SQL_Conn.Close()
@@ -229,13 +235,14 @@ Public Class Buku_Besar
         Try
             Reader = cmdSumJurnal.ExecuteReader
             While Reader.Read
-                Kredit = (Reader.GetValue(0))
+                Kredit = If(IsDBNull(Reader.GetValue(0)), 0.0, CDbl(Reader.GetValue(0)))
 
                 Progress.Value += 10
             End While
 
-        Catch
+        Catch ex As Exception
             Kredit = 0
+            MsgBox(ex.Message)
         End Try
         txtSumKredit.Text = Format(CDec(Kredit), "###,##0")
         SQL_Conn.Close()
@@ -289,9 +296,14 @@ Public Class Buku_Besar
 
         ' txtNakun is disabled and is filled only by a successful CEK_Akun, so a blank name means
         ' no account has been confirmed.
+        CEK_Akun()
         If txtNakun.Text <> "" Then
             Progress.Value = 0
             SELECT_Jurnal_Detail()
+            If Not Detail_OK Then
+                btnPrint.Enabled = False
+                Exit Sub
+            End If
             DGX_Jurnal()
             GET_Awal()
             SUM_DEBET_Before()
