@@ -5,6 +5,7 @@ Imports DevComponents.DotNetBar.Controls
 Public Class By_Op
     Public Status As String
     Dim cmdBy_OP As SqlCommand
+    Private SimpanGagal As Boolean
     Sub FIRST_Load()
         Me.btnSimpan.Enabled = False
         If Status = "New" Then Call GET_NUM()
@@ -47,6 +48,7 @@ Public Class By_Op
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
+                SimpanGagal = True
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
             End Try
@@ -67,6 +69,7 @@ Public Class By_Op
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
+                SimpanGagal = True
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
             End Try
@@ -105,10 +108,11 @@ Public Class By_Op
     End Sub
 
     Private Sub btnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSimpan.Click
-        ' The button's text is always "Simpan" as set in the designer, so every save inserts
-        ' before updating.
-        If Me.btnSimpan.Text = "Simpan" Then Call INS_NUM()
-        Call UPDATE_By_OP()
+        ' Only a new entry needs its row inserted before updating.
+        SimpanGagal = False
+        If Me.Status = "New" Then Call INS_NUM()
+        If Not SimpanGagal Then Call UPDATE_By_OP()
+        If SimpanGagal Then Exit Sub
         Call CLEAR_TEXT()
         ' Resets to "New" so FIRST_Load draws the next number for the date, which CLEAR_TEXT
         ' leaves unchanged.
@@ -143,7 +147,7 @@ Public Class By_Op
         If e.KeyCode = Keys.Enter And Me.txtJumlah.Text <> "" Then
             ' Shows grouped thousands without decimals, so 1500000 becomes 1,500,000 with the
             ' current culture's separator.
-            Me.txtJumlah.Text = Format(CDec(txtJumlah.Text), "###,##0")
+            If IsNumeric(txtJumlah.Text) Then Me.txtJumlah.Text = Format(CDec(txtJumlah.Text), "###,##0")
             Me.txtKet.Select()
         End If
     End Sub
