@@ -27,6 +27,8 @@ Public Class CSP
                 DGX_CSP()
                 FORMAT_DGX()
             Else
+                Reader.Close()
+                SQL_Conn.Close()
                 MsgBox("Customer Tidak Ditemukan.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation)
             End If
         Catch ex As Exception
@@ -204,6 +206,10 @@ Public Class CSP
     End Sub
 
     Private Sub btnAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAll.Click
+        If txtKode.Enabled Then
+            Exit Sub
+        End If
+
         PB.Value = 0
 
         Dim CSP As String
