@@ -29,7 +29,7 @@ Public Class Compact
             ' exists, so it is deleted afterwards.
             TargetString = String.Concat("Provider=", Provider, ";", _
                                "Jet OLEDB:Engine Type=", 5, ";", _
-                               "Data Source=", Application.StartupPath, "", targetFile, ";")
+                               "Data Source=", Application.StartupPath, "", targetFile, ";", Password, ";")
 
             ' Four steps of 25 reach the bar's default maximum of 100.
             PB.Value = 0
