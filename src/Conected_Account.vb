@@ -8,6 +8,7 @@ Public Class Conected_Account
     Dim daAccount As SqlClient.SqlDataAdapter
     Dim dsAccount As New DataSet
     Dim dtAccount As DataTable
+    Private Setting_Saved As Boolean
     Sub Read_Setting()
         Dim cmd As New SqlClient.SqlCommand
         With cmd
@@ -59,6 +60,7 @@ Public Class Conected_Account
         SQL_Conn.Close()
     End Sub
     Sub INS_Setting()
+        Setting_Saved = False
         Dim cmd As New SqlClient.SqlCommand
         With cmd
             ' Values go in as the box text. An account that was never picked is stored as an empty
@@ -88,6 +90,7 @@ Public Class Conected_Account
             .Connection = SQL_Conn.Open
             Try
                 .ExecuteNonQuery()
+                Setting_Saved = True
                 MsgBox("Pengaturan Tersimpan", MsgBoxStyle.Information)
                 SQL_Conn.Close()
             Catch ex As Exception
@@ -347,8 +350,11 @@ Public Class Conected_Account
         INS_Setting()
         ' Reload after the insert so the parent picks up the new mapping, not the old one.
         MDI_Parent.Read_Setting()
-        ' INS_Setting catches its own errors, so automatic journaling is switched on even when the
-        ' insert failed. In that case Settings is left with no rows.
+        ' INS_Setting catches its own errors and reports the outcome in Setting_Saved. If the
+        ' insert failed, Settings is left with no rows and automatic journaling is not switched on.
+        If Not Setting_Saved Then
+            Exit Sub
+        End If
         My.Settings.Auto_Journal = True
         My.Settings.Save()
         MDI_Parent.GET_Settings()
