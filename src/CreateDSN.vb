@@ -76,8 +76,10 @@ Module CreateDSN
             MsgBox("ERROR with creating " & dataSourceName)
         Else
             Dim RegUser As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
-            Dim RegSoftware As Microsoft.Win32.RegistryKey = RegUser.OpenSubKey("SOFTWARE")
-            Dim RegODBCx As Microsoft.Win32.RegistryKey = RegSoftware.OpenSubKey("ODBC")
+            Using RegSoftware As Microsoft.Win32.RegistryKey = RegUser.OpenSubKey("SOFTWARE")
+                Using RegODBCx As Microsoft.Win32.RegistryKey = RegSoftware.OpenSubKey("ODBC")
+                End Using
+            End Using
         End If
     End Sub
 End Module
