@@ -2,6 +2,7 @@ Imports DevComponents.DotNetBar
 
 Public Class Customer
   Dim SQLCustomer As String
+  Dim CommandOK As Boolean
 
 #Region " SUBROUTINE "
 
@@ -114,6 +115,7 @@ Public Class Customer
   End Sub
 
   Sub UPDATE_Customer()
+    CommandOK = False
     cmdCustomer = New SqlClient.SqlCommand
     With cmdCustomer
       .Connection = SQL_Conn.Open
@@ -125,14 +127,15 @@ Public Class Customer
       .Parameters.AddWithValue("@Alamat", txtAlamat.Text)
       .Parameters.AddWithValue("@Region", txtRegion.Text)
       .Parameters.AddWithValue("@Telepon", txtTelp.Text)
+      Try
       .Parameters.AddWithValue("@Saldo_A", Convert.ToDecimal(txtSaldo_A.Text))
       ' The hidden Grosir checkbox is sent as its CheckState value, and the price type travels
       ' separately as text.
       .Parameters.AddWithValue("@Grosir", chkGrosir.CheckState)
       .Parameters.AddWithValue("@TipeHarga", cboHarga.Text)
 
-      Try
         .ExecuteNonQuery()
+        CommandOK = True
         MsgBox("Data Tersimpan", MsgBoxStyle.Information)
         SQL_Conn.Close()
       Catch ex As Exception
@@ -150,8 +153,10 @@ Public Class Customer
       .Parameters.Clear()
       .Parameters.AddWithValue("@Kode", txtKode.Text)
     End With
+    CommandOK = False
     Try
       cmdHapus.ExecuteNonQuery()
+      CommandOK = True
       SQL_Conn.Close()
     Catch ex As Exception
       MessageBox.Show(ex.Message)
@@ -209,6 +214,7 @@ Public Class Customer
       End If
       SQL_Conn.Close()
     Catch ex As Exception
+      Relation = True
       SQL_Conn.Close()
     End Try
   End Sub
@@ -229,6 +235,7 @@ Public Class Customer
       End If
       SQL_Conn.Close()
     Catch ex As Exception
+      Relation2 = True
       SQL_Conn.Close()
     End Try
   End Sub
@@ -373,6 +380,7 @@ Public Class Customer
       ' This runs whichever statement was placed in SQLCustomer. Both statements use the same
       ' parameter names, so one parameter list serves insert and update.
       UPDATE_Customer()
+      If Not CommandOK Then Exit Sub
 
       ' When this form was opened from a sales form, the saved code is handed back to that form,
       ' and both the finder and this form close instead of resetting.
@@ -413,14 +421,15 @@ Public Class Customer
   Private Sub btnHapus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHapus.Click
     Msg = MsgBox("Apakah Anda Yakin Akan Menghapus " & txtKode.Text & "  " & txtNama.Text & "?", MsgBoxStyle.YesNo, "Confirm")
     If Msg = vbYes Then
-      ' Both checks must run before the flags are read. On a query error a check leaves its flag
-      ' at the value from the previous delete attempt.
+      ' Both checks must run before the flags are read. On a query error a check sets its flag,
+      ' which blocks the delete.
       CEK_Jual()
       CEK_Piutang()
       If Relation = False And Relation2 = False Then
         ' The customer row is deleted first, then the CSP rows keyed by the same code. Each delete
         ' opens and closes its own connection, so the two do not share a transaction.
         DELETE_Customer()
+        If Not CommandOK Then Exit Sub
         DELETE_CSP()
         CLEAR_TEXT()
         FIRST_LOAD()
