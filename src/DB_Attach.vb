@@ -241,7 +241,7 @@ Public Class DB_Attach
             txtUserID.Enabled = True
             txtPassword.Enabled = True
         Else
-            txtUserID.Enabled = True
+            txtUserID.Enabled = False
             txtPassword.Enabled = False
         End If
     End Sub
