@@ -19,6 +19,7 @@ Public Class DB_Backup_Restore
             cmd = New SqlCommand([Text], SQL_Conn.Open)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            Timer.Enabled = False
             MessageBox.Show(ex.Message)
         End Try
     End Sub
@@ -40,10 +41,10 @@ Public Class DB_Backup_Restore
         If str = "Backup" Then
             SaveFileDialog.InitialDirectory = My.Settings.Backup
             SaveFileDialog.FileName = "Apotek.Bak"
-            If My.Computer.FileSystem.FileExists("" & SaveFileDialog.FileName & "") Then
-                My.Computer.FileSystem.DeleteFile("" & SaveFileDialog.FileName & "")
-            End If
             If SaveFileDialog.ShowDialog(Me) = DialogResult.OK Then
+                If My.Computer.FileSystem.FileExists("" & SaveFileDialog.FileName & "") Then
+                    My.Computer.FileSystem.DeleteFile("" & SaveFileDialog.FileName & "")
+                End If
                 Timer.Enabled = True
                 PB.Visible = True
                 ' Doubling "]" keeps the database name inside its brackets, and doubling "'" keeps
