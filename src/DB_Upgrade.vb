@@ -27,6 +27,7 @@ Imports System.Environment
                     .CommandText = File.ReadAllText("" & SQLFile & "dbo.Barang_Temp.sql")
                     .ExecuteNonQuery()
                 Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
                     File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
                 End Try
             End With
@@ -105,7 +106,7 @@ Imports System.Environment
         With SqlCmd
             .Connection = Public_Var.SQL_Conn.Open()
             Try
-                .CommandText = "DROP VIEW [dbo].[Supplier_Detail]"
+                .CommandText = "IF OBJECT_ID('dbo.Supplier_Detail', 'V') IS NOT NULL DROP VIEW [dbo].[Supplier_Detail]"
                 .ExecuteNonQuery()
                 ' The drop and the create share one Try. If the DROP fails, the script is not run
                 ' and one error is counted.
@@ -126,10 +127,10 @@ Imports System.Environment
                 .CommandText = File.ReadAllText("" & SQLFile & "History_Detail.sql")
                 .ExecuteNonQuery()
             Catch ex As Exception
-                ' Errors mentioning "already" are not logged. Other errors are logged but not
-                ' counted.
+                ' Errors mentioning "already" are not logged. Other errors are logged and counted.
                 If ex.Message.ToString.Contains("already") Then
                 Else
+                    ErrorCount = ErrorCount + 1
                     File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
                 End If
             End Try
@@ -143,7 +144,7 @@ Imports System.Environment
             With SqlCmd
                 .Connection = Public_Var.SQL_Conn.Open()
                 ' Ver is left with a single row holding the current AppVer. Errors here go to a
-                ' message box and are not counted.
+                ' message box and are counted.
                 .CommandText = "DELETE FROM Ver"
                 .ExecuteNonQuery()
                 .CommandText = "INSERT INTO Ver VALUES (@Ver)"
@@ -151,6 +152,8 @@ Imports System.Environment
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
+            ErrorCount = ErrorCount + 1
+            File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -164,7 +167,7 @@ Imports System.Environment
                 .Connection = Public_Var.SQL_Conn.Open()
                 ' SELECT INTO needs the target table to be absent. If the DROP fails, the copy and
                 ' the key are both skipped.
-                .CommandText = "DROP TABLE Lokasi_Barang_Table "
+                .CommandText = "IF OBJECT_ID('Lokasi_Barang_Table', 'U') IS NOT NULL DROP TABLE Lokasi_Barang_Table "
                 .ExecuteNonQuery()
                 .CommandText = "SELECT * INTO Lokasi_Barang_Table FROM Lokasi_Barang "
                 .ExecuteNonQuery()
@@ -173,6 +176,8 @@ Imports System.Environment
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
+            ErrorCount = ErrorCount + 1
+            File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
             MsgBox(ex.Message)
         End Try
     End Sub
