@@ -20,8 +20,11 @@ Public Class Dialog_Import
                 Msg = MsgBox("Perhatian. Semua Data Barang Yang Ada Saat Ini Akan Dihapus dan Digantikan dengan Data Barang yang akan diimport. Lanjutkan?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo)
                 If Msg = vbYes Then
                     If ImportFileDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                        Dim trans As SqlTransaction = Nothing
                         Try
                             Dim cmd As New SqlCommand With {.Connection = SQL_Conn.Open}
+                            trans = cmd.Connection.BeginTransaction()
+                            cmd.Transaction = trans
                             cmd.CommandText = "DELETE FROM Barang"
                             cmd.ExecuteNonQuery()
                             ' OPENROWSET reads the file on the SQL Server machine, so the chosen
@@ -32,9 +35,11 @@ Public Class Dialog_Import
                             cmd.CommandText = "Insert into Barang Select * " & _
                                               "FROM OPENROWSET('Microsoft.Jet.OLEDB.4.0','Excel 8.0;Database=" & Replace(ImportFileDialog.FileName, "'", "''") & ";HDR=YES', 'SELECT * FROM [Barang$]')"
                             cmd.ExecuteNonQuery()
+                            trans.Commit()
                             cmd = Nothing
                             MsgBox("Import Sukses", MsgBoxStyle.Information)
                         Catch ex As Exception
+                            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
                             MsgBox(ex.Message, MsgBoxStyle.Critical)
                         End Try
                     End If
@@ -67,9 +72,10 @@ Public Class Dialog_Import
                             cmd = Nothing
                         Catch ex As Exception
                             MsgBox(ex.Message, MsgBoxStyle.Critical)
+                            Exit Sub
                         End Try
-                        ' Each step has its own Try, so a later step still runs after an earlier
-                        ' one shows its error.
+                        ' Each step has its own Try, and an error in any step ends the import
+                        ' after it is shown.
                         Try
                             Dim cmd As New SqlCommand With {.Connection = SQL_Conn.Open}
                             ' BULK INSERT also opens the file on the server. FIRSTROW = 2 skips
@@ -81,6 +87,7 @@ Public Class Dialog_Import
                             cmd = Nothing
                         Catch ex As Exception
                             MsgBox(ex.Message, MsgBoxStyle.Critical)
+                            Exit Sub
                         End Try
                         Try
                             Dim cmd As New SqlCommand With {.Connection = SQL_Conn.Open}
@@ -89,6 +96,7 @@ Public Class Dialog_Import
                             cmd = Nothing
                         Catch ex As Exception
                             MsgBox(ex.Message, MsgBoxStyle.Critical)
+                            Exit Sub
                         End Try
                         Try
                             Dim cmd As New SqlCommand With {.Connection = SQL_Conn.Open}
@@ -99,6 +107,7 @@ Public Class Dialog_Import
                             cmd = Nothing
                         Catch ex As Exception
                             MsgBox(ex.Message, MsgBoxStyle.Critical)
+                            Exit Sub
                         End Try
                         MsgBox("Import Sukses", MsgBoxStyle.Information)
                     End If
@@ -112,6 +121,7 @@ Public Class Dialog_Import
                         cmd = Nothing
                     Catch ex As Exception
                         MsgBox(ex.Message, MsgBoxStyle.Critical)
+                        Exit Sub
                     End Try
                     Try
                         Dim cmd As New SqlCommand With {.Connection = SQL_Conn.Open}
@@ -120,6 +130,7 @@ Public Class Dialog_Import
                         cmd = Nothing
                     Catch ex As Exception
                         MsgBox(ex.Message, MsgBoxStyle.Critical)
+                        Exit Sub
                     End Try
                     Try
                         Dim cmd As New SqlCommand With {.Connection = SQL_Conn.Open}
@@ -128,6 +139,7 @@ Public Class Dialog_Import
                         cmd = Nothing
                     Catch ex As Exception
                         MsgBox(ex.Message, MsgBoxStyle.Critical)
+                        Exit Sub
                     End Try
                     MsgBox("Import Sukses", MsgBoxStyle.Information)
                 End If
