@@ -4,6 +4,7 @@ Public Class Dokter
     Dim SQLDokter As String
     Dim Relation As Boolean
     Dim Relation2 As Boolean
+    Dim Saved As Boolean
     Public Form_Status As String
     ''' <summary>
     ''' Returns the form to its starting state: code entry enabled, save and delete disabled until a
@@ -115,8 +116,10 @@ Public Class Dokter
             .Parameters.AddWithValue("@Nama", txtNama.Text)
             .Parameters.AddWithValue("@Alamat", txtAlamat.Text)
             .Parameters.AddWithValue("@Telepon", txtTelp.Text)
+            Saved = False
             Try
                 .ExecuteNonQuery()
+                Saved = True
                 MsgBox("Data Tersimpan", vbInformation)
                 Public_Var.SQL_Conn.Close()
             Catch ex As Exception
@@ -166,6 +169,7 @@ Public Class Dokter
             End If
             Public_Var.SQL_Conn.Close()
         Catch ex As Exception
+            Relation = True
             Public_Var.SQL_Conn.Close()
         End Try
     End Sub
@@ -185,6 +189,7 @@ Public Class Dokter
             End If
             Public_Var.SQL_Conn.Close()
         Catch ex As Exception
+            Relation2 = True
             Public_Var.SQL_Conn.Close()
         End Try
     End Sub
@@ -273,6 +278,7 @@ Public Class Dokter
                 SQLDokter = "INSERT INTO Dokter (Kode,Nama,Alamat,Telepon) VALUES (@Kode,@Nama,@Alamat,@Telepon)"
             End If
             UPDATE_Dokter()
+            If Not Saved Then Exit Sub
             ' When opened from Sales, the saved code is handed back to that form and both this
             ' form and the search form close. Otherwise the form resets for the next entry and the
             ' list is refreshed.
