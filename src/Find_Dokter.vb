@@ -132,6 +132,7 @@ Public Class Find_Dokter
         ' Every query leaves out Kode '000', so all three query strings must keep that condition.
         strSQLDokter = "Select * From Dokter Where Kode<>'000' Order By Kode"
         SELECT_Dokter()
+        If dsDokter.Tables("MDT_Dokter") Is Nothing Then Exit Sub
         DG_Dokter()
         FORMAT_DG()
     End Sub
