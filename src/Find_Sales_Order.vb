@@ -178,7 +178,7 @@ Public Class Find_Sales_Order
         With cmdJurnal_Head
             .Connection = SQL_Conn.Open
             .CommandText = "Delete From Jurnal_Head Where No_Trx=@No_Trx"
-            .Parameters.AddWithValue("@No_Trx", DGX(8, DGX.CurrentRow.Index).Value)
+            .Parameters.AddWithValue("@No_Trx", DGX(9, DGX.CurrentRow.Index).Value)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -195,7 +195,7 @@ Public Class Find_Sales_Order
         With cmdJurnal_Detail
             .Connection = SQL_Conn.Open
             .CommandText = "Delete From Jurnal_Detail Where No_Trx=@No_Trx"
-            .Parameters.AddWithValue("@No_Trx", DGX(8, DGX.CurrentRow.Index).Value)
+            .Parameters.AddWithValue("@No_Trx", DGX(9, DGX.CurrentRow.Index).Value)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -257,6 +257,9 @@ Public Class Find_Sales_Order
                     DEL_JualHead()
                     DELETE_DETAIL_JURNAL()
                     DELETE_HEAD_JURNAL()
+                    SELECT_JualHeadOrder()
+                    DGX_JualHeadOrder()
+                    FORMAT_DGX()
                 End If
             ElseIf e.KeyCode = Keys.Enter Then
                 KIRIM()
