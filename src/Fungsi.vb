@@ -118,6 +118,8 @@ Module Fungsi
             If Not pDataSet Is Nothing AndAlso pDataSet.Tables.Count > 0 Then
                 For Each pTable As DataTable In pDataSet.Tables
                     io = io + 1
+                    i = 0
+                    j = 0
                     pWSheet = New Worksheet(SheetName)
                     For Each pCol As DataColumn In pTable.Columns
                         pWSheet.Cells(i, j) = New Cell(pCol.ColumnName)
