@@ -47,7 +47,7 @@ Public Class History_Cleaner
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
-                ' This is the only step in this section that reports its error. The rest swallow
+                ' This step and Copy_Akun_Awal report their errors. The rest swallow
                 ' theirs.
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
@@ -167,9 +167,12 @@ Public Class History_Cleaner
             Try
                 Reader = .ExecuteReader
                 While Reader.Read
-                    ' If RL_Awal has no rows, SUM is DBNull. The conversion throws, the exception
-                    ' is swallowed and SHU is left unchanged.
-                    SHU = Reader.GetValue(0) - Debet + Kredit
+                    ' If RL_Awal has no rows, SUM is DBNull and counts as 0.
+                    If Reader.IsDBNull(0) Then
+                        SHU = 0 - Debet + Kredit
+                    Else
+                        SHU = Reader.GetValue(0) - Debet + Kredit
+                    End If
                 End While
             Catch ex As Exception
             End Try
@@ -217,7 +220,7 @@ Public Class History_Cleaner
             Try
                 CM.ExecuteNonQuery()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
             SQL_Conn.Close()
         End With
@@ -273,6 +276,8 @@ Public Class History_Cleaner
                 PB.Value = PB.Value + 10
             Catch ex As Exception
                 MsgBox(ex.Message)
+                SQL_Conn.Close()
+                Exit Sub
             End Try
 
             Try
@@ -292,7 +297,7 @@ Public Class History_Cleaner
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
-
+            SQL_Conn.Close()
         End With
     End Sub
     Sub Update_Customer()
@@ -315,6 +320,8 @@ Public Class History_Cleaner
                 PB.Value = PB.Value + 10
             Catch ex As Exception
                 MsgBox(ex.Message)
+                SQL_Conn.Close()
+                Exit Sub
             End Try
 
             Try
@@ -335,7 +342,7 @@ Public Class History_Cleaner
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
-
+            SQL_Conn.Close()
         End With
     End Sub
     Sub Update_Supplier()
@@ -356,6 +363,8 @@ Public Class History_Cleaner
                 PB.Value = PB.Value + 10
             Catch ex As Exception
                 MsgBox(ex.Message)
+                SQL_Conn.Close()
+                Exit Sub
             End Try
 
 
@@ -374,7 +383,7 @@ Public Class History_Cleaner
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
-
+            SQL_Conn.Close()
         End With
     End Sub
 
@@ -583,7 +592,7 @@ Public Class History_Cleaner
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
-
+            SQL_Conn.Close()
         End With
     End Sub
 
