@@ -7,6 +7,7 @@ Public Class Hutang
     Dim cmdHutang As SqlClient.SqlCommand
     Public Status As String
     Dim Saldo_A, Bayar, Saldo As Double
+    Dim Gagal As Boolean
 
     ''' <summary>
     ''' Save stays disabled until HITUNG runs. Only "New" generates fresh transaction and journal
@@ -71,6 +72,7 @@ Public Class Hutang
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
+                Gagal = True
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
             End Try
@@ -176,6 +178,7 @@ Public Class Hutang
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
+                Gagal = True
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
             End Try
@@ -262,6 +265,7 @@ Public Class Hutang
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
+                Gagal = True
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
             End Try
@@ -281,6 +285,7 @@ Public Class Hutang
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
+                Gagal = True
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
             End Try
@@ -311,6 +316,7 @@ Public Class Hutang
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
+                Gagal = True
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
             End Try
@@ -338,6 +344,7 @@ Public Class Hutang
             Try
                 .ExecuteNonQuery()
             Catch ex As Exception
+                Gagal = True
                 MessageBox.Show(ex.Message)
             End Try
             SQL_Conn.Close()
@@ -363,6 +370,7 @@ Public Class Hutang
             Try
                 .ExecuteNonQuery()
             Catch ex As Exception
+                Gagal = True
                 MessageBox.Show(ex.Message)
             End Try
             SQL_Conn.Close()
@@ -434,9 +442,9 @@ Public Class Hutang
         FIRST_Load()
     End Sub
     Private Sub txtBayar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBayar.KeyDown
-        ' An empty box is ignored. Otherwise the text is taken as the amount and redisplayed with
+        ' An empty or non-numeric box is ignored. Otherwise the text is taken as the amount and redisplayed with
         ' separators; Convert.ToDecimal later parses that formatted text back.
-        If e.KeyCode = Keys.Enter And txtBayar.Text <> "" Then
+        If e.KeyCode = Keys.Enter And txtBayar.Text <> "" And IsNumeric(txtBayar.Text) Then
             Bayar = txtBayar.Text
             txtBayar.Text = Format(CDec(Bayar), "###,##0")
             HITUNG()
@@ -447,31 +455,36 @@ Public Class Hutang
         ' The drawer opens before anything is saved, whenever a printer is set and the drawer
         ' option is on.
         If My.Settings.Printer_Name <> "No Printer" And My.Settings.Drawer = True Then OpenCashdrawer()
+        Gagal = False
         If btnSimpan.Text = "Simpan" Then
             ' Reserves the transaction row, and with Auto_Journal also the journal head, before
             ' the updates below write into them.
             INS_NUM()
+            If Gagal Then Exit Sub
             If My.Settings.Auto_Journal Then
                 INS_NUM_JURNAL()
+                If Gagal Then Exit Sub
                 UPDATE_HEAD_JURNAL()
                 INS_JURNAL_DETAIL_Kas()
                 INS_JURNAL_DETAIL_Hutang()
             End If
         End If
-        ' Runs in both new and edit mode. Deleting the detail lines before reinserting them leaves
+        ' Runs in both new and edit mode while Auto_Journal is on. Deleting the detail lines before reinserting them leaves
         ' exactly one cash/payable pair per journal number, even though the block above may
         ' already have posted them.
-        UPDATE_HEAD_JURNAL()
-        DELETE_DETAIL_JURNAL()
-        INS_JURNAL_DETAIL_Kas()
-        INS_JURNAL_DETAIL_Hutang()
+        If My.Settings.Auto_Journal Then
+            UPDATE_HEAD_JURNAL()
+            DELETE_DETAIL_JURNAL()
+            INS_JURNAL_DETAIL_Kas()
+            INS_JURNAL_DETAIL_Hutang()
+        End If
         UPDATE_Hutang()
         CLEAR_TEXT()
         ' Resets to New so FIRST_Load generates the next pair of numbers for the following
         ' payment.
         Status = "New"
         FIRST_Load()
-        MsgBox("Data Tersimpan", MsgBoxStyle.Information)
+        If Not Gagal Then MsgBox("Data Tersimpan", MsgBoxStyle.Information)
         ' Widens the list's end date to the saved date so the new payment shows after refresh.
         Hutang_List.dtSampai.Value = dtTanggal.Value
         Hutang_List.btnRefresh.PerformClick()
