@@ -12,6 +12,7 @@ Public Class Hutang_Faktur
     Dim Sisa_Faktur As Double
     Dim Bayar As Double
     Dim Saldo As Double
+    Private Gagal_Simpan As Boolean
     ''' <summary>
     ''' Sets up the form for the current Status. New generates the payment and journal numbers. Edit
     ''' expects txtKode_S and txtNominal to be filled already, since CDbl throws on empty text.
@@ -69,10 +70,12 @@ Public Class Hutang_Faktur
             .CommandText = "Insert Into Hutang (NoFaktur) VALUES(@NoFaktur)"
             .Parameters.Clear()
             .Parameters.AddWithValue("@NoFaktur", txtNoFak.Text)
+            Gagal_Simpan = False
             Try
                 .ExecuteNonQuery()
                 Public_Var.SQL_Conn.Close()
             Catch ex As Exception
+                Gagal_Simpan = True
                 MessageBox.Show(ex.Message)
                 Public_Var.SQL_Conn.Close()
             End Try
@@ -202,7 +205,7 @@ Public Class Hutang_Faktur
     End Sub
 
     Sub BAYAR_KEYDOWN()
-        ' CDbl throws if the text is not numeric. The handler only checks that it is non-empty.
+        ' CDbl throws if the text is not numeric. The handler checks that it is numeric.
         Bayar = CDbl(txtNominal.Text)
         txtNominal.Text = Format(Convert.ToDecimal(Bayar), "###,##0")
         HITUNG()
@@ -233,6 +236,7 @@ Public Class Hutang_Faktur
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+        Public_Var.SQL_Conn.Close()
 
     End Sub
     Sub SELECT_Akun()
@@ -282,7 +286,10 @@ Public Class Hutang_Faktur
             End While
         Catch ex As Exception
             Sisa_Awal = CType(Public_Var.Reader("Sisa_Faktur") + txtNominal.Text, Double)
-            txtSisa_Faktur.Text = Format(CType(txtNominal.Text, Decimal), "###,##0")
+            txtSisa_Faktur.Text = Format(CType(Sisa_Awal, Decimal), "###,##0")
+        Finally
+            If Public_Var.Reader IsNot Nothing Then Public_Var.Reader.Close()
+            Public_Var.SQL_Conn.Close()
         End Try
 
     End Sub
@@ -511,7 +518,7 @@ Public Class Hutang_Faktur
 
 
     Private Sub txtBayar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNominal.KeyDown
-        If e.KeyCode = Keys.Enter And txtNominal.Text <> "" Then BAYAR_KEYDOWN()
+        If e.KeyCode = Keys.Enter And txtNominal.Text <> "" And IsNumeric(txtNominal.Text) Then BAYAR_KEYDOWN()
     End Sub
 
     Private Sub btnSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSimpan.Click
@@ -522,6 +529,7 @@ Public Class Hutang_Faktur
             ' The insert must run before UPDATE_Hutang, which fills the other columns by matching
             ' NoFaktur. Without the row, that update changes nothing.
             INS_NUM()
+            If Gagal_Simpan Then Exit Sub
             If My.Settings.Auto_Journal Then
                 ' The journal head row is created with only its number, because UPDATE_HEAD_JURNAL
                 ' matches on No_Trx and has nothing to update otherwise.
@@ -531,13 +539,15 @@ Public Class Hutang_Faktur
                 INS_JURNAL_DETAIL_Hutang()
             End If
         End If
-        UPDATE_HEAD_JURNAL()
         ' Details for this journal number are deleted before the next two calls insert them.
         ' Saving therefore leaves one cash row and one payables row, including after the inserts
         ' in the Auto_Journal branch above.
-        DELETE_DETAIL_JURNAL()
-        INS_JURNAL_DETAIL_Kas()
-        INS_JURNAL_DETAIL_Hutang()
+        If My.Settings.Auto_Journal Then
+            UPDATE_HEAD_JURNAL()
+            DELETE_DETAIL_JURNAL()
+            INS_JURNAL_DETAIL_Kas()
+            INS_JURNAL_DETAIL_Hutang()
+        End If
         UPDATE_Hutang()
         UPDATE_Beli_Head()
         CLEAR_TEXT()
