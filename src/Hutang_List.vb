@@ -9,6 +9,7 @@ Public Class Hutang_List
     Public Hutang_State As String
 
     Dim Sisa_Faktur As Double
+    Private Beli_Head_OK As Boolean
     Private Keterangan As String
 
     Sub SELECT_Hutang()
@@ -147,10 +148,11 @@ Public Class Hutang_List
             .CommandText = "Select (Posted) From Jurnal_Head Where No_Trx=@No_Trx"
             .Parameters.AddWithValue("@No_Trx", DGX.Item(5, DGX.CurrentRow.Index).Value)
             Try
+                Posted = False
                 Reader = cmdJurnal_Head.ExecuteReader
                 Do While Reader.Read
                     ' Posted is only assigned when a journal head row exists, so with no row it
-                    ' keeps whatever value it had before.
+                    ' stays False.
                     Posted = Reader.GetBoolean(0)
                 Loop
                 SQL_Conn.Close()
@@ -169,6 +171,7 @@ Public Class Hutang_List
             .Parameters.AddWithValue("@NoFaktur", CStr(DGX.Item(6, DGX.CurrentRow.Index).Value))
         End With
 
+        Beli_Head_OK = False
         Try
             Reader = SQLCEK.ExecuteReader
             Do While Reader.Read
@@ -176,7 +179,12 @@ Public Class Hutang_List
                 ' it keeps its earlier value.
                 Sisa_Faktur = Reader("Sisa_Faktur")
             Loop
+            Reader.Close()
+            SQL_Conn.Close()
+            Beli_Head_OK = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            SQL_Conn.Close()
         End Try
     End Sub
 
@@ -243,7 +251,7 @@ Public Class Hutang_List
             If e.KeyCode = Keys.Delete Then
                 If Editing = True Then
 
-                    Keterangan = DGX.Item(4, DGX.CurrentRow.Index).Value
+                    Keterangan = Convert.ToString(DGX.Item(4, DGX.CurrentRow.Index).Value)
                     ' The note is cut to 10 characters, the length of "Retur Beli", so any note
                     ' starting with that text is caught. A null note has length 0 and is left as
                     ' is.
@@ -270,6 +278,7 @@ Public Class Hutang_List
                             ' The invoice balance must be read into Sisa_Faktur before the update,
                             ' because the update builds the new balance from it.
                             CEK_BeliHead()
+                            If Not Beli_Head_OK Then Exit Sub
                             UPDATE_Beli_Head()
                             DEL_Hutang()
                             DELETE_DETAIL_JURNAL()
@@ -319,8 +328,8 @@ Public Class Hutang_List
 
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        ' The period starts on the first day of the current month, built as month/01/year text.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        ' The period starts on the first day of the current month.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = System.DateTime.Today
 
 
