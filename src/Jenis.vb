@@ -3,6 +3,7 @@ Imports System.Data.SqlClient
 Public Class Jenis
     Public Status As String
     Private strSQLInsertJenis As String
+    Private strKodeLama As String = ""
     Sub FIRST_LOAD()
         txtKode.Select()
 
@@ -50,6 +51,8 @@ Public Class Jenis
         Catch ex As Exception
             MsgBox("Program error" & ex.Message)
             SQL_Conn.Close()
+            dsJenis.Clear()
+            dtJenis = New DataTable
         End Try
     End Sub
     Sub DGX_Jenis()
@@ -59,6 +62,7 @@ Public Class Jenis
         End With
     End Sub
     Sub GET_KODE()
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         If Status = "Sales Jenis" Then
             With Sales_Jenis
                 ' Column 0 is KodeJenis only because Select * returns the table's own column
@@ -92,6 +96,7 @@ Public Class Jenis
     Sub DGX_to_TEXT()
         With DGX
             txtKode.Text = .Item(0, .CurrentRow.Index).Value
+            strKodeLama = txtKode.Text
             txtNama.Text = .Item(1, .CurrentRow.Index).Value
             btnSave.Text = "Update"
             btnSave.Visible = True
@@ -111,6 +116,7 @@ Public Class Jenis
             CLEAR_Binding()
             txtNama.DataBindings.Add("Text", dtJenis, "NamaJenis")
 
+            strKodeLama = txtKode.Text
             btnSave.Visible = True
             btnSave.Text = "Update"
             btnDelete.Visible = True
@@ -128,6 +134,7 @@ Public Class Jenis
             .Parameters.Clear()
             .Parameters.AddWithValue("@Kode", txtKode.Text)
             .Parameters.AddWithValue("@Nama", txtNama.Text)
+            .Parameters.AddWithValue("@KodeLama", strKodeLama)
             Try
                 cmd.ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -270,7 +277,7 @@ Public Class Jenis
         If Status = "Input Barang" Or Status = "Sales Jenis" Then
             ' The list is filtered again on every keystroke, and single quotes are doubled to keep
             ' the string literal intact.
-            strSQLJenis = "Select * From Jenis Where NamaJenis Like '%" & Replace(txtNama.Text, "'", "''") & "%' Order By KodeJenis"
+            strSQLJenis = "Select * From Jenis Where NamaJenis Like '%" & Replace(txtNama.Text, "'", "''") & "%'" & If(My.Settings.Usaha_Jasa = False, " And KodeJenis<> " & My.Settings.Jasa, "") & " Order By KodeJenis"
             SELECT_Jenis()
             DGX_Jenis()
             FORMAT_DGX()
@@ -287,7 +294,11 @@ Public Class Jenis
 
     Private Sub DGX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGX.KeyDown
         If e.KeyCode = Keys.Enter Then
-            GET_KODE()
+            If Status = "Input Barang" Or Status = "Sales Jenis" Then
+                GET_KODE()
+            ElseIf DGX.CurrentRow IsNot Nothing Then
+                DGX_to_TEXT()
+            End If
         End If
     End Sub
 
@@ -297,9 +308,9 @@ Public Class Jenis
             strSQLInsertJenis = "INSERT INTO Jenis (KodeJenis,NamaJenis) VALUES(@Kode,@Nama)"
             INSERT_Jenis()
         ElseIf btnSave.Text = "Update" Then
-            ' The WHERE clause uses the same @Kode as the SET, so only the name changes. An edited
-            ' code updates whichever row has that code, or none.
-            strSQLInsertJenis = "UPDATE Jenis SET KodeJenis=@Kode,NamaJenis=@Nama Where KodeJenis=@Kode"
+            ' The WHERE clause uses the code that was loaded, so the loaded row is the one that
+            ' changes.
+            strSQLInsertJenis = "UPDATE Jenis SET KodeJenis=@Kode,NamaJenis=@Nama Where KodeJenis=@KodeLama"
             INSERT_Jenis()
         End If
         CLEAR_TEXT()
@@ -327,8 +338,8 @@ Public Class Jenis
     End Sub
 
     Private Sub txtKode_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtKode.TextChanged
-        ' This filter runs in every mode. An empty box matches all rows.
-        strSQLJenis = "Select * From Jenis Where KodeJenis Like '%" & Replace(txtKode.Text, "'", "''") & "%' Order By KodeJenis"
+        ' This filter runs in every mode. An empty box matches all rows that FIRST_LOAD lists.
+        strSQLJenis = "Select * From Jenis Where KodeJenis Like '%" & Replace(txtKode.Text, "'", "''") & "%'" & If(Status = "Kelola Jenis" Or My.Settings.Usaha_Jasa = False, " And KodeJenis<> " & My.Settings.Jasa, "") & " Order By KodeJenis"
         SELECT_Jenis()
         DGX_Jenis()
         FORMAT_DGX()
