@@ -27,7 +27,7 @@ Public Class Jurnal_Umum
                 ' count right after this call.
                 dtJurnal = dsJurnal.Tables("MDT_Jurnal")
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
             ' This runs after the Try, so the connection is closed whether or not the fill
             ' succeeded.
@@ -106,16 +106,19 @@ Public Class Jurnal_Umum
             .Parameters.AddWithValue("@Sampai", dtSampai.Text)
         End With
 
-        Reader = cmdSumJurnal.ExecuteReader
-        txtSumDebet.Clear()
         Try
-            While Reader.Read
-                txtSumDebet.Text = Format(CDec(Reader.GetValue(0)), "###,##0")
-            End While
-        Catch
-            txtSumDebet.Text = 0
+            Reader = cmdSumJurnal.ExecuteReader
+            txtSumDebet.Clear()
+            Try
+                While Reader.Read
+                    txtSumDebet.Text = Format(CDec(Reader.GetValue(0)), "###,##0")
+                End While
+            Catch
+                txtSumDebet.Text = 0
+            End Try
+        Finally
+            SQL_Conn.Close()
         End Try
-        SQL_Conn.Close()
     End Sub
 
     Sub SUM_KREDIT()
@@ -127,16 +130,19 @@ Public Class Jurnal_Umum
             .Parameters.AddWithValue("@Sampai", dtSampai.Text)
         End With
 
-        Reader = cmdSumJurnal.ExecuteReader
-        txtSumKredit.Clear()
         Try
-            While Reader.Read
-                txtSumKredit.Text = Format(CDec(Reader.GetValue(0)), "###,##0")
-            End While
-        Catch
-            txtSumKredit.Text = 0
+            Reader = cmdSumJurnal.ExecuteReader
+            txtSumKredit.Clear()
+            Try
+                While Reader.Read
+                    txtSumKredit.Text = Format(CDec(Reader.GetValue(0)), "###,##0")
+                End While
+            Catch
+                txtSumKredit.Text = 0
+            End Try
+        Finally
+            SQL_Conn.Close()
         End Try
-        SQL_Conn.Close()
     End Sub
 
     ''' <summary>
@@ -159,7 +165,7 @@ Public Class Jurnal_Umum
                 strSQLDetail = "Select * From QJurnal_Detail Where Tanggal BETWEEN @Dari AND @Sampai And (KodeAkun Like @Keyword Or NamaAkun Like @Keyword Or Debet Like @Keyword Or Kredit Like @Keyword Or Keterangan Like @Keyword) Order By No_Trx"
                 If txtKeyword.Text <> "" Then
                     Call SELECT_Jurnal_Detail()
-                    If dtJurnal.Rows.Count > 0 Then
+                    If dtJurnal IsNot Nothing AndAlso dtJurnal.Rows.Count > 0 Then
                         Call DGX_Jurnal()
                     Else
                         MsgBox("Transaksi Yang Mengandung Kata " & txtKeyword.Text & " Tidak Ditemukan", MsgBoxStyle.Information)
