@@ -36,6 +36,7 @@ Public Class Login
 
             End While
         Catch ex As Exception
+            Password = ""
             MsgBox("Error")
         End Try
         SQL_Conn.Close()
