@@ -1,5 +1,6 @@
 Public Class Lokasi
     Dim strSQLInsertLokasi As String
+    Dim blnLokasiLoaded As Boolean
 
     Sub FIRST_LOAD()
 
@@ -36,8 +37,10 @@ Public Class Lokasi
             Public_Var.daLokasi.Fill(Public_Var.dsLokasi, "MDT_Lokasi")
             Public_Var.SQL_Conn.Close()
             Public_Var.dtLokasi = Public_Var.dsLokasi.Tables("MDT_Lokasi")
+            blnLokasiLoaded = True
         Catch eq As Exception
             MsgBox("Program error" & eq.Message)
+            blnLokasiLoaded = False
             Public_Var.SQL_Conn.Close()
         End Try
 
@@ -101,6 +104,7 @@ Public Class Lokasi
         Public_Var.strSQLLokasi = "Select * From Lokasi WHERE Kode=@Kode"
 
         SELECT_Lokasi()
+        If Not blnLokasiLoaded Then Exit Sub
 
         If Public_Var.dtLokasi.Rows.Count > 0 Then
 
