@@ -25,6 +25,9 @@ Partial Public Class MDI_Parent
             ' On a read error the version check stops here, so no upgrade is offered.
             MsgBox(ex.Message)
             Exit Sub
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
+            SQL_Conn.Close()
         End Try
         ' An equal or newer database version skips the prompt.
         If DBVer < AppVer Then
@@ -55,7 +58,7 @@ Partial Public Class MDI_Parent
         Try
             Reader = CmD.ExecuteReader
             ' The last row wins. An error, including a null that cannot convert to String, is
-            ' swallowed, and any fields after it keep their previous values.
+            ' reported, and any fields after it keep their previous values.
             Do While Reader.Read
                 ' Kas comes from the application settings, not the table, and column 0 is never
                 ' read.
@@ -80,8 +83,11 @@ Partial Public Class MDI_Parent
                 PenggunaanStock = Reader.GetValue(18)
                 HutangPPN = Reader("Hutang_PPN")
             Loop
-            SQL_Conn.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
+            SQL_Conn.Close()
         End Try
     End Sub
 
