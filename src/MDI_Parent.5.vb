@@ -32,7 +32,7 @@ Partial Public Class MDI_Parent
                 btnPerusahaan.Visible = Reader("Perusahaan")
 
                 'Master_Data
-                If btnBarang.Visible = False And btnJenis.Visible = False And btnCustomer.Visible = False And btnSupplier.Visible = False And btnLokasi.Visible = False And btnUser.Visible = False And btnHakAkses.Visible = False And btnPerusahaan.Visible = False Then
+                If btnBarang.Visible = False And btnJenis.Visible = False And btnCustomer.Visible = False And btnSupplier.Visible = False And btnSalesman.Visible = False And btnLokasi.Visible = False And btnUser.Visible = False And btnHakAkses.Visible = False And btnPerusahaan.Visible = False Then
                     TabMasterData.Visible = False
                 End If
 
