@@ -31,13 +31,13 @@ Partial Public Class MDI_Parent
             ' OkCancel (1) + AbortRetryIgnore (2) + Question (32) adds up to 35. The button part
             ' is 3, which is YesNoCancel, so the answer is Yes, No or Cancel.
             Msg = MsgBox("Keluar dan Backup Database ?", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question)
-            FoundFile = My.Computer.FileSystem.FileExists("" & NamaFile & "")
-            If FoundFile = True Then
-                My.Computer.FileSystem.DeleteFile("" & NamaFile & "")
-            End If
             ' Yes backs up and then ends. No ends without a backup. Cancel returns and leaves the
             ' program running.
             If Msg = MsgBoxResult.Yes Then
+                FoundFile = My.Computer.FileSystem.FileExists("" & NamaFile & "")
+                If FoundFile = True Then
+                    My.Computer.FileSystem.DeleteFile("" & NamaFile & "")
+                End If
                 Try
                     ' Single quotes in the path are doubled so the T-SQL string literal stays
                     ' closed. WITH FORMAT writes a new media header, so any existing backup set in
