@@ -597,7 +597,7 @@ Partial Public Class MDI_Parent
             If Reader.Read Then
                 Dim Lattest_Ver As Double = Reader("Lattest")
                 Dim Link As String = Reader("Link")
-                If Lattest_Ver > My.Application.Info.Version.ToString Then
+                If Lattest_Ver > AppVer Then
                     ' Msg = 6 is the Yes answer; any other answer leaves without opening anything.
                     Msg = MsgBox("Versi " & Lattest_Ver & " Tersedia. Update Sekarang?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
                     If Msg = 6 Then
@@ -646,7 +646,7 @@ Partial Public Class MDI_Parent
     ''' <summary>
     ''' This runs on the worker thread, so the message box here is raised off the UI thread. Every
     ''' failure, including no connection or a null column, is swallowed by the empty Catch, and the
-    ''' worker ends without telling the user. Unlike btnUpdate_Click, this compares against AppVer.
+    ''' worker ends without telling the user. Like btnUpdate_Click, this compares against AppVer.
     ''' </summary>
     Private Sub BackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker.DoWork
         Try
