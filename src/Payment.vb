@@ -36,6 +36,8 @@ Public Class Payment
 
             Status_Bayar = "KEMBALI"
         Else
+            btnSimpan.Enabled = False
+            btnPrint.Enabled = False
             ' A shortfall is refused for code "000" or an empty customer code. Only another
             ' customer code may go on with an amount still owed.
             If Sales.txtKode_C.Text = "000" Or Sales.txtKode_C.Text = "" Then
@@ -436,6 +438,7 @@ Public Class Payment
                                 cryRpt.Load(Application.StartupPath & "\Report\rptNota_Small" + My.Settings.Width + ".rpt")
                             Else
                                 cryRpt.Load(Application.StartupPath & "\Report\rptNota_Small_PPN" + My.Settings.Width + ".rpt")
+                                GET_NonBKP()
 
                             End If
                             cryRpt.RecordSelectionFormula = "{JualDetailTemp.NoFak}='" & Replace(Sales.txtNoFak.Text, "'", "''") & "'"
