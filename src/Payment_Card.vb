@@ -37,14 +37,20 @@ Public Class Payment_Card
             Status_Bayar = "KEMBALI"
         ElseIf Bayar > GrandTotal Then
             MessageBox.Show("Tidak diizinkan. Pembayaran Melebihi Total.")
-            txtBayar.Text = txtTotal.Text
+            txtBayar.Text = txtGrandTotal.Text
+            btnSimpan.Enabled = False
+            btnPrint.Enabled = False
         ElseIf Sales.txtKode_C.Text = "000" Or Sales.txtKode_C.Text = "" Then
             MsgBox("Pembayaran Kurang  " & Format(CDbl(txtGrandTotal.Text) - CDbl(txtBayar.Text), "###,##0"), MsgBoxStyle.OkOnly)
             txtKembali.Text = ""
+            btnSimpan.Enabled = False
+            btnPrint.Enabled = False
             txtBayar.Select()
         Else
+            btnSimpan.Enabled = False
+            btnPrint.Enabled = False
             Msg = MsgBox("Pembayaran Kurang  " & Format(CDbl(txtGrandTotal.Text) - CDbl(txtBayar.Text), "###,##0") & ", Apakah Akan Dilanjutkan?", MsgBoxStyle.YesNo)
-            ' On No nothing changes, so the dialog waits for a new amount.
+            ' On No the buttons stay off, so the dialog waits for a new amount.
             If Msg = vbYes Then
                 ' Here Kembali goes negative and Sisa holds the shortfall. For GrandTotal 50,000
                 ' and Bayar 30,000, Kembali is -20,000, Sisa is 20,000 and txtKembali shows
@@ -433,6 +439,7 @@ Public Class Payment_Card
 
     Private Sub txtBayar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBayar.KeyDown
         If e.KeyCode = Keys.Enter Then
+            If Not IsNumeric(txtBayar.Text) Then Exit Sub
             Bayar = CDbl(txtBayar.Text)
             HITUNG()
             ' Auto_Print sends focus to the print button instead of save.
@@ -514,10 +521,12 @@ Public Class Payment_Card
                                 cryRpt.Load(Application.StartupPath & "\Report\rptNota_Small" & My.Settings.Width & ".rpt")
                             Else
                                 cryRpt.Load(Application.StartupPath & "\Report\rptNota_Small_PPN" & My.Settings.Width & ".rpt")
+                                GET_NonBKP()
                             End If
                             cryRpt.RecordSelectionFormula = "{JualDetailTemp.NoFak}='" & Sales.txtNoFak.Text & "'"
                             GET_Parameter()
                             CR.ReportSource = cryRpt
+                            If My.Settings.Printer_Name <> "No Printer" Then cryRpt.PrintOptions.PrinterName = My.Settings.Printer_Name
                             DBLogon()
                             cryRpt.PrintToPrinter(1, False, 1, 0)
                         End If
