@@ -25,6 +25,8 @@ Public Class Payment_CashBack
                     .Close()
                 End With
             Catch ex As Exception
+            Finally
+                If SP.IsOpen Then SP.Close()
             End Try
         End If
     End Sub
@@ -43,6 +45,8 @@ Public Class Payment_CashBack
                     .Close()
                 End With
             Catch ex As Exception
+            Finally
+                If SP.IsOpen Then SP.Close()
             End Try
         End If
     End Sub
