@@ -182,11 +182,13 @@ Public Class Pecah_Stock
             .Parameters.AddWithValue("@Jumlah", (-(Convert.ToDecimal(txtQty.Text))))
             .Parameters.AddWithValue("@Lokasi", cboLocation.Text)
             Try
-                ' Errors from this insert are shown here and not rethrown, so btnSimpan_Click
-                ' still goes on to INSERT2.
+                ' Errors from this insert are shown here and rethrown, so btnSimpan_Click
+                ' does not go on to INSERT2.
                 .ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                SQL_Conn.Close()
+                Throw
             End Try
         End With
         SQL_Conn.Close()
@@ -207,6 +209,8 @@ Public Class Pecah_Stock
                 .ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                SQL_Conn.Close()
+                Throw
             End Try
         End With
         SQL_Conn.Close()
@@ -263,9 +267,11 @@ Public Class Pecah_Stock
                 Else
                     StatusLokasi = False
                 End If
+                Reader.Close()
             Catch ex As Exception
                 StatusLokasi = False
             End Try
+            SQL_Conn.Close()
         End With
     End Sub
 
@@ -276,13 +282,13 @@ Public Class Pecah_Stock
     ''' </summary>
     Sub UPDATE_HPP()
         Dim cmd As New SqlCommand
-        With cmd
-            .Connection = SQL_Conn.Open
-            .Parameters.AddWithValue("@HPP", CDec(CDbl(txtSubHPP1.Text) / CDbl(txtQty2.Text)))
-            .Parameters.AddWithValue("@Kode", txtKodeBrg2.Text)
-            .CommandText = "UPDATE Barang SET HPP=@HPP WHERE Kode=@Kode"
-        End With
         Try
+            With cmd
+                .Connection = SQL_Conn.Open
+                .Parameters.AddWithValue("@HPP", CDec(CDbl(txtSubHPP1.Text) / CDbl(txtQty2.Text)))
+                .Parameters.AddWithValue("@Kode", txtKodeBrg2.Text)
+                .CommandText = "UPDATE Barang SET HPP=@HPP WHERE Kode=@Kode"
+            End With
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
@@ -302,12 +308,14 @@ Public Class Pecah_Stock
         End With
         Reader = cmdStock.ExecuteReader
         While Reader.Read
-            If Reader.GetValue(0) <> 0 Then
+            If Not IsDBNull(Reader.GetValue(0)) AndAlso Reader.GetValue(0) <> 0 Then
                 Status_Stock = True
             Else
                 Status_Stock = False
             End If
         End While
+        Reader.Close()
+        SQL_Conn.Close()
     End Sub
 
     Private Sub txtKodeBarang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtKodeBrg.KeyDown
@@ -547,13 +555,30 @@ Public Class Pecah_Stock
             ' The source row is inserted before the target row. The reset that follows fetches the
             ' next transaction number.
             INSERT()
-            INSERT2()
+            Try
+                INSERT2()
+            Catch
+                DELETE_INSERT()
+                Throw
+            End Try
             CLEAR_ALL_TEXT()
             FIRST_LOAD()
             MsgBox("Save Success", MsgBoxStyle.Information)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+    End Sub
+
+    Private Sub DELETE_INSERT()
+        Dim cmdDelete As New SqlCommand
+        With cmdDelete
+            .Connection = SQL_Conn.Open
+            .CommandText = "DELETE FROM PecahStock WHERE NoTrx=@NoTrx AND KodeBrg=@KodeBrg"
+            .Parameters.AddWithValue("@NoTrx", txtNoTrx.Text)
+            .Parameters.AddWithValue("@KodeBrg", txtKodeBrg.Text)
+            .ExecuteNonQuery()
+        End With
+        SQL_Conn.Close()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
