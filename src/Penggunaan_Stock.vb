@@ -724,9 +724,11 @@ Public Class Penggunaan_Stock
                 Else
                     StatusLokasi = False
                 End If
+                Reader.Close()
             Catch ex As Exception
                 StatusLokasi = False
             End Try
+            SQL_Conn.Close()
         End With
 
     End Sub
@@ -971,8 +973,16 @@ Public Class Penggunaan_Stock
         If Msg = vbYes Then
 
             CLEAR_ALL_TEXT()
-            DELETE_PStockHead()
+            If Jenis_Penggunaan_BB = "New" Then
+                DEL_PStockDetailTemp()
+                DEL_PStockDetail()
+                DELETE_PStockHead()
+                DELETE_HEAD_JURNAL()
+            Else
+                DEL_PStockDetailTemp()
+            End If
             INS_DGX()
+            Jenis_Penggunaan_BB = "New"
             FIRST_LOAD()
 
         End If
@@ -997,6 +1007,7 @@ Public Class Penggunaan_Stock
                     DELETE_HEAD_JURNAL()
                     DELETE_DETAIL_JURNAL()
                     CLEAR_ALL_TEXT()
+                    DEL_PStockDetailTemp()
                     DELETE_PStockHead()
                     INS_DGX()
                     FIRST_LOAD()
