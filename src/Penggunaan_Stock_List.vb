@@ -3,6 +3,7 @@ Imports System.Data.SqlClient
 
 Public Class Penggunaan_Stock_List
     Public Penggunaan_BB_State As String
+    Private PStockHead_Deleted As Boolean
 
 #Region "SQL Function"
     ''' <summary>
@@ -49,7 +50,9 @@ Public Class Penggunaan_Stock_List
         Try
             cmdDel.ExecuteNonQuery()
             SQL_Conn.Close()
+            PStockHead_Deleted = True
         Catch ex As Exception
+            PStockHead_Deleted = False
             MessageBox.Show(ex.Message)
             SQL_Conn.Close()
         End Try
@@ -128,8 +131,8 @@ Public Class Penggunaan_Stock_List
     End Sub
 
     ''' <summary>
-    ''' Posted is only assigned when a row comes back. With no matching journal head it keeps its
-    ''' previous value, and with several rows the last one wins.
+    ''' Posted is reset to False first. With no matching journal head it stays False, and with
+    ''' several rows the last one wins.
     ''' </summary>
     Public Sub CEK_Posted()
         cmdJurnal_Head = New SqlCommand
@@ -141,6 +144,7 @@ Public Class Penggunaan_Stock_List
         End With
 
         Try
+            Posted = False
             Reader = cmdJurnal_Head.ExecuteReader
             While Reader.Read
                 Posted = Reader.GetBoolean(0)
@@ -248,8 +252,10 @@ Public Class Penggunaan_Stock_List
                         Call DEL_PStockHead()
                         ' Journal rows are matched on column 3 (the journal number), not on the
                         ' stock NoTrx in column 0.
-                        Call DELETE_DETAIL_JURNAL()
-                        Call DELETE_HEAD_JURNAL()
+                        If PStockHead_Deleted = True Then
+                            Call DELETE_DETAIL_JURNAL()
+                            Call DELETE_HEAD_JURNAL()
+                        End If
                         ' Reloads the grid for the same range so the deleted row disappears.
                         btnRefresh.PerformClick()
                     End If
@@ -325,9 +331,8 @@ Public Class Penggunaan_Stock_List
 
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        ' Builds the first day of the current month in month/day/year order, so it relies on the
-        ' picker reading the month first.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        ' Uses the first day of the current month as the start date.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
 
         ' Loads the default range as soon as the form opens.
