@@ -8,6 +8,7 @@ Public Class Piutang
     Private Saldo_A As Double
     Private Bayar As Double
     Private Saldo As Double
+    Private Gagal_Simpan As Boolean
 
     Public Sub FIRST_Load()
         btnSimpan.Enabled = False
@@ -84,6 +85,7 @@ Public Class Piutang
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                Gagal_Simpan = True
             End Try
         End With
     End Sub
@@ -372,6 +374,7 @@ Public Class Piutang
                 .ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Gagal_Simpan = True
             End Try
             SQL_Conn.Close()
         End With
@@ -396,6 +399,7 @@ Public Class Piutang
                 .ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Gagal_Simpan = True
             End Try
             SQL_Conn.Close()
         End With
@@ -509,7 +513,10 @@ Public Class Piutang
 
     Private Sub txtBayar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBayar.KeyDown
         If e.KeyCode = Keys.Enter And txtBayar.Text <> "" Then
-            Bayar = txtBayar.Text
+            If Not Double.TryParse(txtBayar.Text, Globalization.NumberStyles.Any, Globalization.CultureInfo.CurrentCulture, Bayar) Then
+                txtBayar.SelectAll()
+                Exit Sub
+            End If
             txtBayar.Text = Format(CDec(Bayar), "###,##0")
 
             HITUNG()
@@ -524,11 +531,13 @@ Public Class Piutang
             Call mdlprint.OpenCashdrawer()
         End If
 
+        Gagal_Simpan = False
         If btnSimpan.Text = "Simpan" Then
             ' The row must exist before UPDATE_Piutang runs, because that update matches on
             ' NoFaktur and changes nothing if the row is missing. The same applies to
             ' INS_NUM_JURNAL before UPDATE_HEAD_JURNAL.
             INS_NUM()
+            If Gagal_Simpan Then Exit Sub
 
             If My.Settings.Auto_Journal = True Then
                 INS_NUM_JURNAL()
@@ -549,6 +558,7 @@ Public Class Piutang
             INS_JURNAL_DETAIL_Piutang()
         End If
 
+        If Gagal_Simpan Then Exit Sub
         UPDATE_Piutang()
 
         CLEAR_TEXT()
