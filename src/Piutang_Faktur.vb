@@ -8,6 +8,7 @@ Public Class Piutang_Faktur
     Dim Sisa_Faktur As Double
     Dim Bayar As Double
     Dim Saldo As Double
+    Private Gagal_Simpan As Boolean
 
     Public Sub FIRST_Load()
         ' Saving stays disabled until HITUNG has computed the balances.
@@ -55,10 +56,12 @@ Public Class Piutang_Faktur
             .CommandText = "Insert Into Piutang (NoFaktur) VALUES(@NoFaktur)"
             .Parameters.Clear()
             .Parameters.AddWithValue("@NoFaktur", txtNoFak.Text)
+            Gagal_Simpan = False
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
             Catch ex As Exception
+                Gagal_Simpan = True
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
             End Try
@@ -169,6 +172,7 @@ Public Class Piutang_Faktur
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
+            SQL_Conn.Close()
         End With
     End Sub
 
@@ -220,6 +224,7 @@ Public Class Piutang_Faktur
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+        SQL_Conn.Close()
     End Sub
 
     Public Sub SELECT_Akun()
@@ -270,7 +275,7 @@ Public Class Piutang_Faktur
             End While
         Catch ex As Exception
             Sisa_Awal = CDbl(Reader("Sisa_Faktur") + txtNominal.Text)
-            txtSisa_Faktur.Text = Format(CDec(txtNominal.Text), "###,##0")
+            txtSisa_Faktur.Text = Format(CDec(Sisa_Awal), "###,##0")
         End Try
     End Sub
 
@@ -475,8 +480,8 @@ Public Class Piutang_Faktur
     End Sub
 
     Private Sub txtBayar_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNominal.KeyDown
-        ' An empty nominal is skipped because CDbl of an empty string throws.
-        If e.KeyCode = Keys.Enter And txtNominal.Text <> "" Then
+        ' An empty or non-numeric nominal is skipped because CDbl of it throws.
+        If e.KeyCode = Keys.Enter And txtNominal.Text <> "" And IsNumeric(txtNominal.Text) Then
             BAYAR_KEYDOWN()
         End If
     End Sub
@@ -489,6 +494,7 @@ Public Class Piutang_Faktur
             ' INS_NUM inserts a row holding only the number. UPDATE_Piutang further down fills it,
             ' and it matches no row unless this insert happened first.
             INS_NUM()
+            If Gagal_Simpan Then Exit Sub
             If My.Settings.Auto_Journal = True Then
                 INS_NUM_JURNAL()
                 UPDATE_HEAD_JURNAL()
