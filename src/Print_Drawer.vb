@@ -84,16 +84,19 @@ Module mdlprint
             pos_di.pDataType = "RAW"
             Try
                 ' These calls report failure through their Boolean result, not through exceptions,
-                ' and the results are not checked, so True only means nothing threw. The order
+                ' so each result is checked and False is returned when one fails. The order
                 ' must stay as is: document, page, write, end page, end document, close.
-                OpenPrinter(printerName, pos_hPrinter, 0)
-                StartDocPrinter(pos_hPrinter, 1, pos_di)
-                StartPagePrinter(pos_hPrinter)
-                WritePrinter(pos_hPrinter, pUnmanagedRawText, strLenth, dwIncount)
-                EndPagePrinter(pos_hPrinter)
-                EndDocPrinter(pos_hPrinter)
+                If Not OpenPrinter(printerName, pos_hPrinter, 0) Then Return False
+                Dim ok As Boolean = False
+                If StartDocPrinter(pos_hPrinter, 1, pos_di) Then
+                    If StartPagePrinter(pos_hPrinter) Then
+                        ok = WritePrinter(pos_hPrinter, pUnmanagedRawText, strLenth, dwIncount)
+                        ok = EndPagePrinter(pos_hPrinter) AndAlso ok
+                    End If
+                    ok = EndDocPrinter(pos_hPrinter) AndAlso ok
+                End If
                 ClosePrinter(pos_hPrinter)
-                Return True
+                Return ok
             Catch e As Exception
                 MsgBox("Error occurred: " + e.ToString())
                 Return False
