@@ -43,8 +43,7 @@ Partial Public Class Purchase
 
                 End If
             Catch ex As Exception
-                Msg = MsgBox("Barang dengan kode " & txtKodeBarang.Text & " Tidak ditemukan. " & _
-                                "Masukkan kembali kode barang atau tekan F5 Untuk Mencari", MsgBoxStyle.Exclamation)
+                Msg = MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 txtKodeBarang.SelectAll()
 
             End Try
@@ -293,7 +292,7 @@ Partial Public Class Purchase
         With cmdSumBeliDetailTemp
             .Connection = SQL_Conn.Open
             .Parameters.AddWithValue("@NoFak", txtNoFak.Text)
-            .CommandText = "SELECT SUM(Subtotal),SUM(SubDiscount)FROM BeliDetailTemp WHERE NoFak=@NoFak"
+            .CommandText = "SELECT ISNULL(SUM(Subtotal),0),ISNULL(SUM(SubDiscount),0) FROM BeliDetailTemp WHERE NoFak=@NoFak"
         End With
         Reader = cmdSumBeliDetailTemp.ExecuteReader
         txtGrandTotal.Clear()
@@ -458,6 +457,7 @@ Partial Public Class Purchase
             SQL_Conn.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            SQL_Conn.Close()
         End Try
         ' The flag is reset whether or not the delete succeeded, so the next call removes every
         ' draft line unless Del_One is set again.
