@@ -38,9 +38,11 @@ Partial Public Class Purchase
                 Else
                     StatusLokasi = False
                 End If
+                Reader.Close()
             Catch ex As Exception
                 StatusLokasi = False
             End Try
+            SQL_Conn.Close()
         End With
     End Sub
 
@@ -264,7 +266,7 @@ Partial Public Class Purchase
             .Parameters.Clear()
             .Parameters.AddWithValue("@No_Trx", txtJurnal_ID.Text)
             .Parameters.AddWithValue("@Tanggal", dtTanggal.Value)
-            .Parameters.AddWithValue("@Idx", 4)
+            .Parameters.AddWithValue("@Idx", 5)
             .Parameters.AddWithValue("@KodeAkun", MDI_Parent.HutangPPN)
             .Parameters.AddWithValue("@NamaAkun", "Hutang PPN")
             ' VAT is posted as a debit on the VAT account, from txtPPN.
