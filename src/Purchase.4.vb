@@ -24,10 +24,9 @@ Partial Public Class Purchase
             If Jenis_Purchase = "Edit" Then DELETE_DETAIL_JURNAL()
             INS_JURNAL_DETAIL_Pembelian()
             ' Fully paid posts only cash, unpaid posts only payable, and part-paid posts both. A
-            ' payment that differs from the grand total while txtSisa is not above zero matches no
-            ' branch, so neither cash nor payable is posted. The equality test compares the two
-            ' texts, so both must be formatted the same way to count as fully paid.
-            If txtBayar.Text > 0 And txtBayar.Text = txtGrandTotal.Text Then
+            ' payment that reaches or exceeds the grand total counts as fully paid. The test
+            ' compares the two amounts as numbers, so their text formatting does not matter.
+            If txtBayar.Text > 0 And CDec(txtBayar.Text) >= CDec(txtGrandTotal.Text) Then
                 INS_JURNAL_DETAIL_Kas()
             ElseIf txtBayar.Text = 0 Then
                 INS_JURNAL_DETAIL_Hutang()
@@ -282,6 +281,7 @@ Partial Public Class Purchase
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+        SQL_Conn.Close()
         cmd = Nothing
     End Sub
 
