@@ -282,7 +282,12 @@ Partial Public Class Purchase
         ' day and runs separately for each terminal.
         Dim CmD1 As New SqlCommand("SELECT MAX([NoFaktur]) AS MaxID FROM BeliHead WHERE NoFaktur LIKE 'B" & My.Settings.Terminal_ID & "" & Format(Today, "yyMMdd") & "%'", SQL_Conn.Open)
         Dim CountNo As Object
-        CountNo = CmD1.ExecuteScalar
+        Try
+            CountNo = CmD1.ExecuteScalar
+        Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
+        End Try
 
         ' MAX returns NULL when this terminal has no invoice today, so the first invoice of the
         ' day gets number 1.
