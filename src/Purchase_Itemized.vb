@@ -26,9 +26,11 @@ Public Class Purchase_Itemized
             End If
             SQL_Conn.Close()
         Catch ex As Exception
-            ' On any error the connection is still closed, no message is shown and Preview keeps
-            ' its previous state.
+            ' On any error the connection is still closed, no message is shown, the item name is
+            ' cleared and Preview is disabled.
             SQL_Conn.Close()
+            txtNamaBarang.Text = ""
+            btnPreview.Enabled = False
         End Try
     End Sub
 #End Region
