@@ -9,6 +9,7 @@ Public Class Purchase_Return
     Private StatusLokasi As Boolean
     Private strIDx As String
     Public Sisa_Faktur As Double
+    Private Hutang_Tersimpan As Boolean
 
     Sub GET_NUM()
       
@@ -102,7 +103,9 @@ Public Class Purchase_Return
         End With
         Try
             cmdHutang.ExecuteNonQuery()
+            Hutang_Tersimpan = True
         Catch ex As Exception
+            Hutang_Tersimpan = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
@@ -250,13 +253,12 @@ Public Class Purchase_Return
     Sub DGX_to_TEXT()
         txtNoTrx.Text = DGX(0, DGX.CurrentRow.Index).Value
         dtTanggal.Text = DGX(1, DGX.CurrentRow.Index).Value
-        txtKodeBrg.Text = DGX(2, DGX.CurrentRow.Index).Value
-        txtNamaBrg.Text = DGX(3, DGX.CurrentRow.Index).Value
-        txtQty.Text = DGX(4, DGX.CurrentRow.Index).Value
-        txtHarga.Text = Format(CDec(DGX(5, DGX.CurrentRow.Index).Value), "###,##0")
-        txtSubHarga.Text = Format(CDec(DGX(6, DGX.CurrentRow.Index).Value), "###,##0")
-        txtKet.Text = DGX(7, DGX.CurrentRow.Index).Value
-        txtJurnal_ID.Text = DGX(8, DGX.CurrentRow.Index).Value
+        txtKodeBrg.Text = DGX(3, DGX.CurrentRow.Index).Value
+        txtNamaBrg.Text = DGX(4, DGX.CurrentRow.Index).Value
+        txtQty.Text = DGX(5, DGX.CurrentRow.Index).Value
+        txtHarga.Text = Format(CDec(DGX(6, DGX.CurrentRow.Index).Value), "###,##0")
+        txtSubHarga.Text = Format(CDec(DGX(7, DGX.CurrentRow.Index).Value), "###,##0")
+        txtKet.Text = DGX(8, DGX.CurrentRow.Index).Value
 
         ' The "Update" caption makes btnSimpan_Click skip inserting a new head and journal number.
         btnSimpan.Text = "Update"
@@ -687,9 +689,8 @@ Public Class Purchase_Return
         With cmdJurnal_Detail
             .Connection = SQL_Conn.Open
             .CommandText = "Delete From Jurnal_Detail Where No_Trx=@No_Trx"
-            ' Always takes the journal number from column 8 of the grid's current row, so a
-            ' current row must exist.
-            .Parameters.AddWithValue("@No_Trx", DGX(8, DGX.CurrentRow.Index).Value)
+            ' Takes the journal number from the journal number text box.
+            .Parameters.AddWithValue("@No_Trx", txtJurnal_ID.Text)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -931,6 +932,7 @@ Public Class Purchase_Return
         ' Nota".
         If cboMetode.Text <> "Cash" Then
             Call INS_Hutang()
+            If Not Hutang_Tersimpan Then Exit Sub
             Call UPDATE_BeliHead()
         End If
         If My.Settings.Auto_Journal = True Then
@@ -940,6 +942,7 @@ Public Class Purchase_Return
             If Status_Jurnal = "Edit" Then
                 Call UPDATE_HEAD_JURNAL()
                 Call DELETE_DETAIL_JURNAL()
+                Call INS_JURNAL_DETAIL_Persediaan()
                 If cboMetode.Text = "Cash" Then
                     Call INS_JURNAL_DETAIL_Kas()
                 Else
@@ -960,6 +963,7 @@ Public Class Purchase_Return
         ' This must run before the new numbers are generated, because it blanks txtNoTrx and
         ' reloads the grid.
         Call CLEAR_ALL_TEXT()
+        btnSimpan.Enabled = False
         MsgBox("Data Tersimpan", MsgBoxStyle.Information)
 
         GET_NUM()
