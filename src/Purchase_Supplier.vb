@@ -24,6 +24,8 @@ Public Class Purchase_Supplier
                 End If
                 SQL_Conn.Close()
             Catch ex As Exception
+                txtNamaSupplier.Text = ""
+                btnPreview.Enabled = False
                 SQL_Conn.Close()
             End Try
         End With
