@@ -155,7 +155,7 @@ Public Class R_Daftar_Produk
     GET_PARAMETER_WITHOUT_DATE()
     If Not chkAllJenis.Checked Then
       ' Cek jika semuanya tidak dipilih
-      If cboJenis.Text = "" Then
+      If cboJenis.Text = "" OrElse cboJenis.SelectedValue Is Nothing Then
         MsgBox("Silahkan Pilih Jenis", MsgBoxStyle.Information)
         Exit Sub
       Else
