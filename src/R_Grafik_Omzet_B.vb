@@ -16,6 +16,9 @@ Public Class R_Grafik_Omzet_B
             .ExecuteNonQuery()
         End With
 
+        btnGrafik.Enabled = False
+        btnValue.Enabled = False
+        Try
         For a As Integer = 1 To 12
             ' Keeps the window painting during the twelve round trips to the server.
             Application.DoEvents()
@@ -38,7 +41,7 @@ Public Class R_Grafik_Omzet_B
 
                 Try
                     Reader = CmD.ExecuteReader
-                    If Reader.Read = True Then
+                    If Reader.Read = True AndAlso Not Reader.IsDBNull(0) Then
                         subtotal = Reader.GetValue(0)
                         subhpp = Reader.GetValue(1)
                         subdiscount = Reader.GetValue(2)
@@ -56,6 +59,9 @@ Public Class R_Grafik_Omzet_B
                     subhpp = 0
                     subdiscount = 0
                     persentase = 0
+                    Throw
+                Finally
+                    If Reader IsNot Nothing Then Reader.Close()
                 End Try
 
                 Dim CmD2 As New SqlCommand
@@ -75,6 +81,10 @@ Public Class R_Grafik_Omzet_B
 
             End With
         Next
+        Finally
+            btnGrafik.Enabled = True
+            btnValue.Enabled = True
+        End Try
 
     End Sub
     ''' <summary>
