@@ -26,6 +26,9 @@ Public Class R_Grafik_Omzet_H
         End With
 
 
+        btnGrafik.Enabled = False
+        btnValue.Enabled = False
+        Try
         For i As Integer = 1 To Jum
             Application.DoEvents()
             Dim Jumlah As Double
@@ -62,6 +65,8 @@ Public Class R_Grafik_Omzet_H
                 Modal = 0
                 Diskon = 0
                 Persen_Laba = 0
+            Finally
+                If Reader IsNot Nothing Then Reader.Close()
             End Try
 
             Dim CMD As New SqlCommand
@@ -79,6 +84,10 @@ Public Class R_Grafik_Omzet_H
                 .ExecuteNonQuery()
             End With
         Next
+        Finally
+            btnGrafik.Enabled = True
+            btnValue.Enabled = True
+        End Try
     End Sub
 
     Sub GET_PARAMETER()
