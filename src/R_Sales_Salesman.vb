@@ -266,7 +266,7 @@ Public Class R_Sales_Salesman
             Else
                 ' The filter is set only for a single salesman. With "Semua Salesman" every record
                 ' is shown.
-                Public_Var.cryRpt.RecordSelectionFormula = "{Salesman.Salesman}='" & cboSalesman.Text & "'"
+                Public_Var.cryRpt.RecordSelectionFormula = "{Salesman.Salesman}='" & cboSalesman.Text.Replace("'", "''") & "'"
             End If
         End If
         CR.ReportSource = Public_Var.cryRpt
