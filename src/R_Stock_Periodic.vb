@@ -486,140 +486,140 @@ Public Class R_Stock_Periodic
         Application.DoEvents()
 
         Dim _Command As SqlClient.SqlCommand
-        ' Any error here is caught and ignored, including a table that is not there yet. The drops
-        ' after the failing one are not attempted. A table left in place makes its SELECT INTO in
+        ' A table that is not there yet is skipped. Any other error is caught and ignored, and the
+        ' drops after the failing one are not attempted. A table left in place makes its SELECT INTO in
         ' INSERT fail, and the catch there then skips every later snapshot.
         Try
             _Command = New SqlClient.SqlCommand
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE Lokasi_Barang_Table "
+                .CommandText = "IF OBJECT_ID('Lokasi_Barang_Table') IS NOT NULL DROP TABLE Lokasi_Barang_Table "
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE AturStock_AfterPeriod "
+                .CommandText = "IF OBJECT_ID('AturStock_AfterPeriod') IS NOT NULL DROP TABLE AturStock_AfterPeriod "
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE BeliDetail_AfterPeriod"
+                .CommandText = "IF OBJECT_ID('BeliDetail_AfterPeriod') IS NOT NULL DROP TABLE BeliDetail_AfterPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE JualDetail_AfterPeriod"
+                .CommandText = "IF OBJECT_ID('JualDetail_AfterPeriod') IS NOT NULL DROP TABLE JualDetail_AfterPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE PecahStock_AfterPeriod"
+                .CommandText = "IF OBJECT_ID('PecahStock_AfterPeriod') IS NOT NULL DROP TABLE PecahStock_AfterPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE PStockDetail_AfterPeriod"
+                .CommandText = "IF OBJECT_ID('PStockDetail_AfterPeriod') IS NOT NULL DROP TABLE PStockDetail_AfterPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE ReturBeli_AfterPeriod"
+                .CommandText = "IF OBJECT_ID('ReturBeli_AfterPeriod') IS NOT NULL DROP TABLE ReturBeli_AfterPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE ReturJual_AfterPeriod"
+                .CommandText = "IF OBJECT_ID('ReturJual_AfterPeriod') IS NOT NULL DROP TABLE ReturJual_AfterPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
 
-                .CommandText = "DROP TABLE Stock_Transfer_AfterPeriod"  'Execute Query
+                .CommandText = "IF OBJECT_ID('Stock_Transfer_AfterPeriod') IS NOT NULL DROP TABLE Stock_Transfer_AfterPeriod"  'Execute Query
                 .ExecuteNonQuery()
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE AturStock_InPeriod"
+                .CommandText = "IF OBJECT_ID('AturStock_InPeriod') IS NOT NULL DROP TABLE AturStock_InPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE BeliDetail_InPeriod"
+                .CommandText = "IF OBJECT_ID('BeliDetail_InPeriod') IS NOT NULL DROP TABLE BeliDetail_InPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE JualDetail_InPeriod"
+                .CommandText = "IF OBJECT_ID('JualDetail_InPeriod') IS NOT NULL DROP TABLE JualDetail_InPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE PecahStock_InPeriod"
+                .CommandText = "IF OBJECT_ID('PecahStock_InPeriod') IS NOT NULL DROP TABLE PecahStock_InPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE PStockDetail_InPeriod"
+                .CommandText = "IF OBJECT_ID('PStockDetail_InPeriod') IS NOT NULL DROP TABLE PStockDetail_InPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE ReturBeli_InPeriod"
+                .CommandText = "IF OBJECT_ID('ReturBeli_InPeriod') IS NOT NULL DROP TABLE ReturBeli_InPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE ReturJual_InPeriod"
+                .CommandText = "IF OBJECT_ID('ReturJual_InPeriod') IS NOT NULL DROP TABLE ReturJual_InPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE Stock_Transfer_InPeriod"
+                .CommandText = "IF OBJECT_ID('Stock_Transfer_InPeriod') IS NOT NULL DROP TABLE Stock_Transfer_InPeriod"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE Lokasi_Stock_Periodic_Table"
+                .CommandText = "IF OBJECT_ID('Lokasi_Stock_Periodic_Table') IS NOT NULL DROP TABLE Lokasi_Stock_Periodic_Table"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
 
             With _Command
                 .Connection = SQL_Conn.Open
-                .CommandText = "DROP TABLE Lokasi_Stock_Periodic_Unempty_Table"
+                .CommandText = "IF OBJECT_ID('Lokasi_Stock_Periodic_Unempty_Table') IS NOT NULL DROP TABLE Lokasi_Stock_Periodic_Unempty_Table"
                 .ExecuteNonQuery()  'Execute Query
             End With
             PB.Value = PB.Value + 10
