@@ -100,8 +100,9 @@ Public Class Report
             While Reader.Read
                 Aktiva = Reader.GetValue(1)
             End While
-        Catch
-            ' Unlike SUM_RL, a failure here sets the total to 0 and shows no message.
+        Catch ex As Exception
+            ' As in SUM_RL, a failure here shows the message and sets the total to 0.
+            MessageBox.Show(ex.Message)
             Aktiva = 0
         End Try
         SQL_Conn.Close()
@@ -117,9 +118,14 @@ Public Class Report
             While Reader.Read
                 ' The liability total includes the profit/loss result. With liabilities 800 and RL
                 ' 200, Passiva is 1000.
-                Passiva = Reader.GetValue(1) + RL
+                If Reader.IsDBNull(1) Then
+                    Passiva = RL
+                Else
+                    Passiva = Reader.GetValue(1) + RL
+                End If
             End While
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
             Passiva = 0
         End Try
         SQL_Conn.Close()
@@ -199,9 +205,8 @@ Public Class Report
         '-----------------------------------------------------------------------
         Tahun = Format(Date.Today, "yyyy")
         Bulan = Format(Date.Today, "MM")
-        ' Builds a month/day/year string for the first day of the current month, as the default
-        ' period start.
-        dtDari.Value = "" & Bulan & "/1/" & Tahun & ""
+        ' Uses the first day of the current month as the default period start.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Value = Date.Today
         ' Preview stays disabled until a refresh has filled the tables for the chosen period.
         btnPreview.Enabled = False
