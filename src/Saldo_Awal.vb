@@ -56,13 +56,15 @@ Public Class Saldo_Awal
     End Sub
     ''' <summary>
     ''' When no row has CID=1, SUM returns DBNull. The assignment then throws, and the empty Catch
-    ''' leaves Aktiva and txtAktiva at their previous values.
+    ''' leaves Aktiva and txtAktiva at zero.
     ''' </summary>
     Sub SUM_Aktiva()
         Dim cmdSum_Aktiva As New SqlCommand
         With cmdSum_Aktiva
             .Connection = SQL_Conn.Open
             .CommandText = "Select Sum(Saldo_Awal) From Akun_Daftar Where CID=1"
+            Aktiva = 0
+            txtAktiva.Text = Format(CDec(0), "###,##0")
             Try
                 Reader = cmdSum_Aktiva.ExecuteReader
                 Do While Reader.Read
@@ -114,6 +116,8 @@ Public Class Saldo_Awal
         With cmdSum_Passiva
             .Connection = SQL_Conn.Open
             .CommandText = "Select Sum(Saldo_Awal) From Akun_Daftar Where CID=2"
+            Passiva = 0
+            txtPassiva.Text = Format(CDec(0), "###,##0")
             Try
                 Reader = cmdSum_Passiva.ExecuteReader
                 Do While Reader.Read
@@ -225,6 +229,7 @@ Public Class Saldo_Awal
     ''' Both grids fill the same Saldo_Update, so it shows whichever row was clicked last.
     ''' </summary>
     Private Sub DGXAktiva_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DGXAktiva.CellMouseClick
+        If DGXAktiva.CurrentRow Is Nothing Then Exit Sub
         DGX_Aktiva_to_Text()
         With Saldo_Update
             .MdiParent = MDI_Parent
@@ -233,6 +238,7 @@ Public Class Saldo_Awal
         End With
     End Sub
     Private Sub DGXPassiva_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DGXPassiva.CellMouseClick
+        If DGXPassiva.CurrentRow Is Nothing Then Exit Sub
         DGX_Passiva_to_Text()
         With Saldo_Update
             .MdiParent = MDI_Parent
