@@ -5,6 +5,7 @@ Public Class Saldo_Update
         cmdAkun = New SqlClient.SqlCommand
         With cmdAkun
             .Connection = SQL_Conn.Open
+            Try
             ' KodeAkun is both set and matched, so only Saldo_Awal changes. If no row has this
             ' code, nothing is updated and no error is raised.
             .CommandText = "UPDATE Akun_Daftar SET KodeAkun=@KodeAkun,Saldo_Awal=@Saldo_Awal WHERE KodeAkun=@KodeAkun"
@@ -14,7 +15,9 @@ Public Class Saldo_Update
             ' added by the Enter formatting. Empty text throws.
             .Parameters.AddWithValue("@Saldo_Awal", Convert.ToDecimal(txtAwal.Text))
             .ExecuteNonQuery()
+            Finally
             SQL_Conn.Close()
+            End Try
         End With
     End Sub
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
