@@ -175,8 +175,11 @@ Partial Public Class Sales
             .Parameters.AddWithValue("@Kredit", Convert.ToDecimal(txtTotalJasa.Text))
             .Parameters.AddWithValue("@Keterangan", "Penjualan No." & txtNoFak.Text & "")
             .CommandText = "Insert Into Jurnal_Detail (No_Trx,Tanggal,Idx,KodeAkun,NamaAkun,Debet,Kredit,Keterangan)VALUES (@No_Trx,@Tanggal,@Idx, @KodeAkun, @NamaAkun,@Debet, @Kredit, @Keterangan)"
-            .ExecuteNonQuery()
-            SQL_Conn.Close()
+            Try
+                .ExecuteNonQuery()
+            Finally
+                SQL_Conn.Close()
+            End Try
         End With
     End Sub
     ''' <summary>
@@ -340,24 +343,24 @@ Partial Public Class Sales
         End If
     End Sub
     Private Sub txtDisc2_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDisc2.KeyDown
-        ' The cap check here reads txtDisc and the first discount's mode, not txtDisc2. On success
+        ' The cap check here reads txtDisc2 with the first discount's mode. On success
         ' only Disc_Entered_2 runs.
-        If e.KeyCode = Keys.Enter And txtDisc.Text <> "" Then
+        If e.KeyCode = Keys.Enter And txtDisc2.Text <> "" Then
             If rdoPercent.Checked = True Then
-                Dim ds As Double = txtDisc.Text
+                Dim ds As Double = txtDisc2.Text
                 Dim dsMax As Double = My.Settings.MaxDisc
                 If ds > dsMax Then
                     MessageBox.Show("Discount Maximum yang diizinkan adalah " & dsMax & "%")
-                    txtDisc.Text = dsMax
+                    txtDisc2.Text = dsMax
                 Else : Disc_Entered_2()
                 End If
             ElseIf rdoRP.Checked = True Then
                 Dim hrg As Double = txtHarga.Text
-                Dim ds As Double = txtDisc.Text
+                Dim ds As Double = txtDisc2.Text
                 Dim dsMax As Double = (My.Settings.MaxDisc / 100) * hrg
                 If ds > dsMax Then
                     MessageBox.Show("Discount Maximum yang diizinkan adalah " & Format(CDec(dsMax), "###,##0") & "")
-                    txtDisc.Text = dsMax
+                    txtDisc2.Text = dsMax
                 Else : Disc_Entered_2()
                 End If
             End If
