@@ -22,6 +22,8 @@ Partial Public Class Sales_Faktur
             Alamat_C = Reader("Alamat")
             Regions = Reader("Telepon")
             cboHarga.Text = Reader("TipeHarga")
+            Reader.Close()
+            SQL_Conn.Close()
             If DGX.RowCount > 0 Then
                 Msg = MsgBox("Status Harga berubah. Ubah data yang sudah terinput?", vbYesNo)
                 If Msg = vbYes Then
@@ -45,6 +47,8 @@ Partial Public Class Sales_Faktur
             End If
             txtKodeBarang.Focus()
         Else
+            Reader.Close()
+            SQL_Conn.Close()
             Msg = MsgBox("Customer dengan kode " & txtKode_C.Text & " Tidak ditemukan. Masukkan kembali kode Customer atau tekan F5 Untuk Mencari", MsgBoxStyle.Exclamation)
             txtKode_C.SelectAll()
         End If
@@ -252,10 +256,12 @@ Partial Public Class Sales_Faktur
             Else
                 Adding = False
             End If
+            Reader.Close()
         Catch ex As Exception
             ' A failed lookup is treated as no match, so a new line gets inserted.
             Adding = False
         End Try
+        SQL_Conn.Close()
     End Sub
 
     ''' <summary>
@@ -301,9 +307,8 @@ Partial Public Class Sales_Faktur
     End Sub
 
     ''' <summary>
-    ''' Reads stock for the item at the chosen location. If no row matches, Stock keeps whatever
-    ''' value the previous lookup left, because it is a form field and is not reset here. If several
-    ''' rows match, the last one read wins.
+    ''' Reads stock for the item at the chosen location. If no row matches, Stock stays 0, because
+    ''' it is reset before reading. If several rows match, the last one read wins.
     ''' </summary>
     Public Sub CEK_Stock()
         cmdStock = New SqlCommand
@@ -314,6 +319,7 @@ Partial Public Class Sales_Faktur
             .CommandText = "SELECT * FROM Lokasi_Stock WHERE Kode=@KodeBrg And Lokasi=@Lokasi"
         End With
         Try
+            Stock = 0
             Reader = cmdStock.ExecuteReader()
             While Reader.Read
                 Stock = Reader("Stock")
@@ -367,6 +373,7 @@ Partial Public Class Sales_Faktur
     ''' </summary>
     Public Sub GET_IDx()
         Dim cmdIDx As SqlCommand = New SqlCommand("SELECT MAX([Idx]) AS MaxIDx FROM JualDetailTemp WHERE NoFak=@NoFak", SQL_Conn.Open)
+        Try
         cmdIDx.Parameters.AddWithValue("@NoFak", txtNoFak.Text)
 
         Dim obj As Object = cmdIDx.ExecuteScalar()
@@ -379,7 +386,9 @@ Partial Public Class Sales_Faktur
             intLast = obj + 1
         End If
         strIDx = intLast.ToString
-        SQL_Conn.Close()
+        Finally
+            SQL_Conn.Close()
+        End Try
     End Sub
 
     ''' <summary>
