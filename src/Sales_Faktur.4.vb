@@ -104,7 +104,7 @@ Partial Public Class Sales_Faktur
         With Public_Var.cmdSumJualDetailTemp
             .Connection = Public_Var.SQL_Conn.Open
             .Parameters.AddWithValue("@NoFak", txtNoFak.Text)
-            .CommandText = ("SELECT SUM(SubHPP), SUM(Subtotal),SUM(SubDiscount) FROM JualDetailTemp WHERE NoFak=@NoFak")
+            .CommandText = ("SELECT ISNULL(SUM(SubHPP),0), ISNULL(SUM(Subtotal),0),ISNULL(SUM(SubDiscount),0) FROM JualDetailTemp WHERE NoFak=@NoFak")
             Public_Var.Reader = .ExecuteReader
             While Public_Var.Reader.Read
                 ' Unlike the other totals, the HPP total goes into the text box unformatted. The
@@ -213,9 +213,11 @@ Partial Public Class Sales_Faktur
             Else
                 HeadStatus = False
             End If
+            Reader.Close()
         Catch ex As Exception
             HeadStatus = False
         End Try
+        SQL_Conn.Close()
     End Sub
     Sub INS_HEAD()
         Dim cmdHead As New SqlCommand
