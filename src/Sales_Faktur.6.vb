@@ -15,6 +15,7 @@ Partial Public Class Sales_Faktur
     Sub INS_JURNAL_DETAIL_Jasa()
 
         Dim CMD As New SqlCommand
+        Try
         With CMD
             .Connection = SQL_Conn.Open
             .Parameters.Clear()
@@ -37,7 +38,9 @@ Partial Public Class Sales_Faktur
                            "VALUES (@No_Trx,@Tanggal,@Idx, @KodeAkun, @NamaAkun,@Debet, @Kredit, @Keterangan)"
             .ExecuteNonQuery()
         End With
-        SQL_Conn.Close()
+        Finally
+            SQL_Conn.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Posts the cost-of-goods debit. It uses txtTotalHPP, the same amount that
@@ -403,28 +406,28 @@ Partial Public Class Sales_Faktur
         End If
     End Sub
     Private Sub txtDisc2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDisc2.KeyDown
-        ' Both the check and the cap read txtDisc, not txtDisc2.
-        If e.KeyCode = Keys.Enter And txtDisc.Text <> "" Then
+        ' Both the check and the cap read txtDisc2.
+        If e.KeyCode = Keys.Enter And txtDisc2.Text <> "" Then
             If rdoPercent.Checked = True Then
-                Dim Disc As Double = txtDisc.Text
+                Dim Disc As Double = txtDisc2.Text
                 Dim MDisc As Double = My.Settings.MaxDisc
 
                 If Disc > MDisc Then
                     MessageBox.Show("Discount Maximum yang diizinkan adalah " & MDisc & "%")
-                    txtDisc.Text = MDisc
+                    txtDisc2.Text = MDisc
                 Else
                     Disc_Entered_2()
                 End If
             ElseIf rdoRP.Checked = True Then
                 Dim Harga As Double = txtHarga.Text
-                Dim Disc As Double = txtDisc.Text
+                Dim Disc As Double = txtDisc2.Text
                 ' The rupiah cap is computed the same way as for the first discount: MaxDisc
                 ' percent of txtHarga.
                 Dim MDisc As Double = (My.Settings.MaxDisc / 100) * Harga
 
                 If Disc > MDisc Then
                     MessageBox.Show("Discount Maximum yang diizinkan adalah " & Format(CDec(MDisc), "###,##0") & "")
-                    txtDisc.Text = MDisc
+                    txtDisc2.Text = MDisc
                 Else
                     Disc_Entered_2()
                 End If
