@@ -151,6 +151,8 @@ Public Class Sales_Faktur_ReadOnly
             Msg = MsgBox("Customer dengan kode " & txtKode_C.Text & " Tidak ditemukan. Masukkan kembali kode Customer atau tekan F5 Untuk Mencari", MsgBoxStyle.Exclamation)
             txtKode_C.SelectAll()
         End If
+        Reader.Close()
+        SQL_Conn.Close()
     End Sub
     Public Sub INS_DGX()
         ' Apostrophes are doubled so the invoice number stays one SQL literal. Order By Idx keeps
@@ -226,7 +228,7 @@ Public Class Sales_Faktur_ReadOnly
         With cmdSumJualDetailTemp
             .Connection = SQL_Conn.Open
             .Parameters.AddWithValue("@NoFak", txtNoFak.Text)
-            .CommandText = "SELECT SUM(SubHPP), SUM(Subtotal),SUM(SubDiscount) FROM JualDetailTemp WHERE NoFak=@NoFak"
+            .CommandText = "SELECT ISNULL(SUM(SubHPP),0), ISNULL(SUM(Subtotal),0),ISNULL(SUM(SubDiscount),0) FROM JualDetailTemp WHERE NoFak=@NoFak"
         End With
         Reader = cmdSumJualDetailTemp.ExecuteReader
         ' An aggregate without GROUP BY returns exactly one row, so this loop runs once.
@@ -304,9 +306,11 @@ Public Class Sales_Faktur_ReadOnly
             Else
                 HeadStatus = False
             End If
+            Reader.Close()
         Catch ex As Exception
             HeadStatus = False
         End Try
+        SQL_Conn.Close()
     End Sub
     Public Sub INS_HEAD()
         Dim cmd As New SqlCommand
