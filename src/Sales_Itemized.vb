@@ -24,6 +24,8 @@ Public Class Sales_Itemized
                 SQL_Conn.Close()
             Catch ex As Exception
                 SQL_Conn.Close()
+                txtNamaBarang.Text = ""
+                btnPreview.Enabled = False
             End Try
         End With
     End Sub
