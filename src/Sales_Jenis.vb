@@ -28,9 +28,11 @@ Public Class Sales_Jenis
                 End If
                 SQL_Conn.Close()
             Catch ex As Exception
-                ' On any error the connection is still closed, and the name and Preview state stay
-                ' as they were.
+                ' On any error the connection is still closed, the name is cleared and Preview is
+                ' disabled.
                 SQL_Conn.Close()
+                txtNamaJenis.Text = ""
+                btnPreview.Enabled = False
 
             End Try
         End With
