@@ -4,6 +4,7 @@ Public Class Sales_List
 
     Public Sales_List_State As String
     Public Sales_List_User As String
+    Private TempCleared As Boolean
 
     ''' <summary>
     ''' Runs strSQLJualHead, which the callers build first. Clearing the DataSet before Fill makes a
@@ -121,12 +122,16 @@ Public Class Sales_List
             .Connection = SQL_Conn.Open
             .CommandText = "DELETE FROM JualDetailTemp WHERE NoFak=@NoFak"
             .Parameters.AddWithValue("@NoFak", DGX.Item(0, DGX.CurrentRow.Index).Value)
-            ' Any failure here is ignored, and the load goes on.
+            ' Any failure here is shown, and the load stops.
             Try
                 .ExecuteNonQuery()
+                TempCleared = True
             Catch ex As Exception
+                TempCleared = False
+                MessageBox.Show(ex.Message)
             End Try
         End With
+        SQL_Conn.Close()
     End Sub
 
     ''' <summary>
@@ -224,7 +229,7 @@ Public Class Sales_List
     End Sub
 
     ''' <summary>
-    ''' If no journal row matches, Posted keeps the value it had before. With several rows, the last
+    ''' If no journal row matches, Posted is False. With several rows, the last
     ''' one read wins.
     ''' </summary>
     Public Sub CEK_Posted()
@@ -234,6 +239,7 @@ Public Class Sales_List
             .CommandText = "Select (Posted) From Jurnal_Head Where No_Trx=@No_Trx"
             .Parameters.AddWithValue("@No_Trx", DGX.Item(9, DGX.CurrentRow.Index).Value)
             Try
+                Posted = False
                 Reader = cmdJurnal_Head.ExecuteReader
                 While Reader.Read
                     Posted = Reader.GetBoolean(0)
@@ -248,7 +254,7 @@ Public Class Sales_List
 
     ''' <summary>
     ''' Only the first card row is read, with columns 1 to 4 taken by position. If an error is
-    ''' raised, CardStatus keeps its earlier value.
+    ''' raised, CardStatus is set to False.
     ''' </summary>
     Public Sub CEK_CARD()
         Dim cmdCekCard As New SqlClient.SqlCommand
@@ -272,6 +278,8 @@ Public Class Sales_List
                 Sales.CardStatus = False
             End If
         Catch ex As Exception
+            Sales.CardStatus = False
+            MessageBox.Show(ex.Message)
         End Try
         SQL_Conn.Close()
     End Sub
@@ -289,6 +297,7 @@ Public Class Sales_List
             ' Clearing the temp lines for this invoice first stops the copy below from adding them
             ' a second time.
             DEL_JualDetailTemp()
+            If Not TempCleared Then Exit Sub
             DGX_to_TEXT()
             Detail_to_DetailTemp()
             With Sales
@@ -388,6 +397,7 @@ Public Class Sales_List
         Catch ex As Exception
             MsgBox("Program Error" & vbCrLf & Err.Description)
         End Try
+        SQL_Conn.Close()
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
