@@ -151,6 +151,7 @@ Public Class Sales_List_Faktur
             Catch ex As Exception
             End Try
         End With
+        SQL_Conn.Close()
     End Sub
 
     Sub Detail_to_DetailTemp()
@@ -255,6 +256,7 @@ Public Class Sales_List_Faktur
             .CommandText = "Select (Posted) From Jurnal_Head Where No_Trx=@No_Trx"
             .Parameters.AddWithValue("@No_Trx", DGX.Item(9, DGX.CurrentRow.Index).Value)
             Try
+                Posted = False
                 Reader = cmdJurnal_Head.ExecuteReader
                 Do While Reader.Read
                     Posted = Reader.GetBoolean(0)
@@ -431,10 +433,12 @@ Public Class Sales_List_Faktur
     End Sub
 
     Private Sub DGX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGX.KeyDown
-        If Public_Var.Editing = True Then
-            Call HAPUS()
-        Else
-            MsgBox("Anda Tidak Memiliki Hak Untuk Melakukan Penghapusan Data.", MsgBoxStyle.Exclamation)
+        If e.KeyCode = Keys.Delete Then
+            If Public_Var.Editing = True Then
+                Call HAPUS()
+            Else
+                MsgBox("Anda Tidak Memiliki Hak Untuk Melakukan Penghapusan Data.", MsgBoxStyle.Exclamation)
+            End If
         End If
     End Sub
 
