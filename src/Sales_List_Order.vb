@@ -25,6 +25,8 @@ Public Class Sales_List_Order
             ' matches every non-null value. The refresh query has no @Cari, so there the parameter
             ' has no effect.
             cmdJualHeadOrder.Parameters.AddWithValue("@Cari", "%" & txtCari.Text & "%")
+            cmdJualHeadOrder.Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            cmdJualHeadOrder.Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             daJualHeadOrder = New SqlDataAdapter(cmdJualHeadOrder)
             ' The DataSet is cleared before Fill so rows from the previous search do not pile up.
             dsJualHeadOrder.Clear()
@@ -158,17 +160,19 @@ Public Class Sales_List_Order
 
             End Try
         End With
+        SQL_Conn.Close()
     End Sub
     ''' <summary>
-    ''' Copies the order's item lines into JualDetailTemp with TglFak set to today, written as a
-    ''' date literal in the current culture. DISTINCT drops exact duplicate lines.
+    ''' Copies the order's item lines into JualDetailTemp with TglFak set to today, passed as a
+    ''' date parameter. DISTINCT drops exact duplicate lines.
     ''' </summary>
     Sub Detail_to_DetailTemp()
         cmdJualDetailTemp = New SqlCommand
         With cmdJualDetailTemp
             .Connection = SQL_Conn.Open
-            .CommandText = "INSERT INTO JualDetailTemp(NoFak,Idx,TglFak,Jenis,KodeBrg,NamaBrg,HPP,Harga,Discount,Qty,Satuan,SubHPP,SubTotal,SubDiscount,UserID,Lokasi) SELECT Distinct NoFak,Idx,'" & Date.Today.Date & "',Jenis,KodeBrg,Nama,HPP,Harga,Discount,Qty,Satuan,SubHPP,SubTotal,SubDiscount,UserID,Lokasi FROM Jual_DetailOrder WHERE NoFak=@NoFak"
+            .CommandText = "INSERT INTO JualDetailTemp(NoFak,Idx,TglFak,Jenis,KodeBrg,NamaBrg,HPP,Harga,Discount,Qty,Satuan,SubHPP,SubTotal,SubDiscount,UserID,Lokasi) SELECT Distinct NoFak,Idx,@TglFak,Jenis,KodeBrg,Nama,HPP,Harga,Discount,Qty,Satuan,SubHPP,SubTotal,SubDiscount,UserID,Lokasi FROM Jual_DetailOrder WHERE NoFak=@NoFak"
             .Parameters.AddWithValue("@NoFak", DGX(0, DGX.CurrentRow.Index).Value)
+            .Parameters.AddWithValue("@TglFak", Date.Today.Date)
             Try
                 .ExecuteNonQuery()
             Catch ex As Exception
@@ -320,9 +324,11 @@ Public Class Sales_List_Order
             Else
                 Status_Kirim = False
             End If
+            Reader.Close()
         Catch ex As Exception
             Status_Kirim = False
         End Try
+        SQL_Conn.Close()
 
     End Sub
     ''' <summary>
@@ -382,16 +388,16 @@ Public Class Sales_List_Order
         Catch ex As Exception
             MsgBox("Program Error" & vbCrLf & Err.Description)
         End Try
+        SQL_Conn.Close()
     End Sub
 #End Region
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         If chkTerkirim.Checked = False Then
-            ' The dates are sent as the pickers' short-date text, so SQL Server has to read them
-            ' in the current culture's format. BETWEEN includes both ends. Unless "include
-            ' delivered" is checked, rows with Terkirim=1 are left out.
-            strSQLJualHeadOrder = "Select * From Jual_HeadOrder Where SalesType='Faktur' AND TglOrder Between '" & dtDari.Text & "' AND '" & dtSampai.Text & "' AND Terkirim=0 Order By NoFaktur"
+            ' The dates are sent as date parameters taken from the pickers. BETWEEN includes both
+            ' ends. Unless "include delivered" is checked, rows with Terkirim=1 are left out.
+            strSQLJualHeadOrder = "Select * From Jual_HeadOrder Where SalesType='Faktur' AND TglOrder Between @Dari AND @Sampai AND Terkirim=0 Order By NoFaktur"
         Else
-            strSQLJualHeadOrder = "Select * From Jual_HeadOrder Where SalesType='Faktur' AND TglOrder Between '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoFaktur"
+            strSQLJualHeadOrder = "Select * From Jual_HeadOrder Where SalesType='Faktur' AND TglOrder Between @Dari AND @Sampai Order By NoFaktur"
         End If
         System.Windows.Forms.Application.DoEvents()
         SELECT_JualHeadOrder()
@@ -558,9 +564,9 @@ Public Class Sales_List_Order
             ' cboCari.Text is placed in the query as a column name, so its items must match the
             ' Jual_HeadOrder columns Nama and NoFaktur. The query is rebuilt and re-run on every
             ' keystroke.
-            strSQLJualHeadOrder = "Select * From Jual_HeadOrder Where SalesType='Faktur' AND TglOrder Between '" & dtDari.Text & "' AND '" & dtSampai.Text & "' AND " & cboCari.Text & " Like @Cari  AND Terkirim=0 Order By NoFaktur"
+            strSQLJualHeadOrder = "Select * From Jual_HeadOrder Where SalesType='Faktur' AND TglOrder Between @Dari AND @Sampai AND " & cboCari.Text & " Like @Cari  AND Terkirim=0 Order By NoFaktur"
         Else
-            strSQLJualHeadOrder = "Select * From Jual_HeadOrder Where SalesType='Faktur' AND TglOrder Between '" & dtDari.Text & "' AND '" & dtSampai.Text & "' AND " & cboCari.Text & " Like @Cari  Order By NoFaktur"
+            strSQLJualHeadOrder = "Select * From Jual_HeadOrder Where SalesType='Faktur' AND TglOrder Between @Dari AND @Sampai AND " & cboCari.Text & " Like @Cari  Order By NoFaktur"
         End If
         System.Windows.Forms.Application.DoEvents()
         SELECT_JualHeadOrder()
