@@ -4,6 +4,7 @@ Public Class Sales_List_Pending
     ''' any other value, Nothing included, lists this terminal's POS sales.
     ''' </summary>
     Public Sales_List_State$
+    Private DetailCopied As Boolean
     Public Sub SELECT_JualHead()
         Try
             cmdPendingHead = New SqlClient.SqlCommand
@@ -124,8 +125,10 @@ Public Class Sales_List_Pending
             .Connection = SQL_Conn.Open
             .CommandText = "INSERT INTO JualDetailTemp(NoFak,Idx,TglFak,Jenis,KodeBrg,NamaBrg,HPP,Harga,Discount,Qty,Satuan,SubHPP,SubTotal,SubDiscount,UserID,Lokasi) SELECT NoFak,Idx,TglFak,Jenis,KodeBrg,Nama,HPP,Harga,Discount,Qty,Satuan,SubHPP,SubTotal,SubDiscount,UserID,Lokasi FROM Pending_Detail WHERE NoFak=@NoFak"
             .Parameters.AddWithValue("@NoFak", DGX.Item(0, DGX.CurrentRow.Index).Value)
+            DetailCopied = False
             Try
                 .ExecuteNonQuery()
+                DetailCopied = True
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
@@ -214,6 +217,7 @@ Public Class Sales_List_Pending
             .Parameters.AddWithValue("@No_Trx", DGX.Item(8, DGX.CurrentRow.Index).Value)
             Try
                 Reader = cmdJurnal_Head.ExecuteReader
+                Posted = False
                 While Reader.Read
                     Posted = Reader.GetBoolean(0)
                 End While
@@ -250,6 +254,8 @@ Public Class Sales_List_Pending
             End If
 
         Catch ex As Exception
+            Sales.CardStatus = False
+            MessageBox.Show(ex.Message)
         End Try
         SQL_Conn.Close()
     End Sub
@@ -280,6 +286,7 @@ Public Class Sales_List_Pending
             ' copy.
             DGX_to_TEXT()
             Detail_to_DetailTemp()
+            If Not DetailCopied Then Exit Sub
             With Sales
                 .Pending = True
                 .Show()
@@ -305,7 +312,7 @@ Public Class Sales_List_Pending
         End If
     End Sub
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
-        GET_Pending()
+        If DGX.CurrentRow IsNot Nothing Then GET_Pending()
     End Sub
     Private Sub DGX_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DGX.KeyDown
         ' This guard makes sure CurrentRow exists before any routine reads DGX.CurrentRow.Index.
