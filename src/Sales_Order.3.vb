@@ -88,7 +88,7 @@ Partial Public Class Sales_Order
             Else
                 With Find_Barang
                     .MdiParent = MDI_Parent
-                    .Status = "Sales_Faktur"
+                    .Status = "Sales_Order"
                     .txtCariNama.Text = txtNamaBarang.Text
                     .Show()
                     .Focus()
@@ -171,7 +171,7 @@ Partial Public Class Sales_Order
             Else
                 With Find_Barang
                     .MdiParent = MDI_Parent
-                    .Status = "Sales_Faktur"
+                    .Status = "Sales_Order"
                     .txtCariNama.Text = txtKodeBarang.Text
                     .Show()
                     .Focus()
@@ -216,6 +216,7 @@ Partial Public Class Sales_Order
             ' On a query error the line is treated as new and will be inserted.
             Adding = False
         End Try
+        SQL_Conn.Close()
     End Sub
     Sub CEK_HARGA()
         Dim CMD As New SqlCommand
@@ -265,8 +266,9 @@ Partial Public Class Sales_Order
             .CommandText = "SELECT Stock FROM Lokasi_Stock WHERE Kode=@KodeBrg And Lokasi=@Lokasi"
         End With
         Try
+            Stock = 0
             Reader = cmdStock.ExecuteReader
-            ' When no row matches, Stock keeps the value from the previous lookup.
+            ' When no row matches, Stock stays 0.
             While Reader.Read
                 Stock = CDbl(Reader.GetValue(0))
             End While
