@@ -103,7 +103,7 @@ Partial Public Class Sales_Order
             .Parameters.AddWithValue("@NoFak", txtNoFak.Text)
             ' SUM returns a single row, so the loop runs once. Grand total = Subtotal -
             ' SubDiscount; for example 150,000 - 15,000 = 135,000.
-            .CommandText = "SELECT SUM(SubHPP), SUM(Subtotal),SUM(SubDiscount) FROM JualDetailTemp WHERE NoFak=@NoFak"
+            .CommandText = "SELECT ISNULL(SUM(SubHPP),0), ISNULL(SUM(Subtotal),0),ISNULL(SUM(SubDiscount),0) FROM JualDetailTemp WHERE NoFak=@NoFak"
             Reader = .ExecuteReader
             While Reader.Read
                 Me.TotalHPP = Reader.GetValue(0)
@@ -426,14 +426,18 @@ Partial Public Class Sales_Order
         With cmdJualDetailTemp_QGS
             .Connection = SQL_Conn.Open
             ' Overwrites Harga and SubTotal on this invoice's temp lines with the values stored in
-            ' JualDetailTemp_QGS for the same NoFak. The rows are matched on NoFak alone.
+            ' JualDetailTemp_QGS for the same NoFak. The rows are matched on NoFak and Idx.
             .CommandText = "UPDATE JualDetailTemp " & _
                             "SET  JualDetailTemp.Harga = JualDetailTemp_QGS.Harga," & _
                             "JualDetailTemp.SubTotal=JualDetailTemp_QGS.SubTotal " & _
-                            "FROM JualDetailTemp_QGS join JualDetailTemp on JualDetailTemp.NoFak = JualDetailTemp_QGS.NoFak " & _
+                            "FROM JualDetailTemp_QGS join JualDetailTemp on JualDetailTemp.NoFak = JualDetailTemp_QGS.NoFak AND JualDetailTemp.Idx = JualDetailTemp_QGS.Idx " & _
                             "WHERE JualDetailTemp_QGS.NoFak = @NoFak"
             .Parameters.AddWithValue("@NoFak", txtNoFak.Text)
-            .ExecuteNonQuery()
+            Try
+                .ExecuteNonQuery()
+            Finally
+                SQL_Conn.Close()
+            End Try
         End With
     End Sub
     Sub JualDetailTemp_QG()
@@ -443,10 +447,14 @@ Partial Public Class Sales_Order
             .CommandText = "UPDATE JualDetailTemp " & _
                             "SET  JualDetailTemp.Harga = JualDetailTemp_QG.Harga," & _
                             "JualDetailTemp.SubTotal=JualDetailTemp_QG.SubTotal " & _
-                            "FROM JualDetailTemp_QG join JualDetailTemp on JualDetailTemp.NoFak = JualDetailTemp_QG.NoFak " & _
+                            "FROM JualDetailTemp_QG join JualDetailTemp on JualDetailTemp.NoFak = JualDetailTemp_QG.NoFak AND JualDetailTemp.Idx = JualDetailTemp_QG.Idx " & _
                             "WHERE JualDetailTemp_QG.NoFak = @NoFak"
             .Parameters.AddWithValue("@NoFak", txtNoFak.Text)
-            .ExecuteNonQuery()
+            Try
+                .ExecuteNonQuery()
+            Finally
+                SQL_Conn.Close()
+            End Try
         End With
     End Sub
     Sub JualDetailTemp_Q()
@@ -456,10 +464,14 @@ Partial Public Class Sales_Order
             .CommandText = "UPDATE JualDetailTemp " & _
                             "SET  JualDetailTemp.Harga = JualDetailTemp_Q.Harga," & _
                             "JualDetailTemp.SubTotal=JualDetailTemp_Q.SubTotal " & _
-                            "FROM JualDetailTemp_Q join JualDetailTemp on JualDetailTemp.NoFak = JualDetailTemp_Q.NoFak " & _
+                            "FROM JualDetailTemp_Q join JualDetailTemp on JualDetailTemp.NoFak = JualDetailTemp_Q.NoFak AND JualDetailTemp.Idx = JualDetailTemp_Q.Idx " & _
                             "WHERE JualDetailTemp_Q.NoFak = @NoFak"
             .Parameters.AddWithValue("@NoFak", txtNoFak.Text)
-            .ExecuteNonQuery()
+            Try
+                .ExecuteNonQuery()
+            Finally
+                SQL_Conn.Close()
+            End Try
         End With
     End Sub
     Sub SELECT_Lokasi()
@@ -501,6 +513,7 @@ Partial Public Class Sales_Order
             Catch ex As Exception
                 StatusLokasi = False
             End Try
+            SQL_Conn.Close()
         End With
     End Sub
     Sub Update_Harga()
@@ -525,6 +538,7 @@ Partial Public Class Sales_Order
                     ElseIf StatusHarga = "CSP" Then
                         .CommandText = "UPDATE CSP SET Harga=@Harga WHERE KodeBrg=@Kode And Customer=@Customer"
                     ElseIf StatusHarga = "Antar Cabang" Then
+                        SQL_Conn.Close()
                         Exit Sub
                     End If
                     .Parameters.AddWithValue("@Harga", HargaBaru)
@@ -537,6 +551,7 @@ Partial Public Class Sales_Order
                     Catch ex As Exception
                         MsgBox(ex.Message)
                     End Try
+                    SQL_Conn.Close()
                 End With
             End If
         End If
