@@ -385,7 +385,7 @@ Partial Public Class Sales_Order
         End If
         If e.KeyCode = Keys.F5 Then
             With Find_Barang
-                .Status = "Sales_Faktur"
+                .Status = "Sales_Order"
                 .MdiParent = MDI_Parent
                 .Show()
                 .Focus()
@@ -463,14 +463,13 @@ Partial Public Class Sales_Order
 
 
     Private Sub txtDisc2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDisc2.KeyDown
-        ' This tests and re-validates txtDisc, the first discount, against the limit before
-        ' applying the second. A first discount over the limit blocks the second until it is
-        ' corrected.
-        If e.KeyCode = Keys.Enter And txtDisc.Text <> "" Then
+        ' This tests and re-validates txtDisc2, the second discount, against the limit before
+        ' applying it. A second discount over the limit is reset to the cap and not applied.
+        If e.KeyCode = Keys.Enter And txtDisc2.Text <> "" Then
             If rdoPercent.Checked = True Then
-                If txtDisc.Text > My.Settings.MaxDisc Then
+                If txtDisc2.Text > My.Settings.MaxDisc Then
                     MessageBox.Show("Discount Maximum yang diizinkan adalah " & My.Settings.MaxDisc & "%")
-                    txtDisc.Text = My.Settings.MaxDisc
+                    txtDisc2.Text = My.Settings.MaxDisc
                 Else
                     Disc_Entered_2()
                 End If
@@ -479,11 +478,11 @@ Partial Public Class Sales_Order
                 Dim Disc As Double
                 Dim MaxDisc As Double
                 Harga = txtHarga.Text
-                Disc = txtDisc.Text
+                Disc = txtDisc2.Text
                 MaxDisc = My.Settings.MaxDisc / 100 * Harga
                 If Disc > MaxDisc Then
                     MessageBox.Show("Discount Maximum yang diizinkan adalah " & Format(CDec(MaxDisc), "###,##0") & "")
-                    txtDisc.Text = MaxDisc
+                    txtDisc2.Text = MaxDisc
                 Else
                     Disc_Entered_2()
                 End If
