@@ -26,6 +26,8 @@ Public Class Sales_Return_Itemized
                 Public_Var.SQL_Conn.Close()
             Catch ex As Exception
                 Public_Var.SQL_Conn.Close()
+                btnPreview.Enabled = False
+                txtNamaBarang.Text = ""
             End Try
         End With
     End Sub
