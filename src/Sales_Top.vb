@@ -3,6 +3,8 @@ Imports DevComponents.DotNetBar
 
 Public Class Sales_Top
 
+    Private DelOK As Boolean
+
     ''' <summary>
     ''' Removes every row of the working table, with no date filter.
     ''' </summary>
@@ -12,8 +14,10 @@ Public Class Sales_Top
             .Connection = SQL_Conn.Open
             .CommandText = "DELETE FROM JualDetail_Perodic "
 
+            DelOK = False
             Try
                 .ExecuteNonQuery()
+                DelOK = True
                 SQL_Conn.Close()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -33,8 +37,8 @@ Public Class Sales_Top
                 "(NoFak,Idx,TglFak,KodeBrg,HPP,Harga,Discount,Qty,SubHPP,SubTotal,SubDiscount,UserID)" & _
                 "SELECT NoFak,Idx,TglFak,KodeBrg,HPP,Harga,Discount,Qty,SubHPP,SubTotal,SubDiscount,UserID " & _
                 "FROM JualDetail WHERE TglFak BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.Add("@Dari", SqlDbType.DateTime).Value = dtDari.Value.Date
+            .Parameters.Add("@Sampai", SqlDbType.DateTime).Value = dtSampai.Value.Date
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -130,9 +134,13 @@ Public Class Sales_Top
         ' The working table is emptied first so lines from an earlier range or refresh are not
         ' counted twice.
         DEL_PI()
+        If Not DelOK Then
+            btnPreview.Enabled = False
+            Exit Sub
+        End If
         Progress.Value += 50
-        ' Both helpers only show errors and return, so the progress steps and the Preview button
-        ' still run after a failed query.
+        ' COPY_PI only shows errors and returns, so the progress step and the Preview button
+        ' still run after a failed insert.
         COPY_PI()
         Progress.Value += 50
 
