@@ -24,6 +24,8 @@ Public Class Sales_User
                 End If
                 SQL_Conn.Close()
             Catch ex As Exception
+                txtNamaUser.Text = ""
+                btnPreview.Enabled = False
                 SQL_Conn.Close()
             End Try
         End With
