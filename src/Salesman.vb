@@ -8,6 +8,7 @@ Public Class Salesman
     ''' Set by CEK_Salesman: True when the typed name already exists.
     ''' </summary>
     Public Index As Boolean
+    Private OldSalesman As Object
 
     Sub Data_Record()
         Try
@@ -48,9 +49,11 @@ Public Class Salesman
                 Reader = .ExecuteReader
                 If Reader.Read = True Then
                     Index = True
+                    Reader.Close()
                     MsgBox("Nama Salesman Sama", MsgBoxStyle.Critical)
                 Else
                     Index = False
+                    Reader.Close()
                 End If
 
             Catch ex As Exception
@@ -171,9 +174,8 @@ Public Class Salesman
                 .Parameters.Clear()
                 .Parameters.AddWithValue("@Salesman", txtSalesman.Text)
                 .Parameters.AddWithValue("@Target", txtTarget.Text)
-                ' The record is found by the name in the grid's current row, so picking another
-                ' row before Update changes which record is renamed.
-                .Parameters.AddWithValue("@OldSalesman", DG.Item(0, DG.CurrentRow.Index).Value)
+                ' The record is found by the name of the row that was loaded for editing.
+                .Parameters.AddWithValue("@OldSalesman", OldSalesman)
                 .ExecuteNonQuery()
                 Atur()
             End With
@@ -210,6 +212,7 @@ Public Class Salesman
     Private Sub DgKlpMenu_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DG.DoubleClick
         Try
             ' Loads the chosen row into the boxes and switches to edit mode.
+            OldSalesman = DG.Item(0, DG.CurrentRow.Index).Value
             txtSalesman.Text = DG.Item(0, DG.CurrentRow.Index).Value
             txtTarget.Text = DG.Item(1, DG.CurrentRow.Index).Value
             btnSave.Enabled = False
