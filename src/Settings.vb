@@ -53,7 +53,7 @@ Public Class Settings
 
 
         ' Setting cboNota.Text above has already fired cboNota_TextChanged, which filled cboWidth
-        ' with three sizes and forced "58". This block runs afterwards to rebuild the list with
+        ' with four sizes and forced "58". This block runs afterwards to rebuild the list with
         ' "58 Other" included and restore the saved width. Moving it above the cboNota block would
         ' lose the saved width.
         If cboNota.Text = "Small" Then
@@ -447,6 +447,7 @@ Public Class Settings
                 .Visible = True
                 .Items.Clear()
                 .Items.Add("58")
+                .Items.Add("58 Other")
                 .Items.Add("76")
                 .Items.Add("76 Epson")
                 .Text = "58"
@@ -481,6 +482,8 @@ Public Class Settings
             End With
         Catch ex As Exception
             MsgBox(ex.Message & " Mohon Pilih COM Port yang Tersedia!, Silahkan Cek Device Manager!", MsgBoxStyle.Critical)
+        Finally
+            If SP.IsOpen Then SP.Close()
         End Try
     End Sub
 End Class
