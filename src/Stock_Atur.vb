@@ -9,8 +9,8 @@ Public Class Stock_Atur
 
     ''' <summary>
     ''' HPP and Sebelum are set by CEK_Barang or CEK_Barang2. Sekarang is set when Enter is pressed
-    ''' in txtSekarang. Selisih and Subtotal are set by HITUNG. UPDATE_AturStock and the journal
-    ''' methods save these fields, not the text boxes.
+    ''' in txtSekarang. Selisih and Subtotal are set by HITUNG. DGX_to_TEXT sets all five from the
+    ''' loaded row. UPDATE_AturStock and the journal methods save these fields, not the text boxes.
     ''' </summary>
     Private HPP As Double
     Private Sebelum As Double
@@ -206,6 +206,11 @@ Public Class Stock_Atur
         dtTanggal.Text = DGX.Item(1, DGX.CurrentRow.Index).Value
         txtKodeBrg.Text = DGX.Item(2, DGX.CurrentRow.Index).Value
         txtNamaBrg.Text = DGX.Item(3, DGX.CurrentRow.Index).Value
+        Sebelum = CDbl(DGX.Item(4, DGX.CurrentRow.Index).Value)
+        Sekarang = CDbl(DGX.Item(5, DGX.CurrentRow.Index).Value)
+        Selisih = CDbl(DGX.Item(6, DGX.CurrentRow.Index).Value)
+        HPP = CDbl(DGX.Item(7, DGX.CurrentRow.Index).Value)
+        Subtotal = CDbl(DGX.Item(8, DGX.CurrentRow.Index).Value)
         txtSebelum.Text = Format(CDec(DGX.Item(4, DGX.CurrentRow.Index).Value), "###,##0")
         txtSekarang.Text = Format(CDec(DGX.Item(5, DGX.CurrentRow.Index).Value), "###,##0")
         txtSelisih.Text = Format(CDec(DGX.Item(6, DGX.CurrentRow.Index).Value), "###,##0")
@@ -257,6 +262,7 @@ Public Class Stock_Atur
             Msg = MsgBox("Barang dengan kode " & txtKodeBrg.Text & " Tidak ditemukan. Masukkan kembali kode barang atau tekan F5 Untuk Mencari", MsgBoxStyle.Exclamation)
             txtKodeBrg.SelectAll()
         End Try
+        SQL_Conn.Close()
     End Sub
 
     ''' <summary>
@@ -293,6 +299,7 @@ Public Class Stock_Atur
             Msg = MsgBox("Barang dengan Nama " & txtNamaBrg.Text & " Tidak ditemukan. Masukkan kembali nama5 barang atau tekan F5 Untuk Mencari", MsgBoxStyle.Exclamation)
             txtKodeBrg.SelectAll()
         End Try
+        SQL_Conn.Close()
     End Sub
 
     ''' <summary>
@@ -341,7 +348,7 @@ Public Class Stock_Atur
         End With
 
         btnSimpan.Text = "Simpan"
-        btnSimpan.Enabled = True
+        btnSimpan.Enabled = False
     End Sub
 
     ''' <summary>
@@ -362,7 +369,7 @@ Public Class Stock_Atur
 
     ''' <summary>
     ''' Status_Delete chooses whether the number comes from the grid's current row or from txtNoTrx.
-    ''' In this code it is only ever set, in DGX_KeyDown, to "Delete From DGX".
+    ''' In this code it is set only in DGX_KeyDown, to "Delete From DGX" for the grid deletes and then cleared.
     ''' </summary>
     Sub DEL_AturStock()
         Dim CMD As New SqlCommand
@@ -425,6 +432,7 @@ Public Class Stock_Atur
             Catch ex
                 StatusLokasi = False
             End Try
+            SQL_Conn.Close()
         End With
     End Sub
 
@@ -448,7 +456,7 @@ Public Class Stock_Atur
             MyMaxID = MyMaxID + 1
         End If
 
-        A = Format(Date.Today.Date, "yyMMdd") & MyMaxID.ToString
+        A = Format(dtTanggal.Value, "yyMMdd") & MyMaxID.ToString
         txtJurnal_ID.Text = A
         SQL_Conn.Close()
     End Sub
@@ -524,15 +532,18 @@ Public Class Stock_Atur
     End Sub
 
     ''' <summary>
-    ''' Always deletes by the grid's current row. When saving an edit, the row loaded by DGX_to_TEXT
-    ''' must still be the current row.
+    ''' Uses txtJurnal_ID, except when Status_Delete says the delete started from the grid; then it
+    ''' uses column 10 of the current row.
     ''' </summary>
     Sub DELETE_DETAIL_JURNAL()
         cmdJurnal_Detail = New SqlCommand
         With cmdJurnal_Detail
             .Connection = SQL_Conn.Open
             .CommandText = "Delete From Jurnal_Detail Where No_Trx=@No_Trx"
-            .Parameters.AddWithValue("@No_Trx", DGX.Item(10, DGX.CurrentRow.Index).Value)
+            .Parameters.AddWithValue("@No_Trx", txtJurnal_ID.Text)
+            If Status_Delete = "Delete From DGX" Then
+                .Parameters("@No_Trx").Value = DGX.Item(10, DGX.CurrentRow.Index).Value
+            End If
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -570,8 +581,7 @@ Public Class Stock_Atur
     End Sub
 
     ''' <summary>
-    ''' Posted takes the value of the last row read. If no head row matches, Posted keeps whatever
-    ''' it held before.
+    ''' Posted takes the value of the last row read. If no head row matches, Posted is False.
     ''' </summary>
     Sub CEK_Posted()
         cmdJurnal_Head = New SqlCommand
@@ -580,6 +590,7 @@ Public Class Stock_Atur
             .CommandText = "Select (Posted) From Jurnal_Head Where No_Trx=@No_Trx"
             .Parameters.AddWithValue("@No_Trx", DGX.Item(10, DGX.CurrentRow.Index).Value)
             Try
+                Posted = False
                 Reader = cmdJurnal_Head.ExecuteReader
                 While Reader.Read
                     Posted = Reader.GetBoolean(0)
@@ -651,9 +662,9 @@ Public Class Stock_Atur
     End Sub
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
-        ' The dates go in as the pickers' short-date text, so SQL Server must read that format.
-        ' BETWEEN includes both end dates, and saved Tanggal values carry no time.
-        strSQLAturStock = "Select * From AturStock WHERE Tanggal BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoTrx"
+        ' The dates go in as ISO 8601 text (yyyy-MM-ddT00:00:00), which SQL Server reads the same
+        ' under any language. BETWEEN includes both end dates, and saved Tanggal values carry no time.
+        strSQLAturStock = "Select * From AturStock WHERE Tanggal BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By NoTrx"
         SELECT_AturStock()
         DGX_AturStock()
         FORMAT_DGX()
@@ -695,6 +706,7 @@ Public Class Stock_Atur
                                 DELETE_HEAD_JURNAL()
                             End If
                             btnRefresh.PerformClick()
+                            Status_Delete = ""
                         End If
                     End If
                 Else
@@ -749,8 +761,8 @@ Public Class Stock_Atur
     Private Sub btnSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSimpan.Click
         If btnSimpan.Text = "Simpan" Then
             INS_NUM()
-            ' Only the head insert depends on Auto_Journal. The journal update and detail inserts
-            ' below run either way.
+            ' The head insert here and the journal update and detail inserts below all depend on
+            ' Auto_Journal.
             If My.Settings.Auto_Journal = True Then
                 INS_NUM_JURNAL()
             End If
@@ -758,16 +770,18 @@ Public Class Stock_Atur
 
         ' Must follow INS_NUM, because the update matches the row that INS_NUM reserved.
         UPDATE_AturStock()
-        CEK_DETAIL_JURNAL()
-        If Status_Jurnal = "Edit" Then
-            UPDATE_HEAD_JURNAL()
-            DELETE_DETAIL_JURNAL()
-            INS_JURNAL_DETAIL_Penyesuaian()
-            INS_JURNAL_DETAIL_Persediaan()
-        Else
-            UPDATE_HEAD_JURNAL()
-            INS_JURNAL_DETAIL_Penyesuaian()
-            INS_JURNAL_DETAIL_Persediaan()
+        If My.Settings.Auto_Journal = True Then
+            CEK_DETAIL_JURNAL()
+            If Status_Jurnal = "Edit" Then
+                UPDATE_HEAD_JURNAL()
+                DELETE_DETAIL_JURNAL()
+                INS_JURNAL_DETAIL_Penyesuaian()
+                INS_JURNAL_DETAIL_Persediaan()
+            Else
+                UPDATE_HEAD_JURNAL()
+                INS_JURNAL_DETAIL_Penyesuaian()
+                INS_JURNAL_DETAIL_Persediaan()
+            End If
         End If
 
         CLEAR_TEXT()
