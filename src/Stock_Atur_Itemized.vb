@@ -27,8 +27,10 @@ Public Class Stock_Atur_Itemized
                 End If
                 Call SQL_Conn.Close()
             Catch ex As Exception
-                ' On an exception no message is shown and Preview keeps whatever state it had
-                ' before.
+                ' On an exception no message is shown, the item name is cleared and Preview is
+                ' disabled.
+                txtNamaBarang.Text = ""
+                btnPreview.Enabled = False
                 Call SQL_Conn.Close()
             End Try
         End With
