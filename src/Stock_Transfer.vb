@@ -275,6 +275,7 @@ Public Class Stock_Transfer
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+        SQL_Conn.Close()
     End Sub
 
     Sub DELETE_DETAIL()
@@ -293,6 +294,7 @@ Public Class Stock_Transfer
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+        SQL_Conn.Close()
     End Sub
 
     Sub CLEAR_ALL_TEXT()
@@ -559,6 +561,10 @@ Public Class Stock_Transfer
             ' left as they are.
             CLEAR_ALL_TEXT()
             FIRST_LOAD()
+            SELECT_Stock_Transfer()
+            DGX_Stock_Transfer()
+            FORMAT_DGX()
+            GET_IDx()
         End If
     End Sub
 
@@ -587,6 +593,7 @@ Public Class Stock_Transfer
             SELECT_Stock_Transfer()
             DGX_Stock_Transfer()
             FORMAT_DGX()
+            GET_IDx()
             txtKodeBrg.Select()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
@@ -607,6 +614,7 @@ Public Class Stock_Transfer
             SELECT_Stock_Transfer()
             DGX_Stock_Transfer()
             FORMAT_DGX()
+            GET_IDx()
             txtKodeBrg.Select()
         End If
     End Sub
@@ -689,6 +697,10 @@ Public Class Stock_Transfer
             Exit Sub
         End If
         If txtNamaBrg.Text = "" Then
+            Exit Sub
+        End If
+        Dim decQty As Decimal
+        If Not Decimal.TryParse(txtQty.Text, decQty) Then
             Exit Sub
         End If
         ' The head row is inserted only with the first line and updated for every line after that.
