@@ -4,6 +4,7 @@ Imports DevComponents.DotNetBar.Rendering
 Public Class Supplier
     Dim SQLSupplier As String
     Dim Relation, Relation2 As Boolean
+    Dim SupplierSaved As Boolean
 
     Public Sub GET_NUM()
         Dim Num, Num_Len As Integer
@@ -109,18 +110,20 @@ Public Class Supplier
     ''' five parameters.
     ''' </summary>
     Public Sub UPDATE_Supplier()
+        SupplierSaved = False
         cmdSupplier = New SqlCommand
         With cmdSupplier
             .Connection = SQL_Conn.Open()
-            .CommandText = SQLSupplier
-            .Parameters.Clear()
-            .Parameters.AddWithValue("@Kode", txtKode.Text)
-            .Parameters.AddWithValue("@Nama", txtNama.Text)
-            .Parameters.AddWithValue("@Alamat", txtAlamat.Text)
-            .Parameters.AddWithValue("@Telepon", txtTelp.Text)
-            .Parameters.AddWithValue("@Saldo_A", Convert.ToDecimal(txtSaldo_A.Text))
             Try
+                .CommandText = SQLSupplier
+                .Parameters.Clear()
+                .Parameters.AddWithValue("@Kode", txtKode.Text)
+                .Parameters.AddWithValue("@Nama", txtNama.Text)
+                .Parameters.AddWithValue("@Alamat", txtAlamat.Text)
+                .Parameters.AddWithValue("@Telepon", txtTelp.Text)
+                .Parameters.AddWithValue("@Saldo_A", Convert.ToDecimal(txtSaldo_A.Text))
                 .ExecuteNonQuery()
+                SupplierSaved = True
                 MsgBox("Data Tersimpan", MsgBoxStyle.Information)
                 SQL_Conn.Close()
             Catch ex As Exception
@@ -166,10 +169,11 @@ Public Class Supplier
         Try
             Public_Var.Reader = cmdBeli.ExecuteReader()
             ' Any purchase header row for this supplier blocks deletion. If the query throws,
-            ' Relation keeps its previous value.
+            ' Relation is set, which also blocks deletion.
             If Public_Var.Reader.Read Then Relation = True Else Relation = False
             Public_Var.SQL_Conn.Close()
         Catch ex As Exception
+            Relation = True
             Public_Var.SQL_Conn.Close()
         End Try
     End Sub
@@ -182,11 +186,12 @@ Public Class Supplier
         End With
         Try
             Public_Var.Reader = cmd.ExecuteReader()
-            ' Any debt row for this supplier blocks deletion. If the query throws, Relation2 keeps
-            ' its previous value.
+            ' Any debt row for this supplier blocks deletion. If the query throws, Relation2 is
+            ' set, which also blocks deletion.
             If Public_Var.Reader.Read Then Relation2 = True Else Relation2 = False
             Public_Var.SQL_Conn.Close()
         Catch ex As Exception
+            Relation2 = True
             Public_Var.SQL_Conn.Close()
         End Try
     End Sub
@@ -318,10 +323,12 @@ Public Class Supplier
                 SQLSupplier = "INSERT INTO Supplier (Kode,Nama,Alamat,Telepon,SaldoAwal) VALUES (@Kode,@Nama,@Alamat,@Telepon,@Saldo_A)"
             End If
             UPDATE_Supplier()
-            CLEAR_TEXT()
-            FIRST_LOAD()
-            ' Refreshes the supplier list so it shows the change.
-            Supplier_List.btnPreview.PerformClick()
+            If SupplierSaved Then
+                CLEAR_TEXT()
+                FIRST_LOAD()
+                ' Refreshes the supplier list so it shows the change.
+                Supplier_List.btnPreview.PerformClick()
+            End If
         End If
     End Sub
 
