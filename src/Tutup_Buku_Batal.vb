@@ -19,6 +19,8 @@ Public Class Tutup_Buku_Batal
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -33,6 +35,8 @@ Public Class Tutup_Buku_Batal
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -65,6 +69,8 @@ Public Class Tutup_Buku_Batal
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -79,6 +85,8 @@ Public Class Tutup_Buku_Batal
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -94,6 +102,8 @@ Public Class Tutup_Buku_Batal
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -110,9 +120,15 @@ Public Class Tutup_Buku_Batal
             While Reader.Read
                 ' Only the last row read is kept, and with no row SHU_Awal keeps its earlier
                 ' value.
-                SHU_Awal = Reader.GetValue(0)
+                If IsDBNull(Reader.GetValue(0)) Then
+                    SHU_Awal = 0
+                Else
+                    SHU_Awal = Reader.GetValue(0)
+                End If
             End While
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -168,9 +184,15 @@ Public Class Tutup_Buku_Batal
                 ' The period result is the opening total of RL_Awal minus posted debits plus
                 ' posted credits on the retained-earnings account, e.g. 5,000,000 - 1,000,000 +
                 ' 300,000 = 4,300,000.
-                SHU = Reader.GetValue(0) - Debet + Kredit
+                If IsDBNull(Reader.GetValue(0)) Then
+                    SHU = 0 - Debet + Kredit
+                Else
+                    SHU = Reader.GetValue(0) - Debet + Kredit
+                End If
             End While
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -188,6 +210,8 @@ Public Class Tutup_Buku_Batal
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -243,6 +267,7 @@ Public Class Tutup_Buku_Batal
         If Msg = vbYes Then
             PB.Value = 0
             Me.Cursor = Cursors.WaitCursor
+            Try
             ' Unposting runs before SUM_SHU so that entries in the chosen range no longer count in
             ' the Posted=1 sums.
             UPDATE_JURNAL_Head()
@@ -267,6 +292,10 @@ Public Class Tutup_Buku_Batal
             PB.Value = 100
             Me.Cursor = Cursors.Default
             MsgBox("Proses Batal Tutup Buku Selesai", MsgBoxStyle.Information)
+            Catch ex As Exception
+                Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
 End Class
