@@ -8,7 +8,7 @@ Partial Public Class Barang
     Private Sub txtHarga_GS_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHarga_GS.TextChanged
         If Source2 = "Harga_GS" Or Source2 = "Cek" Then
             ' A cost of zero or less would divide by zero below.
-            If txtHPP.Text <= 0 Then
+            If txtHPP.Text = "" OrElse txtHPP.Text <= 0 Then
                 txtMarginHGS.Text = 0
                 Exit Sub
             ElseIf txtHarga_GS.Text = "" Then
@@ -48,10 +48,12 @@ Partial Public Class Barang
         ' handlers do not keep rewriting each other.
         If Source2 <> "MarginHGS" Then Exit Sub
 
-        If txtHPP.Text <= 0 Then
+        If txtHPP.Text = "" OrElse txtHPP.Text <= 0 Then
             Exit Sub
         ElseIf txtMarginHGS.Text = "" Then
             txtHarga_GS.Text = 0
+        ElseIf Not IsNumeric(txtMarginHGS.Text) Then
+            Exit Sub
         Else
             Dim X, Y As Double
             X = txtHPP.Text
