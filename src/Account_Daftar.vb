@@ -11,6 +11,7 @@ Public Class Account_Daftar
     Public Status As String
     Public ID, GID, HID As Integer
     Public KodeAkun As String
+    Dim lastWriteFailed As Boolean
 
     Sub GET_ID()
         Dim nextNumber As Integer
@@ -34,6 +35,7 @@ Public Class Account_Daftar
 
     Sub INS_Akun()
         Dim cmdAkun As New SqlCommand
+        lastWriteFailed = False
         With cmdAkun
             .Connection = SQL_Conn.Open
             .Parameters.AddWithValue("@CID", ID)
@@ -62,6 +64,8 @@ Public Class Account_Daftar
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                lastWriteFailed = True
+                Exit Sub
             End Try
         End With
         MsgBox("Data Tersimpan.", MsgBoxStyle.Information)
@@ -120,6 +124,7 @@ Public Class Account_Daftar
 
     Sub DELETE_Akun()
         Dim cmdAkun As New SqlCommand
+        lastWriteFailed = False
         With cmdAkun
             .Connection = SQL_Conn.Open
             .Parameters.AddWithValue("@KodeAkun", txtKodeAkun.Text)
@@ -130,6 +135,8 @@ Public Class Account_Daftar
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 SQL_Conn.Close()
+                lastWriteFailed = True
+                Exit Sub
             End Try
         End With
         MsgBox("Data Terhapus.", MsgBoxStyle.Information)
@@ -224,6 +231,7 @@ Public Class Account_Daftar
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         INS_Akun()
+        If lastWriteFailed Then Exit Sub
         Account.EXPAND_Selection()
         CLEAR_TEXT()
         Close()
@@ -237,6 +245,7 @@ Public Class Account_Daftar
         Msg = MsgBox("Yakin Akan Menghapus Akun " & txtKodeAkun.Text & "  " & txtNamaAkun.Text & "?", MsgBoxStyle.YesNo)
         If Msg = MsgBoxResult.Yes Then
             DELETE_Akun()
+            If lastWriteFailed Then Exit Sub
             Account.EXPAND_Selection()
             CLEAR_TEXT()
             Close()
