@@ -7,6 +7,7 @@ Imports System.Data.SqlClient
 Public Class Anggota
     Dim SQLAnggota As String
     Dim Relation As Boolean
+    Dim Saved As Boolean
 
     ''' <summary>
     ''' Returns the form to its starting state: code entry enabled, save and delete disabled until a
@@ -95,8 +96,10 @@ Public Class Anggota
             .Parameters.AddWithValue("@CID", txtCID.Text)
             .Parameters.AddWithValue("@Nama", txtNama.Text)
             .Parameters.AddWithValue("@Alamat", txtAlamat.Text)
+            Saved = False
             Try
                 .ExecuteNonQuery()
+                Saved = True
                 MsgBox("Data Tersimpan", vbInformation)
                 SQL_Conn.Close()
             Catch ex As Exception
@@ -136,6 +139,7 @@ Public Class Anggota
             Relation = Reader.Read
             SQL_Conn.Close()
         Catch ex As Exception
+            Relation = True
             SQL_Conn.Close()
         End Try
     End Sub
@@ -206,6 +210,7 @@ Public Class Anggota
                 SQLAnggota = "INSERT INTO Anggota (NoAnggota,CID,Nama,Alamat) VALUES (@NoAnggota,@CID,@Nama,@Alamat)"
             End If
             UPDATE_Anggota()
+            If Not Saved Then Exit Sub
             CLEAR_TEXT()
             FIRST_LOAD()
             REFRESH_List()
