@@ -98,9 +98,10 @@ Public Class Anggota_Simpanan_List
         End With
 
         Try
+            Posted = False
             Reader = cmdJurnal_Head.ExecuteReader()
-            ' Posted is assigned only when a journal row matches. If none matches, it keeps
-            ' whatever value it held before this call.
+            ' Posted is assigned only when a journal row matches. If none matches, it stays
+            ' False.
             While Reader.Read
                 Posted = Reader.GetBoolean(0)
             End While
@@ -242,9 +243,8 @@ Public Class Anggota_Simpanan_List
         End If
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        ' This builds month/day/year text for day 1 of the current month. How the picker reads it
-        ' depends on the current culture's date order.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        ' This uses day 1 of the current month as the start date.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
         btnRefresh.PerformClick()
     End Sub
