@@ -175,7 +175,7 @@ Public Class By_OP_List
         Bulan = Format(Today, "MM")
         Tahun = Format(Today, "yyyy")
         ' Starts the range on day 1 of the current month. dtSampai keeps its initial value.
-        dtDari.Text = "" & Bulan & "/1/" & Tahun & ""
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
 
         btnRefresh.PerformClick()
     End Sub
