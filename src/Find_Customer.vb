@@ -200,6 +200,7 @@ Public Class Find_Customer
         ' Lets pending paint and input messages run before the blocking query.
         Call Application.DoEvents()
         Call SELECT_Customer()
+        If dsCustomer.Tables("MDT_Customer") Is Nothing Then Exit Sub
         Call DGX_Customer()
         Call FORMAT_DGX()
     End Sub
