@@ -166,6 +166,7 @@ Public Class Find_Supplier
         ' Lets pending repaints run before the query blocks the UI thread.
         Application.DoEvents()
         SELECT_Supplier()
+        If dsSupplier.Tables("MDT_Supplier") Is Nothing Then Exit Sub
         DGX_Supplier()
         FORMAT_DGX()
     End Sub
