@@ -112,6 +112,7 @@ Public Class Find_User
         strCari = Nothing
         strSQLUser = "Select * From Users Order By User_ID"
         SELECT_User()
+        If dsUser.Tables("MDT_User") Is Nothing Then Exit Sub
         DGX_User()
         FORMAT_DGX()
     End Sub
