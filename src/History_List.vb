@@ -224,8 +224,8 @@ Public Class History_List
         SELECT_Kasir()
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        ' The range starts on day 1 of the current month. The string is built month first.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        ' The range starts on day 1 of the current month.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
         ' Must follow SELECT_Kasir, since the refresh reads cboKasir.Text to pick the query.
         btnRefresh.PerformClick()
