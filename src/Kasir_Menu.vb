@@ -38,10 +38,10 @@ Public Class Kasir_Menu
         ' Exit is allowed only while both sales forms and the purchase form are closed.
         If Sales_Form_Status = 0 And Sales_Form_Status2 = 0 And Purchase_Form_Status = 0 Then
             Msg = MsgBox("Backup Database ?", vbYesNoCancel)
-            Dim file_Status As Boolean = My.Computer.FileSystem.FileExists(String.Concat("", File_Dest, ""))
-            If file_Status Then My.Computer.FileSystem.DeleteFile(String.Concat("", File_Dest, ""))
             ' Both Yes and No reach End, which stops the whole program; only Cancel returns.
             If Msg = vbYes Then
+                Dim file_Status As Boolean = My.Computer.FileSystem.FileExists(String.Concat("", File_Dest, ""))
+                If file_Status Then My.Computer.FileSystem.DeleteFile(String.Concat("", File_Dest, ""))
                 ' Doubling single quotes keeps the path a valid SQL string literal.
                 Query("BACKUP Database Apotek TO DISK='" & File_Dest.Replace("'", "''") & "' WITH FORMAT")
             ElseIf Msg = vbCancel Then
