@@ -172,7 +172,7 @@ Public Class Pecah_Stock_List
         ' Start defaults to the first day of the current month and end to today.
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
         btnRefresh.PerformClick()
     End Sub
