@@ -1,6 +1,7 @@
 Public Class Piutang_List
     Dim Keterangan As String
     Dim Sisa_Faktur As Double
+    Private Jual_Head_OK As Boolean
     ''' <summary>
     ''' This runs the query held in strSQLPiutang, so btnRefresh_Click must set that first.
     ''' </summary>
@@ -107,6 +108,7 @@ Public Class Piutang_List
             .Parameters.AddWithValue("@NoFaktur", DGX.Item(6, DGX.CurrentRow.Index).Value)
         End With
 
+        Jual_Head_OK = False
         Try
             Reader = cmd.ExecuteReader
             While Reader.Read
@@ -114,7 +116,12 @@ Public Class Piutang_List
                 ' the previous read.
                 Sisa_Faktur = Reader("Sisa_Faktur")
             End While
+            Reader.Close()
+            SQL_Conn.Close()
+            Jual_Head_OK = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            SQL_Conn.Close()
         End Try
     End Sub
     Public Sub UPDATE_Jual_Head()
@@ -153,6 +160,7 @@ Public Class Piutang_List
             .Parameters.AddWithValue("@No_Trx", DGX.Item(5, DGX.CurrentRow.Index).Value)
 
             Try
+                Posted = False
                 Reader = cmdJurnal_Head.ExecuteReader
                 While Reader.Read
                     Posted = Reader.GetBoolean(0)
@@ -232,15 +240,14 @@ Public Class Piutang_List
         If e.KeyCode = Keys.Delete Then
             If DGX.RowCount > 0 Then
                 If Editing = True Then
-                    Keterangan = DGX.Item(4, DGX.CurrentRow.Index).Value
+                    Keterangan = Convert.ToString(DGX.Item(4, DGX.CurrentRow.Index).Value)
                     ' Notes starting with the 10 characters "Retur Jual" mark payments created
                     ' from a sales return, and those are refused here.
                     Keterangan = Strings.Left(Keterangan, 10)
                     If Keterangan = "Retur Jual" Then
                         MsgBox("Ini Adalah Transaksi Otomatis dari Retur Jual. Perubahan hanya dapat dilakukan melalui transaksi Retur Jual.", MsgBoxStyle.Exclamation)
                     Else
-                        ' If no journal head matches, Posted keeps the value it had before this
-                        ' call.
+                        ' If no journal head matches, Posted is False.
                         CEK_Posted()
                         If Posted = True Then
                             MsgBox("Transaksi Sudah Ditutup. Perubahan tidak dapat dilakukan.", MsgBoxStyle.Information)
@@ -248,10 +255,11 @@ Public Class Piutang_List
                             ' Order matters: the invoice balance is read before the payment is
                             ' added back to it, and the payment row still exists while that
                             ' happens. Each step uses its own command and shows its own error, and
-                            ' no step stops the ones after it.
+                            ' only a failed balance read stops the ones after it.
                             Msg = MsgBox("Apakah Anda Yakin Akan Menghapus Transaksi Piutang Nomor " & DGX.Item(0, DGX.CurrentRow.Index).Value & "?", MsgBoxStyle.YesNo, "Confirm")
                             If Msg = vbYes Then
                                 CEK_JualHead()
+                                If Not Jual_Head_OK Then Exit Sub
                                 UPDATE_Jual_Head()
                                 DEL_Piutang()
 
@@ -317,7 +325,7 @@ Public Class Piutang_List
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
         ' The default range runs from the first of the current month through today.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
         btnRefresh.PerformClick()
     End Sub
