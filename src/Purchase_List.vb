@@ -162,10 +162,11 @@ Public Class Purchase_List
             .Parameters.AddWithValue("@No_Trx", DGX(9, DGX.CurrentRow.Index).Value)
         End With
         Try
+            Posted = False
             Reader = cmdJurnal_Head.ExecuteReader
             While Reader.Read
                 ' With several matching rows, the last one read wins. If no Jurnal_Head row
-                ' matches, Posted is not set here and keeps whatever value it had before.
+                ' matches, Posted stays False.
                 Posted = Reader.GetBoolean(0)
             End While
             SQL_Conn.Close()
@@ -359,8 +360,8 @@ Public Class Purchase_List
         End If
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        ' Starts the range at day 01 of the current month, built as text with the month first.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        ' Starts the range at day 01 of the current month.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
         ' Loads the grid as soon as the form opens.
         btnRefresh.PerformClick()
