@@ -151,6 +151,7 @@ Public Class Purchase_Return_List
             .Parameters.AddWithValue("@No_Trx", DGX.Item(6, DGX.CurrentRow.Index).Value)
         End With
         Try
+            Posted = False
             Reader = cmdJurnal_Head.ExecuteReader
             While Reader.Read
                 ' Posted keeps the value of the last row read, and the delete is refused when it
@@ -308,9 +309,8 @@ Public Class Purchase_Return_List
         End If
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        ' Sets the start date to the first day of the current month. The text is parsed in the
-        ' current culture's date order.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        ' Sets the start date to the first day of the current month.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
 
         ' Loads the list as soon as the form opens.
