@@ -193,7 +193,7 @@ Public Class R_Sales_Head
             ' The dates go in as Crystal literals, and IN ... TO includes both end dates. The type
             ' is compared as a quoted literal, so cboType.Text must equal a stored JualHead.Jenis
             ' value exactly.
-            cryRpt.RecordSelectionFormula = "{JualHead.TglFaktur} IN #" & dtDari.Value.Date & "# TO #" & dtSampai.Value.Date & "# AND {JualHead.Jenis}='" & cboType.Text & "'"
+            cryRpt.RecordSelectionFormula = "{JualHead.TglFaktur} IN #" & dtDari.Value.Date & "# TO #" & dtSampai.Value.Date & "# AND {JualHead.Jenis}='" & cboType.Text.Replace("'", "''") & "'"
         Else
             ' Parameters were applied to the document that is closed here, so they are applied
             ' again after the all-type report is loaded.
