@@ -1341,7 +1341,7 @@ Public Class Reports
                 Public_Var.cryRpt.Load(Application.StartupPath & "\Report\rptCustomer_Detail.rpt")
                 ' Uses the period tables rebuilt by CUST_PERIODIC and adds the code from txtKode
                 ' as a filter.
-                Public_Var.cryRpt.RecordSelectionFormula = "{Customer.Kode}='" & txtKode.Text & "'"
+                Public_Var.cryRpt.RecordSelectionFormula = "{Customer.Kode}='" & txtKode.Text.Replace("'", "''") & "'"
                 GET_PARAMETER()
 
                 'Report View  
@@ -1357,7 +1357,7 @@ Public Class Reports
                 'Refreh Rpt  
                 Public_Var.cryRpt.Load(Application.StartupPath & "\Report\rptSupplier_Detail.rpt")
                 ' Uses the tables rebuilt by SUPL_PERIODIC, limited to the code in txtKode.
-                Public_Var.cryRpt.RecordSelectionFormula = "{Supplier.Kode}='" & txtKode.Text & "'"
+                Public_Var.cryRpt.RecordSelectionFormula = "{Supplier.Kode}='" & txtKode.Text.Replace("'", "''") & "'"
                 GET_PARAMETER()
 
                 'Report View  
@@ -1437,7 +1437,7 @@ Public Class Reports
                 Public_Var.cryRpt.Load(Application.StartupPath & "\Report\rptSales_Consigment.rpt")
                 ' Filtered by the consignor code in txtKode. For this report type, F5 opens the
                 ' supplier finder.
-                Public_Var.cryRpt.RecordSelectionFormula = "{Jual_Detail_Consigment.TglFak} IN #" & dtDari.Value.Date & "# TO #" & dtSampai.Value.Date & "# AND {Jual_Detail_Consigment.Consignor}='" & txtKode.Text & "'"
+                Public_Var.cryRpt.RecordSelectionFormula = "{Jual_Detail_Consigment.TglFak} IN #" & dtDari.Value.Date & "# TO #" & dtSampai.Value.Date & "# AND {Jual_Detail_Consigment.Consignor}='" & txtKode.Text.Replace("'", "''") & "'"
                 'Parameter  
                 GET_PARAMETER()
 
@@ -1453,7 +1453,7 @@ Public Class Reports
                 'Refreh Rpt  
                 Public_Var.cryRpt.Load(Application.StartupPath & "\Report\rpt_Stock_Consigment.rpt")
                 ' Only this consignor's items with nonzero stock; negative stock is included.
-                Public_Var.cryRpt.RecordSelectionFormula = "{Stock.Consignor}='" & txtKode.Text & "' AND {Stock.Stock}<>0"
+                Public_Var.cryRpt.RecordSelectionFormula = "{Stock.Consignor}='" & txtKode.Text.Replace("'", "''") & "' AND {Stock.Stock}<>0"
                 GET_PARAMETER_WITHOUT_DATE()
                 GET_Consignor()
 
