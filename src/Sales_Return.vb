@@ -15,6 +15,7 @@ Public Class Sales_Return
     Private StatusLokasi As Boolean
     Private strIDx As String
     Public Sisa_Faktur As Double
+    Private Piutang_Tersimpan As Boolean
 
     Private cmdReturJual As SqlClient.SqlCommand
     Private daReturJual As SqlClient.SqlDataAdapter
@@ -81,7 +82,9 @@ Public Class Sales_Return
         End With
         Try
             cmdPiutang.ExecuteNonQuery()
+            Piutang_Tersimpan = True
         Catch ex As Exception
+            Piutang_Tersimpan = False
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         SQL_Conn.Close()
@@ -641,6 +644,7 @@ Public Class Sales_Return
         Call UPDATE_ReturJual()
         If cboMetode.Text <> "Cash" Then
             Call INS_Piutang()
+            If Not Piutang_Tersimpan Then Exit Sub
             Call UPDATE_JualHead()
         End If
         If My.Settings.Auto_Journal = True Then
