@@ -129,6 +129,7 @@ Public Class Sales_Return_List
             .CommandText = "Select (Posted) From Jurnal_Head Where No_Trx=@No_Trx"
             .Parameters.AddWithValue("@No_Trx", Me.DGX.Item(6, Me.DGX.CurrentRow.Index).Value)
             Try
+                Posted = False
                 Reader = cmdJurnal_Head.ExecuteReader
                 While Reader.Read
                     Posted = Reader.GetBoolean(0)
@@ -182,8 +183,7 @@ Public Class Sales_Return_List
                 ' Only users with the Editing flag set may delete; everyone else gets the
                 ' no-permission message.
                 If Editing = True Then
-                    ' If no journal row matches column 6, Posted keeps the value from an earlier
-                    ' check.
+                    ' If no journal row matches column 6, Posted is False.
                     CEK_Posted()
                     If Posted = True Then
                         MsgBox("Transaksi Sudah Ditutup. Perubahan tidak dapat dilakukan.", MsgBoxStyle.Information)
@@ -282,7 +282,7 @@ Public Class Sales_Return_List
         ' loaded straight away.
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
         btnRefresh.PerformClick()
     End Sub
