@@ -137,8 +137,8 @@ Public Class Stock_Transfer_List
         End If
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        ' Builds month/01/year text, so the period starts on the 1st of the current month.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        ' The period starts on the 1st of the current month.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
 
         ' Loads the list once the period pickers are set, so the form opens already filled.
