@@ -44,6 +44,8 @@ Public Class Tutup_Buku
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -59,6 +61,8 @@ Public Class Tutup_Buku
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -73,6 +77,8 @@ Public Class Tutup_Buku
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -88,6 +94,8 @@ Public Class Tutup_Buku
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -103,6 +111,8 @@ Public Class Tutup_Buku
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -117,9 +127,15 @@ Public Class Tutup_Buku
         Try
             Reader = cmd.ExecuteReader
             While Reader.Read
-                SHU_Awal = Reader.GetValue(0)
+                If IsDBNull(Reader.GetValue(0)) Then
+                    SHU_Awal = 0
+                Else
+                    SHU_Awal = Reader.GetValue(0)
+                End If
             End While
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -174,9 +190,15 @@ Public Class Tutup_Buku
             While Reader.Read
                 ' The period result: the RL_Awal total less posted debits plus posted credits on
                 ' the retained-earnings account.
-                SHU = Reader.GetValue(0) - Debet + Kredit
+                If IsDBNull(Reader.GetValue(0)) Then
+                    SHU = 0 - Debet + Kredit
+                Else
+                    SHU = Reader.GetValue(0) - Debet + Kredit
+                End If
             End While
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -192,6 +214,8 @@ Public Class Tutup_Buku
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            SQL_Conn.Close()
+            Throw
         End Try
         SQL_Conn.Close()
     End Sub
@@ -248,6 +272,7 @@ Public Class Tutup_Buku
         If Msg = vbYes Then
             PB.Value = 0
             Me.Cursor = Cursors.WaitCursor
+            Try
             ' The copy runs while the lines are still unposted; posting then makes them count in
             ' Akun_Awal and in the Posted=1 sums of SUM_SHU.
             If Not COPY_Detail() Then
@@ -271,6 +296,10 @@ Public Class Tutup_Buku
             PB.Value = 100
             Me.Cursor = Cursors.Default
             MsgBox("Proses Tutup Buku Selesai", MsgBoxStyle.Information)
+            Catch ex As Exception
+                Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message)
+            End Try
         End If
     End Sub
 End Class
