@@ -362,8 +362,10 @@ Public Class MasterDataTests
         Exec("INSERT INTO Barang (Kode, Nama, Jenis, Satuan, HPP, Harga, Status) VALUES ('B1', 'Paracetamol', 1, 'Strip', 400, 500, 1)")
         Exec("INSERT INTO Customer VALUES ('C1', 'Toko Asri', '-', '-', '-', 0, 0, 'Standard')")
         For Each n In {"SO1", "SO2"}
-            Exec("INSERT INTO JualHeadOrder (NoFaktur, TglOrder, Customer, Total, Discount, Bayar, Sisa, Jurnal_ID, SalesType, Terkirim) VALUES (@p0, @p1, 'C1', 500, 0, 0, 500, '', 'Faktur', 0)", n, Date.Today)
+            Exec("INSERT INTO JualHeadOrder (NoFaktur, TglOrder, Customer, Total, Discount, Bayar, Sisa, Jurnal_ID, SalesType, Terkirim) VALUES (@p0, @p1, 'C1', 500, 0, 0, 500, @p2, 'Faktur', 0)", n, Date.Today, "J" & n)
             Exec("INSERT INTO JualDetailOrder VALUES (@p0, 1, @p1, 1, 'B1', 400, 500, 0, 1, 400, 500, 0, '01', 'Gudang')", n, Date.Today)
+            Exec("INSERT INTO Jurnal_Head (No_Trx, Tanggal, Jenis_Trx, Nominal) VALUES (@p0, @p1, 'Penjualan', 500)", "J" & n, Date.Today)
+            Exec("INSERT INTO Jurnal_Detail (No_Trx, Tanggal, Idx, KodeAkun, NamaAkun, Debet, Kredit, Keterangan) VALUES (@p0, @p1, 1, '1111021001', 'Piutang', 500, 0, '-')", "J" & n, Date.Today)
         Next
         ClickRibbon("Transaksi", "Faktur" & vbCrLf & "F2")
         UI(Sub()
@@ -372,6 +374,11 @@ Public Class MasterDataTests
                Forms.Find_Sales_Order.txtCari.Text = "asri"
            End Sub)
         Assert.Equal(2, Rows(Function() Forms.Find_Sales_Order.DGX))
+        Answers.Enqueue(DialogResult.Yes)
+        UI(Sub() Press(Forms.Find_Sales_Order.DGX, Keys.Delete))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Head WHERE No_Trx = 'JSO1'")))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Detail WHERE No_Trx = 'JSO1'")))
+        Assert.Equal(1, Rows(Function() Forms.Find_Sales_Order.DGX))
         UI(Sub()
                Forms.Find_Sales_Order.cboCari.Text = "NoFaktur"
                Forms.Find_Sales_Order.txtCari.Text = "SO2"

@@ -16,7 +16,7 @@ Public Class PosTests
         Pump()
     End Sub
 
-    Private Sub Line(kode As String, qty As String)
+    Private Sub Line(kode As String, qty As String, Optional disc2 As String = Nothing)
         UI(Sub()
                With Forms.Sales
                    .txtKodeBarang.Text = kode
@@ -26,6 +26,7 @@ Public Class PosTests
                    Press(.txtHarga, Keys.Enter)
                    .txtDisc.Text = "0"
                    Press(.txtDisc, Keys.Enter)
+                   If disc2 IsNot Nothing Then .txtDisc2.Text = disc2
                    Press(.txtDisc2, Keys.Enter)
                End With
            End Sub)
@@ -161,5 +162,19 @@ Public Class PosTests
                Forms.Payment.btnBatal.PerformClick()
            End Sub)
         Assert.Contains("Pembayaran Kurang  500", Messages)
+    End Sub
+
+    ''' <summary>The second discount is held to MaxDisc like the first.</summary>
+    <Fact>
+    Public Sub CapsTheSecondDiscount()
+        Settings.MaxDisc = 10
+        UI(Sub() Assert.True(Forms.Sales.rdoPercent.Checked))
+        Line("B001", "1", "50")
+        UI(Sub()
+               Assert.Equal("10", Forms.Sales.txtDisc2.Text)
+               Press(Forms.Sales.txtDisc2, Keys.Enter)
+           End Sub)
+        Assert.Contains("Discount Maximum yang diizinkan adalah 10%", Messages)
+        Assert.Equal(150D, CDec(Scalar("SELECT SUM(SubDiscount) FROM JualDetailTemp")))
     End Sub
 End Class

@@ -104,6 +104,11 @@ Public Class SalesTests
                Forms.Sales_Faktur_ReadOnly.btnReprint.PerformClick()
                Assert.Contains(noFak, Public_Var.cryRpt.RecordSelectionFormula)
                Answers.Enqueue(DialogResult.Yes)
+               Press(l.DGX, Keys.Down)
+               Assert.Equal(1, l.DGX.RowCount)
+               Assert.DoesNotContain(Messages, Function(m) m.StartsWith("Apakah Anda Yakin Akan Menghapus"))
+               Answers.Clear()
+               Answers.Enqueue(DialogResult.Yes)
                Press(l.DGX, Keys.Delete)
            End Sub)
         Assert.Equal(3D, Sum("SELECT SUM(Qty) FROM History WHERE NoFak = @p0", noFak))
@@ -207,6 +212,27 @@ Public Class SalesTests
         Assert.Equal(2D, Sum("SELECT Qty FROM History WHERE NoFak = @p0 AND KodeBrg = 'B001'", no))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM JualHeadOrder WHERE NoFaktur = @p0", no)))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM JualHead WHERE NoFaktur = @p0", no)))
+    End Sub
+
+    ''' <summary>A customer of another price tier reprices each order line at its own item's price.</summary>
+    <Fact>
+    Public Sub OrderLinesAreRepricedForTheNewCustomersTier()
+        Exec("INSERT INTO Customer (Kode, Nama, Alamat, Region, Telepon, SaldoAwal, Grosir, TipeHarga) VALUES ('C02', 'Apotik Sehat', '-', '-', '-', 0, 1, 'Grosir Special')")
+        ClickRibbon("Transaksi", "Sales Order" & vbCrLf & "F3")
+        UI(Sub()
+               Forms.Sales_List_Order.btnNew.PerformClick()
+               Dim o = Forms.Sales_Order
+               o.txtKode_C.Text = "C01"
+               Press(o.txtKode_C, Keys.Enter)
+               Line(o, "B001", "1", "0")
+               Line(o, "B002", "1", "0")
+               o.txtKode_C.Text = "C02"
+               Answers.Enqueue(DialogResult.Yes)
+               Press(o.txtKode_C, Keys.Enter)
+           End Sub)
+        Assert.Contains("Status Harga berubah. Ubah data yang sudah terinput?", Messages)
+        Assert.Equal(1300D, Sum("SELECT Harga FROM JualDetailTemp WHERE KodeBrg = 'B001'"))
+        Assert.Equal(2600D, Sum("SELECT Harga FROM JualDetailTemp WHERE KodeBrg = 'B002'"))
     End Sub
 
     <Fact>
