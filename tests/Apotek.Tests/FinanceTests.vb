@@ -20,6 +20,22 @@ Public Class FinanceTests
         f.GetType.GetMethod("DGX_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {g, New DataGridViewCellEventArgs(0, row)})
     End Sub
 
+    ''' <summary>Pays on S01's invoice at that row of the open invoices, through Hutang_Faktur.</summary>
+    Private Sub PaySupplierInvoice(row As Integer, amount As String)
+        UI(Sub()
+               Forms.Hutang_List.btnNew.PerformClick()
+               With Forms.Hutang_Faktur
+                   .txtKode_S.Text = "S01"
+                   Press(.txtKode_S, Keys.Enter)
+                   .btnCari.PerformClick()
+                   PickRow(Forms.Purchase_List, row)
+                   .txtNominal.Text = amount
+                   Press(.txtNominal, Keys.Enter)
+                   .btnSimpan.PerformClick()
+               End With
+           End Sub)
+    End Sub
+
     ''' <summary>Buku_Besar of the account for today, as a user opens it: opening, debit, credit, closing.</summary>
     Private Function Ledger(account As String) As String
         ClickRibbon("Laporan Akuntansi", "Buku Besar")
@@ -115,19 +131,7 @@ Public Class FinanceTests
     Public Sub SupplierInvoicePaymentsLowerTheInvoicesAndADeleteRestoresThem()
         ClickRibbon("Transaksi", "Pembayaran Hutang")
         For Each p In {({0, "20000"}), ({1, "30000"}), ({0, "40000"})}
-            Dim row = CInt(p(0)), amount = CStr(p(1))
-            UI(Sub()
-                   Forms.Hutang_List.btnNew.PerformClick()
-                   With Forms.Hutang_Faktur
-                       .txtKode_S.Text = "S01"
-                       Press(.txtKode_S, Keys.Enter)
-                       .btnCari.PerformClick()
-                       PickRow(Forms.Purchase_List, row)
-                       .txtNominal.Text = amount
-                       Press(.txtNominal, Keys.Enter)
-                       .btnSimpan.PerformClick()
-                   End With
-               End Sub)
+            PaySupplierInvoice(CInt(p(0)), CStr(p(1)))
         Next
         Assert.Contains("Pembayaran Lebih Besar Dari Sisa Faktur.", Messages)
         Assert.Equal(0D, CDec(Scalar("SELECT SUM(Sisa_Faktur) FROM BeliHead")))
@@ -143,6 +147,50 @@ Public Class FinanceTests
         Assert.Equal(30000D, CDec(Scalar("SELECT Sisa_Faktur FROM BeliHead WHERE NoFaktur='BF002'")))
         Assert.Equal(False, CBool(Scalar("SELECT Lunas FROM BeliHead WHERE NoFaktur='BF002'")))
         Assert.Equal("0 0 50,000 -50,000", Ledger("1111011001"))
+        ' With Auto_Journal off a payment, of an invoice or not (Pembayaran Random), posts no journal lines.
+        Settings.Auto_Journal = False
+        Dim lines = CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Detail"))
+        PaySupplierInvoice(0, "10000")
+        Assert.Equal(20000D, CDec(Scalar("SELECT Sisa_Faktur FROM BeliHead WHERE NoFaktur='BF002'")))
+        Assert.Equal(lines, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Detail")))
+        UI(Sub()
+               Forms.Hutang_List.DGX.ContextMenuStrip.Items(0).PerformClick()
+               With Forms.Hutang
+                   .txtKode_S.Text = "S01"
+                   Press(.txtKode_S, Keys.Enter)
+                   .txtBayar.Text = "5000"
+                   Press(.txtBayar, Keys.Enter)
+                   .btnSimpan.PerformClick()
+               End With
+           End Sub)
+        Assert.Equal(15000D, CDec(Scalar("SELECT Saldo FROM Supplier_Detail WHERE Kode='S01'")))
+        Assert.Equal(lines, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Detail")))
+    End Sub
+
+    ''' <summary>An expense edited from its list, then a new one entered in the same form: both are kept.</summary>
+    <Fact>
+    Public Sub OperatingExpenseEditedThenANewOneSaved()
+        ' Biaya Operasional is open only with Auto_Journal off when the program starts.
+        Host.Fresh()
+        Settings.Auto_Journal = False
+        Host.LogIn()
+        Exec("INSERT INTO By_OP (NoTrx,Tanggal,Jumlah,Keterangan) VALUES (@p0,@p1,5000,'Listrik')", Format(Date.Today, "yyyyMMdd") & "1001", Date.Today)
+        UI(Sub()
+               Forms.MDI_Parent.ByOpMenu.PerformClick()
+               PickRow(Forms.By_OP_List, 0)
+               With Forms.By_Op
+                   For Each e In {({"6000", "Listrik"}), ({"2000", "Air"})}
+                       .txtJumlah.Text = e(0)
+                       Press(.txtJumlah, Keys.Enter)
+                       .txtKet.Text = e(1)
+                       Press(.txtKet, Keys.Enter)
+                       .btnSimpan.PerformClick()
+                   Next
+               End With
+           End Sub)
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM By_Op")))
+        Assert.Equal(6000D, CDec(Scalar("SELECT Jumlah FROM By_Op WHERE Keterangan='Listrik'")))
+        Assert.Equal(2000D, CDec(Scalar("SELECT Jumlah FROM By_Op WHERE Keterangan='Air'")))
     End Sub
 
     <Fact>

@@ -157,6 +157,19 @@ Public Class PurchaseStockTests
         Assert.Equal(2000D, CDec(Scalar("SELECT Debet FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '4411011005'", ids(0))))
         Assert.Equal({6000D, 6000D}, Journal(ids(1)))
         Assert.Equal(6000D, CDec(Scalar("SELECT Kredit FROM Jurnal_Detail WHERE No_Trx = @p0 AND KodeAkun = '3311011005'", ids(1))))
+        ' B001's row opened from the refreshed list and saved again keeps its own figures.
+        UI(Sub()
+               Dim f = Forms.Stock_Atur
+               Assert.False(f.btnSimpan.Enabled)
+               f.btnRefresh.PerformClick()
+               Assert.Equal(2, f.DGX.RowCount)
+               DoubleClickRow(f.DGX, 0)
+               Press(f.txtKet, Keys.Enter)
+               f.btnSimpan.PerformClick()
+           End Sub)
+        Assert.Equal(3D, Stock("B001"))
+        Assert.Equal({-2D, -2000D}, {CDec(Scalar("SELECT Selisih FROM AturStock WHERE KodeBrg = 'B001'")), CDec(Scalar("SELECT Subtotal FROM AturStock WHERE KodeBrg = 'B001'"))})
+        Assert.Equal({2000D, 2000D}, Journal(ids(0)))
     End Sub
 
     <Fact>
@@ -219,6 +232,16 @@ Public Class PurchaseStockTests
         End Try
         Assert.Equal({3D, 2D, 3D, 2D}, {Stock("B001"), Stock("B001", "Toko"), Stock("B002"), Stock("B002", "Toko")})
         Assert.Equal("Toko", Scalar("SELECT Ke FROM Stock_Transfer_Head"))
+        ' The next transfer's first line is numbered 1 again.
+        UI(Sub()
+               Dim f = Forms.Stock_Transfer
+               Enter(f.cboLocationFrom, "Gudang")
+               Enter(f.cboLocationTo, "Toko")
+               Enter(f.txtKodeBrg, "B001")
+               Enter(f.txtQty, "1")
+               f.btnSimpan.PerformClick()
+           End Sub)
+        Assert.Equal(1, CInt(Scalar("SELECT Idx FROM Stock_Transfer WHERE Jumlah = 1")))
     End Sub
 
     <Fact>
