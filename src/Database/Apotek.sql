@@ -105,7 +105,7 @@ CREATE TABLE Users (
 )
 GO
 
--- One row per Level; MDI_Parent.5.vb reads every right by name.
+-- One row per Level; MDI_Parent.AccessAndMenu.vb reads every right by name.
 CREATE TABLE Hak_Akses (
     Level nvarchar(50),
     Editing bit,
@@ -220,7 +220,7 @@ GO
 -- Configuration and version
 -- ============================================================================================
 
--- Read by position 0-18 (MDI_Parent.3 Read_Setting, Conected_Account); Hutang_PPN by name.
+-- Read by position 0-18 (MDI_Parent.Version Read_Setting, Conected_Account); Hutang_PPN by name.
 -- Conected_Account saves by DELETE and an INSERT without Hutang_PPN (it has no box for it), so
 -- the column defaults to the seeded account.
 CREATE TABLE Settings (
@@ -386,7 +386,7 @@ GO
 -- ============================================================================================
 
 -- Grid order (Sales_List*, through Jual_Head with the customer name inserted at 4); the
--- 11/12-value INSERTs in Sales_Faktur.4 / Sales_Faktur_ReadOnly cover the first columns only.
+-- 11/12-value INSERTs in Sales_Faktur.Save / Sales_Faktur_ReadOnly cover the first columns only.
 CREATE TABLE JualHead (
     NoFaktur nvarchar(50),
     TglFaktur datetime,
@@ -631,7 +631,7 @@ CREATE TABLE BeliDetail (
 )
 GO
 
--- Purchase.2 grid: 1 Idx, 2 TglFak, 3 KodeBrg, 4 NamaBrg, 5-7 amounts, 11 UserID, 12 Lokasi.
+-- Purchase.Lines grid: 1 Idx, 2 TglFak, 3 KodeBrg, 4 NamaBrg, 5-7 amounts, 11 UserID, 12 Lokasi.
 CREATE TABLE BeliDetailTemp (
     NoFak nvarchar(50),
     Idx int,
