@@ -221,8 +221,7 @@ Public Class Account_Header
 
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Msg = MsgBox("Yakin Akan Menghapus Header " & txtHID.Text & "  " & txtHeaderName.Text & "?", MsgBoxStyle.YesNo)
-        ' 6 is the value of MsgBoxResult.Yes.
-        If Msg = 6 Then
+        If Msg = MsgBoxResult.Yes Then
             DELETE_Header()
             If Not opSucceeded Then Exit Sub
             Account.EXPAND_Selection()

@@ -89,8 +89,7 @@ Partial Public Class Barang
 
     Private Sub btnRemoveDuplicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveDuplicate.Click
         Msg = MsgBox("Proses Ini Akan Membutuhkan Sedikit Waktu. Anda Yakin Akan Menjalankan Perintah Ini?", MsgBoxStyle.YesNo)
-        ' 6 is MsgBoxResult.Yes.
-        If Msg = 6 Then
+        If Msg = MsgBoxResult.Yes Then
             Dim cmd As New SqlCommand
             With cmd
                 .Connection = SQL_Conn.Open

@@ -241,8 +241,7 @@ Public Class History_List
             Exit Sub
         End If
         Msg = MsgBox("Hapus History?", MsgBoxStyle.YesNo)
-        ' 6 is the Yes result of MsgBox.
-        If Msg = 6 Then
+        If Msg = MsgBoxResult.Yes Then
             DEL_History()
             ' Re-queries so the grid no longer shows the deleted rows.
             btnRefresh.PerformClick()

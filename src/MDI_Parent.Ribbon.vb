@@ -598,9 +598,9 @@ Partial Public Class MDI_Parent
                 Dim Lattest_Ver As Double = Reader("Lattest")
                 Dim Link As String = Reader("Link")
                 If Lattest_Ver > AppVer Then
-                    ' Msg = 6 is the Yes answer; any other answer leaves without opening anything.
+                    ' Any answer but Yes leaves without opening anything.
                     Msg = MsgBox("Versi " & Lattest_Ver & " Tersedia. Update Sekarang?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
-                    If Msg = 6 Then
+                    If Msg = MsgBoxResult.Yes Then
                         Dim Target As Uri = Nothing
                         ' The link is opened only if it passes TryGetWebLink; otherwise a Yes
                         ' answer does nothing.
@@ -662,7 +662,7 @@ Partial Public Class MDI_Parent
                 Dim Link As String = Reader("Link")
                 If Lattest_Ver > AppVer Then
                     Msg = MsgBox("Versi " & Lattest_Ver & " Tersedia. Update Sekarang?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
-                    If Msg = 6 Then
+                    If Msg = MsgBoxResult.Yes Then
                         Dim Target As Uri = Nothing
                         If TryGetWebLink(Link, Target) Then
                             Process.Start(Target.AbsoluteUri)

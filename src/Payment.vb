@@ -46,8 +46,7 @@ Public Class Payment
                 txtBayar.Select()
             Else
                 Msg = MsgBox("Pembayaran Kurang  " & Format(CDbl(txtGrandTotal.Text) - CDbl(txtBayar.Text), "###,##0") & ", Apakah Akan Dilanjutkan?", MsgBoxStyle.YesNo)
-                ' 6 is the Yes answer of a YesNo MsgBox.
-                If Msg = 6 Then
+                If Msg = MsgBoxResult.Yes Then
                     ' Kembali goes negative here and Sisa holds the positive amount owed. For
                     ' example, GrandTotal 50,000 and Bayar 30,000 give Kembali -20,000, Sisa
                     ' 20,000, and txtKembali shows "20,000".
@@ -76,7 +75,7 @@ Public Class Payment
     ''' </summary>
     Public Sub Kurang_Bayar()
         Msg = MsgBox("Pembayaran Kurang  " & Format(CDbl(txtGrandTotal.Text) - CDbl(txtBayar.Text), "###,##0") & ", Apakah Akan Dilanjutkan?", MsgBoxStyle.YesNo)
-        If Msg = 6 Then
+        If Msg = MsgBoxResult.Yes Then
             Kembali = Bayar - GrandTotal
             txtKembali.Text = Format(CDec(GrandTotal - Bayar), "###,##0")
             lblKembali.Text = "Sisa"
@@ -432,7 +431,7 @@ Public Class Payment
                     If My.Settings.Double_Print = True Then
                         Msg = MsgBox("Print Again?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
 
-                        If Msg = 6 Then
+                        If Msg = MsgBoxResult.Yes Then
                             cryRpt.Close()
                             If My.Settings.PPN = False Then
                                 cryRpt.Load(Application.StartupPath & "\Report\rptNota_Small" + My.Settings.Width + ".rpt")

@@ -348,8 +348,7 @@ Public Class Supplier
         Msg = MsgBox("Apakah Anda Yakin Akan Menghapus " & txtKode.Text & "  " & txtNama.Text & "?", MsgBoxStyle.YesNo, "Confirm")
         CEK_Beli()
         CEK_Hutang()
-        ' 6 is the Yes reply.
-        If Msg = 6 Then
+        If Msg = MsgBoxResult.Yes Then
             ' Deletes only when no purchase and no debt payment refers to this supplier.
             If Relation = False And Relation2 = False Then
                 DELETE_Supplier()
