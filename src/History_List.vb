@@ -224,8 +224,8 @@ Public Class History_List
         SELECT_Kasir()
         Bulan = Format(Date.Today, "MM")
         Tahun = Format(Date.Today, "yyyy")
-        ' The range starts on day 1 of the current month. The string is built month first.
-        dtDari.Text = "" & Bulan & "/01/" & Tahun & ""
+        ' The range starts on day 1 of the current month.
+        dtDari.Value = New Date(Date.Today.Year, Date.Today.Month, 1)
         dtSampai.Text = Date.Today
         ' Must follow SELECT_Kasir, since the refresh reads cboKasir.Text to pick the query.
         btnRefresh.PerformClick()
@@ -241,8 +241,7 @@ Public Class History_List
             Exit Sub
         End If
         Msg = MsgBox("Hapus History?", MsgBoxStyle.YesNo)
-        ' 6 is the Yes result of MsgBox.
-        If Msg = 6 Then
+        If Msg = MsgBoxResult.Yes Then
             DEL_History()
             ' Re-queries so the grid no longer shows the deleted rows.
             btnRefresh.PerformClick()

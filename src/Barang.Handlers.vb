@@ -89,8 +89,7 @@ Partial Public Class Barang
 
     Private Sub btnRemoveDuplicate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveDuplicate.Click
         Msg = MsgBox("Proses Ini Akan Membutuhkan Sedikit Waktu. Anda Yakin Akan Menjalankan Perintah Ini?", MsgBoxStyle.YesNo)
-        ' 6 is MsgBoxResult.Yes.
-        If Msg = 6 Then
+        If Msg = MsgBoxResult.Yes Then
             Dim cmd As New SqlCommand
             With cmd
                 .Connection = SQL_Conn.Open
@@ -105,6 +104,7 @@ Partial Public Class Barang
                     .ExecuteNonQuery()
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
+                    Exit Sub
                 End Try
             End With
             Dim i As Integer
@@ -437,7 +437,7 @@ Partial Public Class Barang
     ''' </summary>
     Private Sub txtHarga_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
         If Source2 = "Harga" Or Source2 = "Cek" Then
-            If CDbl(txtHPP.Text) <= 0 Then
+            If txtHPP.Text = "" OrElse CDbl(txtHPP.Text) <= 0 Then
                 txtMarginH.Text = 0
                 Exit Sub
             End If
@@ -474,7 +474,7 @@ Partial Public Class Barang
     ''' </summary>
     Private Sub txtMarginH_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMarginH.TextChanged
         If Source2 <> "MarginH" Then Exit Sub
-        If CDbl(txtHPP.Text) <= 0 Then
+        If txtHPP.Text = "" OrElse CDbl(txtHPP.Text) <= 0 Then
             Exit Sub
         End If
         If txtMarginH.Text = "" Then
@@ -496,7 +496,7 @@ Partial Public Class Barang
     ''' </summary>
     Private Sub txtHarga_G_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtHarga_G.TextChanged
         If Source2 = "Harga_G" Or Source2 = "Cek" Then
-            If CDbl(txtHPP.Text) <= 0 Then
+            If txtHPP.Text = "" OrElse CDbl(txtHPP.Text) <= 0 Then
                 txtMarginHG.Text = 0
                 Exit Sub
             End If
@@ -531,7 +531,7 @@ Partial Public Class Barang
     ''' </summary>
     Private Sub txtMarginHG_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMarginHG.TextChanged
         If Source2 <> "MarginHG" Then Exit Sub
-        If CDbl(txtHPP.Text) <= 0 Then
+        If txtHPP.Text = "" OrElse CDbl(txtHPP.Text) <= 0 Then
             Exit Sub
         End If
         If txtMarginHG.Text = "" Then
