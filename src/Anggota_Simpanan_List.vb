@@ -1,6 +1,7 @@
 Imports System.Data.SqlClient
 Public Class Anggota_Simpanan_List
     Public Anggota_Simpanan_State As String
+    Dim lastWriteFailed As Boolean
     Sub SELECT_Anggota_Simpanan()
         Try
             cmdAnggota_Simpanan = New SqlCommand
@@ -28,6 +29,7 @@ Public Class Anggota_Simpanan_List
     End Sub
     Sub DEL_Anggota_Simpanan()
         Dim cmd As New SqlCommand
+        lastWriteFailed = False
         With cmd
             .Connection = SQL_Conn.Open
             .CommandText = "DELETE FROM Anggota_Simpanan WHERE NoTrx=@NoTrx"
@@ -41,6 +43,7 @@ Public Class Anggota_Simpanan_List
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             SQL_Conn.Close()
+            lastWriteFailed = True
         End Try
     End Sub
     Public Sub Format_DG()
@@ -66,8 +69,8 @@ Public Class Anggota_Simpanan_List
         With cmd
             .Connection = SQL_Conn.Open
             .CommandText = "Select SUM(SP),SUM(SW),SUM(SS) From Anggota_Simpanan Where TglTrx BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
         End With
         Try
             Reader = cmd.ExecuteReader()
@@ -159,9 +162,9 @@ Public Class Anggota_Simpanan_List
         If Anggota_Simpanan_State = "From List Customer" Then
             ' Doubling single quotes keeps a customer code containing an apostrophe inside the SQL
             ' string literal.
-            strSQLAnggota_Simpanan = "Select * From Anggota_Simpanan Where TglTrx BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' And Customer='" & Replace(Customer_List.Kode_C, "'", "''") & "' Order By NoTrx"
+            strSQLAnggota_Simpanan = "Select * From Anggota_Simpanan Where TglTrx BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' And Customer='" & Replace(Customer_List.Kode_C, "'", "''") & "' Order By NoTrx"
         Else
-            strSQLAnggota_Simpanan = "Select * From Anggota_Simpanan Where TglTrx BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoTrx"
+            strSQLAnggota_Simpanan = "Select * From Anggota_Simpanan Where TglTrx BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By NoTrx"
         End If
         ' The grid must be bound before Format_DG runs, because Format_DG indexes columns that
         ' exist only after binding.
@@ -189,9 +192,9 @@ Public Class Anggota_Simpanan_List
             Msg = MsgBox("Apakah Anda Yakin Akan Menghapus Transaksi Simpanan Anggota Nomor " & DG(0, DG.CurrentRow.Index).Value & "?", MsgBoxStyle.YesNo, "Confirm")
             If Msg = vbYes Then
                 ' These three deletes run in this order. Each one opens and closes the connection
-                ' and catches its own error, so the later deletes still run after an earlier one
-                ' fails.
+                ' and catches its own error. The journal is kept when the deposit's delete fails.
                 DEL_Anggota_Simpanan()
+                If lastWriteFailed Then Exit Sub
                 DELETE_HEAD_JURNAL()
                 DELETE_DETAIL_JURNAL()
                 btnRefresh.PerformClick()

@@ -22,8 +22,8 @@ Public Class Buku_Besar
             Try
                 .Connection = SQL_Conn.Open
                 .Parameters.Clear()
-                .Parameters.AddWithValue("@Dari", dtDari.Text)
-                .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+                .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+                .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
                 .Parameters.AddWithValue("@KodeAkun", Convert.ToString(txtNokun.Text))
                 .CommandText = strSQLDetail
                 daJurnal = New SqlClient.SqlDataAdapter(cmdJurnal)
@@ -137,7 +137,7 @@ Public Class Buku_Besar
             ' BETWEEN, so an entry on the start date counts once, in the period and not in the
             ' opening balance.
             .CommandText = "Select Sum(Debet) From Jurnal_Detail Where Tanggal< @Dari AND KodeAkun=@KodeAkun"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
             .Parameters.AddWithValue("@KodeAkun", Convert.ToString(txtNokun.Text))
 
         End With
@@ -160,7 +160,7 @@ Public Class Buku_Besar
         With cmdSumJurnal
             .Connection = SQL_Conn.Open
             .CommandText = "Select Sum(Kredit) From Jurnal_Detail Where Tanggal< @Dari And KodeAkun=@KodeAkun"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
             .Parameters.AddWithValue("@KodeAkun", Convert.ToString(txtNokun.Text))
 
         End With
@@ -201,8 +201,8 @@ Public Class Buku_Besar
             .Connection = SQL_Conn.Open
             .CommandText = "Select Sum(Debet) From Jurnal_Detail Where KodeAkun=@KodeAkun AND Tanggal BETWEEN @Dari AND @Sampai"
             .Parameters.AddWithValue("@KodeAkun", Convert.ToString(txtNokun.Text))
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
 
         End With
         txtSumDebet.Clear()
@@ -227,8 +227,8 @@ Public Class Buku_Besar
             .Connection = SQL_Conn.Open
             .CommandText = "Select Sum(Kredit) From Jurnal_Detail Where KodeAkun=@KodeAkun AND Tanggal BETWEEN @Dari AND @Sampai"
             .Parameters.AddWithValue("@KodeAkun", Convert.ToString(txtNokun.Text))
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
 
         End With
         txtSumKredit.Clear()

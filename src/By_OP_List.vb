@@ -8,10 +8,10 @@ Public Class By_OP_List
                 .Connection = SQL_Conn.Open
                 .CommandType = CommandType.Text
                 .CommandText = strSQLBy_Op
-                ' Dates go as the pickers' short-date text for the server to convert. BETWEEN
+                ' Dates go as the pickers' dates, without the time. BETWEEN
                 ' includes both end days.
-                .Parameters.AddWithValue("@Dari", dtDari.Text)
-                .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+                .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+                .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             End With
             daBy_Op = New SqlClient.SqlDataAdapter(cmdBy_Op)
 
@@ -66,11 +66,11 @@ Public Class By_OP_List
         With cmdSumBy_Op
             .Connection = SQL_Conn.Open
             .CommandText = "SELECT SUM(Jumlah) FROM By_Op WHERE Tanggal BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
         End With
-        Reader = cmdSumBy_Op.ExecuteReader
         Try
+            Reader = cmdSumBy_Op.ExecuteReader
             ' SUM gives one row. With no expenses in the range it is NULL, the assignment throws,
             ' and the catch shows 0.
             While (Reader.Read())
@@ -115,6 +115,7 @@ Public Class By_OP_List
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         DGX_to_TEXT()
     End Sub
 

@@ -18,11 +18,11 @@ Public Class DB_Attach
     Sub CEK_Server()
         Dim strCon As String
 
-        ' The FTP branch uses fixed host credentials. The online branch adds ",port" and the
-        ' TCP/IP library and reads authentication from My.Settings. The local branch reads it from
-        ' the combo box.
+        ' The FTP branch tests Web_Conn, the connection the program opens with FTP set. The online
+        ' branch adds ",port" and the TCP/IP library and reads authentication from My.Settings. The
+        ' local branch reads it from the combo box.
         If chkFTP.Checked = True Then
-            strCon = "workstation id=" & "" & "dbserver.example" & ";" & "packet size=4096;user id=" & "" & "dbuser" & ";pwd=" & "" & "YOUR_PASSWORD" & ";data source=dbserver.example;persist security info=False;Initial Catalog=" & "" & My.Settings.DBName & ""
+            strCon = My.Settings.Web_Conn
         Else
             If chkOnline.Checked = True Then
                 If My.Settings.Authentication = "SQL Server Authentication" Then

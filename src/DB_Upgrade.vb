@@ -36,8 +36,8 @@ Imports System.Environment
     End Sub
 
     Public Sub UPDATE_TABLE()
-        ' One Try wraps every statement, so the first failure skips all later statements and
-        ' raises ErrorCount only once.
+        ' Each statement has its own Try, so a failure is logged and counted and the later
+        ' statements still run.
         Try
             'Tab Pembelian Setelah Stok Opname
             Dim SqlCmd As New SqlCommand
@@ -45,45 +45,105 @@ Imports System.Environment
                 ' Each ADD is guarded by COL_LENGTH, so a rerun skips columns that already exist.
                 .Connection = Public_Var.SQL_Conn.Open()
                 'Tab Setelah Period
-                .CommandText = "IF COL_LENGTH('BeliHead_AfterPeriod', 'Disc_Akhir') IS NULL ALTER TABLE BeliHead_AfterPeriod ADD [Disc_Akhir] Numeric(18,2)"
-                .ExecuteNonQuery()
-                .CommandText = "IF COL_LENGTH('BeliHead_AfterPeriod', 'PPN') IS NULL ALTER TABLE BeliHead_AfterPeriod ADD [PPN] Nvarchar(50)"
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "IF COL_LENGTH('BeliHead_AfterPeriod', 'Disc_Akhir') IS NULL ALTER TABLE BeliHead_AfterPeriod ADD [Disc_Akhir] Numeric(18,2)"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
+                Try
+                    .CommandText = "IF COL_LENGTH('BeliHead_AfterPeriod', 'PPN') IS NULL ALTER TABLE BeliHead_AfterPeriod ADD [PPN] Nvarchar(50)"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
                 .Connection = Public_Var.SQL_Conn.Open()
-                .CommandText = "IF COL_LENGTH('BeliHead_InPeriod', 'Disc_Akhir') IS NULL ALTER TABLE BeliHead_InPeriod ADD [Disc_Akhir] Numeric(18,2)"
-                .ExecuteNonQuery()
-                .CommandText = "IF COL_LENGTH('BeliHead_InPeriod', 'PPN') IS NULL ALTER TABLE BeliHead_InPeriod ADD [PPN] Nvarchar(50)"
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "IF COL_LENGTH('BeliHead_InPeriod', 'Disc_Akhir') IS NULL ALTER TABLE BeliHead_InPeriod ADD [Disc_Akhir] Numeric(18,2)"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
+                Try
+                    .CommandText = "IF COL_LENGTH('BeliHead_InPeriod', 'PPN') IS NULL ALTER TABLE BeliHead_InPeriod ADD [PPN] Nvarchar(50)"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
                 'Tab Hutang
                 .Connection = Public_Var.SQL_Conn.Open()
-                .CommandText = "IF COL_LENGTH('Hutang_InPeriod', 'Beli_ID') IS NULL ALTER TABLE Hutang_InPeriod ADD [Beli_ID] Nvarchar(12)"
-                .ExecuteNonQuery()
-                .CommandText = "IF COL_LENGTH('Hutang_AfterPeriod', 'Beli_ID') IS NULL ALTER TABLE Hutang_AfterPeriod ADD [Beli_ID] Nvarchar(12)"
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "IF COL_LENGTH('Hutang_InPeriod', 'Beli_ID') IS NULL ALTER TABLE Hutang_InPeriod ADD [Beli_ID] Nvarchar(12)"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
+                Try
+                    .CommandText = "IF COL_LENGTH('Hutang_AfterPeriod', 'Beli_ID') IS NULL ALTER TABLE Hutang_AfterPeriod ADD [Beli_ID] Nvarchar(12)"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
 
                 'Physical Design Jurnal
-                .CommandText = "ALTER TABLE Jurnal_Closed ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
-                ' These ALTER COLUMN statements have no guard. NOT NULL fails if any existing row
-                ' holds NULL in No_Trx.
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "ALTER TABLE Jurnal_Closed ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
+                    ' These ALTER COLUMN statements have no guard. NOT NULL fails if any existing row
+                    ' holds NULL in No_Trx.
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
-                .CommandText = "ALTER TABLE Jurnal_Detail ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "ALTER TABLE Jurnal_Detail ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
-                .CommandText = "ALTER TABLE Jurnal_Detail_Temp ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "ALTER TABLE Jurnal_Detail_Temp ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
-                .CommandText = "ALTER TABLE Jurnal_Head ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "ALTER TABLE Jurnal_Head ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
-                .CommandText = "ALTER TABLE Jurnal_PA ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "ALTER TABLE Jurnal_PA ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
-                .CommandText = "ALTER TABLE Jurnal_PI ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
-                .ExecuteNonQuery()
+                Try
+                    .CommandText = "ALTER TABLE Jurnal_PI ALTER COLUMN [No_Trx] nvarchar(50) NOT NULL"
+                    .ExecuteNonQuery()
+                Catch ex As Exception
+                    ErrorCount = ErrorCount + 1
+                    File.AppendAllText(FileName, String.Format("{0}{1}", NewLine, "  -" & ex.Message))
+                End Try
 
 
             End With

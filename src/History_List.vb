@@ -23,11 +23,11 @@ Public Class History_List
                 .Connection = SQL_Conn.Open
                 .CommandType = CommandType.Text
                 .CommandText = strSQLHistory
-                ' Dates are sent as the pickers' short-date text for the server to convert. @Kasir
+                ' Dates are sent as the pickers' dates, without the time. @Kasir
                 ' is sent even when the query does not use it.
                 .Parameters.AddWithValue("@Kasir", cboKasir.Text)
-                .Parameters.AddWithValue("@Dari", dtDari.Text)
-                .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+                .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+                .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             End With
             daHistory = New SqlDataAdapter(cmdHistory)
             ' Clear empties the existing MDT_History rows so a repeated refresh replaces the list
@@ -107,8 +107,8 @@ Public Class History_List
             ' Deletes every cashier's rows in the range, whatever cboKasir shows.
             .CommandText = "DELETE FROM History WHERE TglFak BETWEEN @Dari AND @Sampai"
             .Parameters.Clear()
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
         End With
         Try
             cmdHistoryDEL.ExecuteNonQuery()

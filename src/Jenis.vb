@@ -285,6 +285,7 @@ Public Class Jenis
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         If Status = "Input Barang" Or Status = "Sales Jenis" Then
             GET_KODE()
         Else

@@ -11,8 +11,8 @@ Public Class Jurnal_Umum
             Try
                 .Connection = SQL_Conn.Open
                 .Parameters.Clear()
-                .Parameters.AddWithValue("@Dari", dtDari.Text)
-                .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+                .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+                .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
                 ' The keyword is wrapped in % on both sides so each Like matches it anywhere in
                 ' the field. Search mode rejects an empty keyword before this runs, because "%%"
                 ' would match every row.
@@ -102,8 +102,8 @@ Public Class Jurnal_Umum
         With cmdSumJurnal
             .Connection = SQL_Conn.Open
             .CommandText = "Select Sum(Debet) From Jurnal_Detail Where Tanggal BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
         End With
 
         Try
@@ -126,8 +126,8 @@ Public Class Jurnal_Umum
         With cmdSumJurnal
             .Connection = SQL_Conn.Open
             .CommandText = "Select Sum(Kredit) From Jurnal_Detail Where Tanggal BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
         End With
 
         Try

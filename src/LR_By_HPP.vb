@@ -211,8 +211,9 @@ Public Class LR_By_HPP
         End With
         Reader = cmdStock.ExecuteReader
         While Reader.Read
-            Qty = CDbl(Reader.GetValue(0))
-            txtQty.Text = Format(CDec(Reader.GetValue(0)), "###,##0")
+            ' An item with no stock rows gives NULL, which counts as no stock.
+            Qty = If(IsDBNull(Reader.GetValue(0)), 0, CDbl(Reader.GetValue(0)))
+            txtQty.Text = Format(CDec(Qty), "###,##0")
         End While
         SQL_Conn.Close()
     End Sub
@@ -643,7 +644,8 @@ Public Class LR_By_HPP
     Private Sub txtHarga_GS_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHarga_GS.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtHarga_GS.Text = Format(CDec(txtHarga_GS.Text), "###,##0")
-            btnSimpan.Enabled = True
+            ' Save needs the new cost's difference; without it the prices are only reformatted.
+            btnSimpan.Enabled = txtSubtotal.Text <> ""
             btnSimpan.Focus()
         End If
     End Sub

@@ -134,7 +134,7 @@ Public Class List_Transaksi
         ' 0 is No_Trx, 1 is Tanggal, 3 is the amount, 4 is the closed flag. BETWEEN includes both
         ' end dates, and List_Type picks the transaction type.
         StrSQLJurnal_Head = "Select * From Jurnal_Head " & _
-        "Where Tanggal BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' " & _
+        "Where Tanggal BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' " & _
         "AND Jenis_Trx='" & List_Type & "' Order By No_Trx"
         SELECT_Jurnal_Head()
         DGX_Jurnal_Head()
@@ -187,6 +187,7 @@ Public Class List_Transaksi
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         ' Column 4 is the closed flag; when it is True the entry stays locked and no edit form
         ' opens.
         If DGX.Item(4, DGX.CurrentRow.Index).Value = True Then

@@ -229,6 +229,7 @@ Public Class Lokasi
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
 
         Call DGX_to_TEXT()
 

@@ -122,7 +122,7 @@ Partial Public Class MDI_Parent
                 btnMaintenance.Visible = Reader("Maintenance")
             End While
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         ' This runs after the Try, so the MultiLocation setting hides the location button whatever
         ' the role allows, even if reading the rights failed.

@@ -7,8 +7,8 @@ Public Class Pecah_Stock_List
                 .Connection = SQL_Conn.Open
                 .CommandType = CommandType.Text
                 .CommandText = strSQLPecahStock
-                .Parameters.AddWithValue("@Dari", dtDari.Text)
-                .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+                .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+                .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             End With
 
             daPecahStock = New SqlDataAdapter(cmdPecahStock)

@@ -195,15 +195,16 @@ Public Class Penggunaan_Stock_List
 #End Region
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
-        ' Picker text goes into the query as a literal, so SQL Server must parse the local
-        ' short-date format. BETWEEN includes both end dates.
-        strSQLPStockHead = "Select * From PStockHead Where Tanggal BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "'"
+        ' The dates go into the query as ISO 8601 literals, which SQL Server reads the same
+        ' under any language setting. BETWEEN includes both end dates.
+        strSQLPStockHead = "Select * From PStockHead Where Tanggal BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00'"
         SELECT_PStockHead()
         DGX_PStockHead()
         FORMAT_DGX()
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         ' Editing is a shared rights flag. Without it neither edit nor delete reaches the
         ' database.
         If Editing = True Then

@@ -12,9 +12,9 @@ Public Class Piutang_List
                 .Connection = SQL_Conn.Open
                 .CommandType = CommandType.Text
                 .CommandText = strSQLPiutang
-                ' Dates are sent as the pickers' displayed text, and BETWEEN includes both ends.
-                .Parameters.AddWithValue("@Dari", dtDari.Text)
-                .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+                ' Dates are sent as the pickers' dates, and BETWEEN includes both ends.
+                .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+                .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
                 If Piutang_State = "From List Customer" Then
                     ' @Customer is added only in the customer state, matching the query built in
                     ' btnRefresh_Click. A missing customer code becomes an empty string.

@@ -209,14 +209,14 @@ Public Class Purchase_List
         If Purchase_State = "From List Supplier" Then
             ' Purchase_State decides which form supplies the supplier code. Single quotes in the
             ' code are doubled so the literal stays closed. BETWEEN includes both end dates.
-            strSQLBeliHead = "Select * From Beli_Head Where TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' AND Supplier='" & Replace(Supplier_List.Kode_S, "'", "''") & "' Order By NoFaktur"
+            strSQLBeliHead = "Select * From Beli_Head Where TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' AND Supplier='" & Replace(Supplier_List.Kode_S, "'", "''") & "' Order By NoFaktur"
         ElseIf Purchase_State = "From Hutang" Then
             ' The debt payment list also keeps only rows with Lunas=0.
-            strSQLBeliHead = "Select * From Beli_Head Where TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' AND Supplier='" & Replace(Hutang_Faktur.txtKode_S.Text, "'", "''") & "' AND Lunas=0 Order By NoFaktur"
+            strSQLBeliHead = "Select * From Beli_Head Where TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' AND Supplier='" & Replace(Hutang_Faktur.txtKode_S.Text, "'", "''") & "' AND Lunas=0 Order By NoFaktur"
         ElseIf Purchase_State = "From Purchase_Return" Then
-            strSQLBeliHead = "Select * From Beli_Head Where TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' AND Supplier='" & Replace(Purchase_Return.txtKode_S.Text, "'", "''") & "' Order By NoFaktur"
+            strSQLBeliHead = "Select * From Beli_Head Where TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' AND Supplier='" & Replace(Purchase_Return.txtKode_S.Text, "'", "''") & "' Order By NoFaktur"
         Else
-            strSQLBeliHead = "Select * From Beli_Head Where TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoFaktur"
+            strSQLBeliHead = "Select * From Beli_Head Where TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By NoFaktur"
         End If
         SELECT_BeliHead()
         DGX_BeliHead()
@@ -224,6 +224,7 @@ Public Class Purchase_List
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         If Purchase_State = "From Hutang" Then
             With Hutang_Faktur
                 .txtNoFakBeli.Text = DGX(0, DGX.CurrentRow.Index).Value

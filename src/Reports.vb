@@ -294,8 +294,8 @@ Public Class Reports
     End Sub
     Public Sub Login_DB()
         With Public_Var.crConnectionInfo
-            .UserID = "Admin"
-            .Password = "YOUR_DB_PASSWORD"
+            .UserID = My.Settings.UserID
+            .Password = My.Settings.Password
             .Type = ConnectionInfoType.CRQE
         End With
         Public_Var.CrTables = Public_Var.cryRpt.Database.Tables
@@ -406,9 +406,8 @@ Public Class Reports
             ' out.
             .CommandText = "Insert Into JualHead_AfterPeriod(NoFaktur,TglFaktur,Customer,Total,Bayar,Discount,Sisa,Jurnal_ID)" & _
             "SELECT NoFaktur,TglFaktur,Customer,Total,Bayar,Discount,Sisa,Jurnal_ID FROM JualHead WHERE TglFaktur > @Sampai"
-            ' The picker's text in the local short date format is sent as a string and converted
-            ' by SQL Server. The server must read that format the same way the client writes it.
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            ' The picker's date is sent as a date, without the time.
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -428,8 +427,8 @@ Public Class Reports
             ' JualHead_AfterPeriod instead.
             .CommandText = "Insert Into JualHead_InPeriod(NoFaktur,TglFaktur,Customer,Total,Bayar,Discount,Sisa,Jurnal_ID)" & _
             "SELECT NoFaktur,TglFaktur,Customer,Total,Bayar,Discount,Sisa,Jurnal_ID FROM JualHead WHERE TglFaktur BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -447,7 +446,7 @@ Public Class Reports
             ' Same split at Sampai as Copy_JualAfterPeriod, applied to Piutang.
             .CommandText = "Insert Into Piutang_AfterPeriod(NoFaktur,TglFaktur,Customer,Bayar,Keterangan,Jurnal_ID)" & _
             "SELECT NoFaktur,TglFaktur,Customer,Bayar,Keterangan,Jurnal_ID FROM Piutang WHERE TglFaktur> @Sampai"
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -464,8 +463,8 @@ Public Class Reports
             ' Same inclusive Dari to Sampai range as Copy_JualInPeriod, applied to Piutang.
             .CommandText = "Insert Into Piutang_InPeriod(NoFaktur,TglFaktur,Customer,Bayar,Keterangan,Jurnal_ID)" & _
             "SELECT NoFaktur,TglFaktur,Customer,Bayar,Keterangan,Jurnal_ID FROM Piutang WHERE TglFaktur BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -555,7 +554,7 @@ Public Class Reports
             ' Same split at Sampai as the sales side, applied to BeliHead.
             .CommandText = "Insert Into BeliHead_AfterPeriod(NoFaktur,TglFaktur,Supplier,Total,Bayar,Discount,Sisa,Jurnal_ID,PPN,Disc_Akhir)" & _
             "SELECT NoFaktur,TglFaktur,Supplier,Total,Bayar,Discount,Sisa,Jurnal_ID,PPN,Disc_Akhir FROM BeliHead WHERE TglFaktur> @Sampai"
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -573,8 +572,8 @@ Public Class Reports
             ' Same inclusive Dari to Sampai range as the sales side, applied to BeliHead.
             .CommandText = "Insert Into BeliHead_InPeriod(NoFaktur,TglFaktur,Supplier,Total,Bayar,Discount,Sisa,Jurnal_ID,PPN,Disc_Akhir)" & _
             "SELECT NoFaktur,TglFaktur,Supplier,Total,Bayar,Discount,Sisa,Jurnal_ID,PPN,Disc_Akhir FROM BeliHead  WHERE TglFaktur BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -592,7 +591,7 @@ Public Class Reports
             ' Same split at Sampai, applied to Hutang.
             .CommandText = "Insert Into Hutang_AfterPeriod(NoFaktur,TglFaktur,Supplier,Bayar,Keterangan,Jurnal_ID,Beli_ID)" & _
             "SELECT NoFaktur,TglFaktur,Supplier,Bayar,Keterangan,Jurnal_ID,Beli_ID FROM Hutang WHERE TglFaktur> @Sampai"
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()
@@ -610,8 +609,8 @@ Public Class Reports
             ' Same inclusive Dari to Sampai range, applied to Hutang.
             .CommandText = "Insert Into Hutang_InPeriod(NoFaktur,TglFaktur,Supplier,Bayar,Keterangan,Jurnal_ID,Beli_ID)" & _
             "SELECT NoFaktur,TglFaktur,Supplier,Bayar,Keterangan,Jurnal_ID,Beli_ID FROM Hutang WHERE TglFaktur BETWEEN @Dari AND @Sampai"
-            .Parameters.AddWithValue("@Dari", dtDari.Text)
-            .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             Try
                 .ExecuteNonQuery()
                 SQL_Conn.Close()

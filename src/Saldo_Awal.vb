@@ -177,9 +177,11 @@ Public Class Saldo_Awal
             txtBalance.BackColor = Color.Aquamarine
         End If
     End Sub
-    Private Sub Saldo_Awal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Saldo_Awal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Balance > 0 Or Balance < 0 Then
             MsgBox("Saldo Awal Belum Balance. Form Tidak Bisa Ditutup", MsgBoxStyle.Critical)
+            ' Closing the program still closes the form.
+            e.Cancel = e.CloseReason = CloseReason.UserClosing
         End If
     End Sub
     Private Sub Saldo_Awal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -404,9 +404,9 @@ Public Class Sales_List
         ' Opened from the customer list, the query filters by customer and covers every SalesType.
         ' Otherwise only POS sales are shown.
         If Sales_List_State = "From List Customer" Then
-            strSQLJualHead = "Select * From Jual_Head WHERE TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' And Customer='" & Replace(Customer_List.Kode_C, "'", "''") & "' Order By NoFaktur"
+            strSQLJualHead = "Select * From Jual_Head WHERE TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' And Customer='" & Replace(Customer_List.Kode_C, "'", "''") & "' Order By NoFaktur"
         Else
-            strSQLJualHead = "Select * From Jual_Head WHERE SalesType='POS' AND TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoFaktur"
+            strSQLJualHead = "Select * From Jual_Head WHERE SalesType='POS' AND TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By NoFaktur"
         End If
         SELECT_JualHead()
         DGX_JualHead()
@@ -414,6 +414,7 @@ Public Class Sales_List
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         GET_CODE()
     End Sub
 
@@ -538,16 +539,16 @@ Public Class Sales_List
     Private Sub txtCariFaktur_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCari.TextChanged
         If txtCari.Text <> "" Then
             If Sales_List_State = "From List Customer" Then
-                strSQLJualHead = "Select * From Jual_Head WHERE TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' And Customer='" & Replace(Customer_List.Kode_C, "'", "''") & "' Order By NoFaktur"
+                strSQLJualHead = "Select * From Jual_Head WHERE TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' And Customer='" & Replace(Customer_List.Kode_C, "'", "''") & "' Order By NoFaktur"
             Else
                 ' Single quotes are doubled inside the literal: O'NEIL becomes O''NEIL.
-                strSQLJualHead = "Select * From Jual_Head WHERE SalesType='POS' AND TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' AND " & cboCari.Text & " Like '%" & Replace(txtCari.Text, "'", "''") & "%' Order By NoFaktur"
+                strSQLJualHead = "Select * From Jual_Head WHERE SalesType='POS' AND TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' AND " & cboCari.Text & " Like '%" & Replace(txtCari.Text, "'", "''") & "%' Order By NoFaktur"
             End If
         Else
             If Sales_List_State = "From List Customer" Then
-                strSQLJualHead = "Select * From Jual_Head WHERE TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' And Customer='" & Replace(Customer_List.Kode_C, "'", "''") & "' Order By NoFaktur"
+                strSQLJualHead = "Select * From Jual_Head WHERE TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' And Customer='" & Replace(Customer_List.Kode_C, "'", "''") & "' Order By NoFaktur"
             Else
-                strSQLJualHead = "Select * From Jual_Head WHERE SalesType='POS' AND TglFaktur BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoFaktur"
+                strSQLJualHead = "Select * From Jual_Head WHERE SalesType='POS' AND TglFaktur BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By NoFaktur"
             End If
         End If
         ' DoEvents lets the typed character show before the query blocks.

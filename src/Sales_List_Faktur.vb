@@ -397,11 +397,11 @@ Public Class Sales_List_Faktur
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
 
         If Status_Form = "Sales" Then
-            strSQLJualHead = "Select * From Jual_Head Where SalesType='Faktur' AND TglFaktur Between '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoFaktur"
+            strSQLJualHead = "Select * From Jual_Head Where SalesType='Faktur' AND TglFaktur Between '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By NoFaktur"
         ElseIf Status_Form = "From Piutang" Then
             strSQLJualHead = "Select * From Jual_Head Where Lunas=0  AND Customer='" & Replace(Piutang_Faktur.txtKode_C.Text, "'", "''") & "' Order By NoFaktur"
         ElseIf Status_Form = "From Sales_Return" Then
-            strSQLJualHead = "Select * From Jual_Head Where Customer='" & Replace(Sales_Return.txtKode_C.Text, "'", "''") & "' AND TglFaktur Between '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoFaktur"
+            strSQLJualHead = "Select * From Jual_Head Where Customer='" & Replace(Sales_Return.txtKode_C.Text, "'", "''") & "' AND TglFaktur Between '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By NoFaktur"
         End If
 
         Application.DoEvents()
@@ -411,6 +411,7 @@ Public Class Sales_List_Faktur
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         If Status_Form = "From Piutang" Then
             With Piutang_Faktur
                 .txtNoFakJual.Text = DGX.Item(0, DGX.CurrentRow.Index).Value
@@ -583,13 +584,13 @@ Public Class Sales_List_Faktur
     Private Sub txtCari_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCari.TextChanged
         If txtCari.Text <> "" Then
             If Status_Form = "Sales" Then
-                strSQLJualHead = "Select * From Jual_Head Where SalesType='Faktur' AND TglFaktur Between '" & dtDari.Text & "' AND '" & dtSampai.Text & "' AND " & cboCari.Text & " Like '%" & Replace(txtCari.Text, "'", "''") & "%' Order By NoFaktur"
+                strSQLJualHead = "Select * From Jual_Head Where SalesType='Faktur' AND TglFaktur Between '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' AND " & cboCari.Text & " Like '%" & Replace(txtCari.Text, "'", "''") & "%' Order By NoFaktur"
             ElseIf Status_Form = "From Piutang" Then
                 strSQLJualHead = "Select * From Jual_Head Where NoFaktur Like '%" & Replace(txtCari.Text, "'", "''") & "%' AND SalesType='Faktur' AND Lunas=0 AND Customer='" & Replace(Piutang_Faktur.txtKode_C.Text, "'", "''") & "'  Order By NoFaktur"
             End If
         Else
             If Status_Form = "Sales" Then
-                strSQLJualHead = "Select * From Jual_Head Where SalesType='Faktur' AND TglFaktur Between '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By NoFaktur"
+                strSQLJualHead = "Select * From Jual_Head Where SalesType='Faktur' AND TglFaktur Between '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By NoFaktur"
             ElseIf Status_Form = "From Piutang" Then
                 strSQLJualHead = "Select * From Jual_Head Where NoFaktur Like '%" & Replace(txtCari.Text, "'", "''") & "%' AND SalesType='Faktur' AND Lunas=0 AND Customer='" & Replace(Piutang_Faktur.txtKode_C.Text, "'", "''") & "'  Order By NoFaktur"
             End If

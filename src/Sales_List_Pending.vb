@@ -11,10 +11,10 @@ Public Class Sales_List_Pending
             cmdPendingHead.Connection = SQL_Conn.Open
             cmdPendingHead.CommandType = CommandType.Text
             cmdPendingHead.CommandText = strSQLPendingHead
-            ' The dates are sent as the pickers' display text and converted by the server. BETWEEN
+            ' The dates are sent as the pickers' dates, without the time. BETWEEN
             ' includes both ends of the range.
-            cmdPendingHead.Parameters.AddWithValue("@Dari", dtDari.Text)
-            cmdPendingHead.Parameters.AddWithValue("@Sampai", dtSampai.Text)
+            cmdPendingHead.Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+            cmdPendingHead.Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             ' The parameters added here must match the query chosen in btnRefresh_Click, so
             ' Sales_List_State must not change between choosing the query and running it.
             If Sales_List_State = "From List Customer" Then

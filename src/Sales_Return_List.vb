@@ -8,10 +8,9 @@ Public Class Sales_Return_List
                 .Connection = SQL_Conn.Open
                 .CommandType = CommandType.Text
                 .CommandText = strSQLReturJualHead
-                ' The pickers' text is sent as the parameter value, so the database converts it to
-                ' a date. BETWEEN includes both end dates.
-                .Parameters.AddWithValue("@Dari", dtDari.Text)
-                .Parameters.AddWithValue("@Sampai", dtSampai.Text)
+                ' The pickers' dates are sent without the time. BETWEEN includes both end dates.
+                .Parameters.AddWithValue("@Dari", dtDari.Value.Date)
+                .Parameters.AddWithValue("@Sampai", dtSampai.Value.Date)
             End With
             daReturJualHead = New SqlDataAdapter(cmdReturJualHead)
             ' Clearing first keeps rows from a previous date range out of the table.
@@ -81,6 +80,7 @@ Public Class Sales_Return_List
         End Try
     End Sub
     Dim Sisa_Faktur As Double
+    Private Jual_Head_OK As Boolean
     Sub CEK_JualHead()
         Dim JualHead_CEK As New SqlCommand
         With JualHead_CEK
@@ -88,14 +88,20 @@ Public Class Sales_Return_List
             .CommandText = "SELECT * FROM JualHead WHERE NoFaktur=@NoFaktur"
             .Parameters.AddWithValue("@NoFaktur", Me.DGX.Item(7, Me.DGX.CurrentRow.Index).Value)
         End With
+        Jual_Head_OK = False
         Try
             Reader = JualHead_CEK.ExecuteReader
             While Reader.Read
                 ' Sisa_Faktur is a form-level field. If no invoice row matches, it keeps its value
-                ' from before, and any error is silently ignored.
+                ' from before.
                 Sisa_Faktur = Reader.Item("Sisa_Faktur")
             End While
+            Reader.Close()
+            SQL_Conn.Close()
+            Jual_Head_OK = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            SQL_Conn.Close()
         End Try
     End Sub
     Sub UPDATE_Jual_Head()
@@ -197,6 +203,7 @@ Public Class Sales_Return_List
                                 ' the return's amount and invoice number from the row still shown
                                 ' in the grid.
                                 CEK_JualHead()
+                                If Not Jual_Head_OK Then Exit Sub
                                 UPDATE_Jual_Head()
                             End If
                             ' All deletes read keys from the current grid row, so the refresh

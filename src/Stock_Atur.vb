@@ -671,6 +671,7 @@ Public Class Stock_Atur
     End Sub
 
     Private Sub DGX_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGX.CellDoubleClick
+        If DGX.CurrentRow Is Nothing Then Exit Sub
         ' Editing is the permission check; posted journals are then blocked regardless of
         ' permission.
         If Editing = True Then

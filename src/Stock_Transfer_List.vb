@@ -72,7 +72,7 @@ Public Class Stock_Transfer_List
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         ' BETWEEN includes both ends, so transfers dated on either picker date are listed.
         strSQLStock_Transfer_Head = "Select * From Stock_Transfer_Head " & _
-         " WHERE Tanggal BETWEEN '" & dtDari.Text & "' AND '" & dtSampai.Text & "' Order By No_Trx"
+         " WHERE Tanggal BETWEEN '" & Format(dtDari.Value, "yyyy-MM-dd") & "T00:00:00' AND '" & Format(dtSampai.Value, "yyyy-MM-dd") & "T00:00:00' Order By No_Trx"
         SELECT_Stock_Transfer()
         DGX_Stock_Transfer()
         FORMAT_DGX()

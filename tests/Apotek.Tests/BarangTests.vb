@@ -109,8 +109,14 @@ Public Class BarangTests
         UI(Sub()
                Assert.Equal("B001", Forms.LR_By_HPP.txtKodeBarang.Text)
                Assert.Equal("Antalgin", Forms.LR_By_HPP.txtNamaBarang.Text)
-               ' Once it has proposed prices it still closes, taking its reserved row along.
+               ' Save waits for a new cost; an unknown code is refused.
                Dim lr = Forms.LR_By_HPP
+               Press(lr.txtHarga_GS, Keys.Enter)
+               Assert.False(lr.btnSimpan.Enabled)
+               lr.txtKodeBarang.Text = "X9"
+               Press(lr.txtKodeBarang, Keys.Enter)
+               Assert.Equal("0", lr.txtQty.Text)
+               ' Once it has proposed prices it still closes, taking its reserved row along.
                lr.txtHPP_Baru.Text = "1500"
                Press(lr.txtHPP_Baru, Keys.Enter)
                lr.Close()

@@ -254,8 +254,10 @@ Public Class FinanceTests
         UI(Sub() Assert.Equal("250,000", Forms.Buku_Besar.txtSaldo.Text))
         Exec("UPDATE Akun_Daftar SET Saldo_Awal=0 WHERE KodeAkun='2221011001'")
         UI(Sub()
-               Forms.Saldo_Awal.btnRefresh.PerformClick()
-               Forms.Saldo_Awal.Close()
+               Dim f = Forms.Saldo_Awal
+               f.btnRefresh.PerformClick()
+               f.Close()
+               Assert.True(f.Visible)
            End Sub)
         Assert.Contains("Saldo Awal Belum Balance. Form Tidak Bisa Ditutup", Messages)
     End Sub

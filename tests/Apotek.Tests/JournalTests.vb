@@ -18,6 +18,8 @@ Public Class JournalTests
     <Fact>
     Public Sub CashReceiptIsSavedListedAndEdited()
         ClickRibbon("Transaksi Akuntansi", "Kas/Bank Masuk")
+        ' A double-click on the header of the empty list opens nothing.
+        UI(Sub() GetType(List_Transaksi).GetMethod("DGX_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Forms.List_Transaksi, {Forms.List_Transaksi.DGX, New DataGridViewCellEventArgs(0, -1)}))
         UI(Sub() Forms.List_Transaksi.btnNew.PerformClick())
         Dim no As String = Nothing
         UI(Sub()
@@ -48,6 +50,30 @@ Public Class JournalTests
            End Sub)
         Assert.Equal(155000D, CDec(Scalar("SELECT SUM(Debet) FROM Jurnal_Detail WHERE No_Trx=@p0", no)))
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM Jurnal_Head")))
+    End Sub
+
+    <Fact>
+    Public Sub ListsFindTheirEntriesUnderADayFirstCulture()
+        Dim d = New Date(2026, 11, 5)
+        Exec("INSERT INTO Jurnal_Head (No_Trx,Tanggal,Jenis_Trx,Nominal,Posted) VALUES ('T1',@p0,'BKM',1000,0)", d)
+        Exec("INSERT INTO ReturJualHead (NoTrx,Tanggal,Kode_Customer,Nominal,Metode,Jurnal_ID,Jual_ID) VALUES ('R1',@p0,'000',1000,'Tunai','-','-')", d)
+        ClickRibbon("Transaksi Akuntansi", "Kas/Bank Masuk")
+        ClickRibbon("Transaksi", "Retur Penjualan")
+        UI(Sub()
+               Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+               Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("id-ID")
+               Try
+                   For Each f As Form In {Forms.List_Transaksi, Forms.Sales_Return_List}
+                       For Each p In {"dtDari", "dtSampai"}
+                           CType(f.Controls.Find(p, True)(0), DateTimePicker).Value = d
+                       Next
+                       CType(f.Controls.Find("btnRefresh", True)(0), Button).PerformClick()
+                       Assert.Equal(1, CType(f.Controls.Find("DGX", True)(0), DataGridView).RowCount)
+                   Next
+               Finally
+                   Threading.Thread.CurrentThread.CurrentCulture = culture
+               End Try
+           End Sub)
     End Sub
 
     <Fact>

@@ -181,6 +181,17 @@ Public Class ToolsTests
         Assert.Equal("10", Scalar("SELECT DB_Ver FROM Ver"))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(Beli_ID) FROM Hutang_InPeriod")))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Barang_Temp")))
+        ' A step that fails is counted, and the steps after it still run.
+        Host.Fresh()
+        Exec("UPDATE Ver SET DB_Ver = '9'")
+        Exec("DROP TABLE BeliHead_AfterPeriod")
+        Exec("ALTER TABLE Hutang_InPeriod DROP COLUMN Beli_ID")
+        Answers.Enqueue(DialogResult.Yes)
+        Answers.Enqueue(DialogResult.OK)
+        Answers.Enqueue(DialogResult.Yes)
+        Host.LogIn()
+        Assert.Equal("Upgrade Database Sukses Dengan 2 Error", Messages.Last)
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(Beli_ID) FROM Hutang_InPeriod")))
     End Sub
 
     <Fact>
