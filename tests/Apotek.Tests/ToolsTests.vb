@@ -168,28 +168,28 @@ Public Class ToolsTests
         Assert.Equal("Apotek Cabang", Scalar("SELECT NamaPerusahaan FROM System"))
     End Sub
 
-    <Fact>
-    Public Sub AnOlderDatabaseIsUpgradedAtLogin()
+    ''' <summary>Starts on a version 9 database changed by these statements, and answers the upgrade's questions.</summary>
+    Private Sub LogInToAnOlderDatabase(ParamArray sql() As String)
         Host.Fresh()
         Exec("UPDATE Ver SET DB_Ver = '9'")
-        Exec("ALTER TABLE Hutang_InPeriod DROP COLUMN Beli_ID")
+        For Each s In sql
+            Exec(s)
+        Next
         Answers.Enqueue(DialogResult.Yes)
         Answers.Enqueue(DialogResult.OK)
         Answers.Enqueue(DialogResult.Yes)
         Host.LogIn()
+    End Sub
+
+    <Fact>
+    Public Sub AnOlderDatabaseIsUpgradedAtLogin()
+        LogInToAnOlderDatabase("ALTER TABLE Hutang_InPeriod DROP COLUMN Beli_ID")
         Assert.Equal("Upgrade Database Sukses", Messages.Last)
         Assert.Equal("10", Scalar("SELECT DB_Ver FROM Ver"))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(Beli_ID) FROM Hutang_InPeriod")))
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Barang_Temp")))
         ' A step that fails is counted, and the steps after it still run.
-        Host.Fresh()
-        Exec("UPDATE Ver SET DB_Ver = '9'")
-        Exec("DROP TABLE BeliHead_AfterPeriod")
-        Exec("ALTER TABLE Hutang_InPeriod DROP COLUMN Beli_ID")
-        Answers.Enqueue(DialogResult.Yes)
-        Answers.Enqueue(DialogResult.OK)
-        Answers.Enqueue(DialogResult.Yes)
-        Host.LogIn()
+        LogInToAnOlderDatabase("DROP TABLE BeliHead_AfterPeriod", "ALTER TABLE Hutang_InPeriod DROP COLUMN Beli_ID")
         Assert.Equal("Upgrade Database Sukses Dengan 2 Error", Messages.Last)
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(Beli_ID) FROM Hutang_InPeriod")))
     End Sub
